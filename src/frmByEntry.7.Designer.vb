@@ -1,0 +1,51 @@
+Partial Class frmByEntry
+    Inherits DevComponents.DotNetBar.OfficeForm
+
+    Private WithEvents itemContainer2 As DevComponents.DotNetBar.ItemContainer
+    Private WithEvents com_Font As DevComponents.DotNetBar.ComboBoxItem
+    Private WithEvents com_FontSize As DevComponents.DotNetBar.ComboBoxItem
+    Private WithEvents ComboItem1 As DevComponents.Editors.ComboItem
+    Private WithEvents ComboItem2 As DevComponents.Editors.ComboItem
+    Private WithEvents ComboItem3 As DevComponents.Editors.ComboItem
+    Private WithEvents ComboItem4 As DevComponents.Editors.ComboItem
+    Private WithEvents ComboItem5 As DevComponents.Editors.ComboItem
+    Private WithEvents ComboItem6 As DevComponents.Editors.ComboItem
+    Private WithEvents ComboItem7 As DevComponents.Editors.ComboItem
+    Private WithEvents ComboItem8 As DevComponents.Editors.ComboItem
+    Private WithEvents ComboItem9 As DevComponents.Editors.ComboItem
+    Private WithEvents itemContainer3 As DevComponents.DotNetBar.ItemContainer
+    Private WithEvents btn_FontBold As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btn_FontItalic As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btn_Underline As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btn_FontStrike As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btn_TextColor As DevComponents.DotNetBar.ColorPickerDropDown
+    Friend WithEvents LabelItem1 As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents btn_Font_Undo As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Font_Cut As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Font_Copy As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Font_Paste As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Font_All As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Font_Save As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents LabelItem2 As DevComponents.DotNetBar.LabelItem
+    Public WithEvents txt_WardMemo As DevComponents.DotNetBar.Controls.RichTextBoxEx
+    Public WithEvents txt_FirstCC As DevComponents.DotNetBar.Controls.RichTextBoxEx
+    Public WithEvents Txt_Special As DevComponents.DotNetBar.Controls.RichTextBoxEx
+    Public WithEvents chkAdd As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents LabelX14 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents btn_mBatchs_Order As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_mBDays_Besik As DevComponents.DotNetBar.ButtonItem
+    Public WithEvents txt_Joje As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents Bar1 As DevComponents.DotNetBar.Bar
+    Friend WithEvents btn_sJindanSave As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents OpenDateInput As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Public WithEvents txt_SmartCheck As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents lbl_LDRGName As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LdrgLabel As DevComponents.DotNetBar.LabelX
+    Friend WithEvents btn_mMpLtcDRG As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_mpDementia As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Barcode As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_HyangPint As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Viewer As System.Windows.Forms.Button
+    Friend WithEvents btn_bloodIn As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_Gumsa As DevComponents.DotNetBar.ButtonX
+End Class

@@ -1,0 +1,63 @@
+Partial Class frmByEntry
+    Inherits DevComponents.DotNetBar.OfficeForm
+    Implements ComPublic.IPublicMain, ComPublic.IPublicMainBy, IByEntry
+
+    Friend WithEvents btn_Pandok As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_Xray As DevComponents.DotNetBar.ButtonX
+    Public WithEvents com_Gyobu As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents btn_WardRecord As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_Field As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents lblHptel As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX15 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents pnl_Main As DevComponents.DotNetBar.PanelEx
+    Friend WithEvents ExpandableSplitter1 As DevComponents.DotNetBar.ExpandableSplitter
+    Friend WithEvents pnl_jd_ib As DevComponents.DotNetBar.PanelEx
+    Friend WithEvents btn_Pnlwidth As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents pnl_sub_jb As DevComponents.DotNetBar.PanelEx
+    Friend WithEvents GroupPanel2 As DevComponents.DotNetBar.Controls.GroupPanel
+    Public WithEvents chk_spglist5 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Public WithEvents chk_spglist4 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Public WithEvents chk_spglist3 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Public WithEvents chk_spglist2 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Public WithEvents chk_spglist1 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Public WithEvents chk_spglist0 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Public WithEvents sTab_Main As DevComponents.DotNetBar.SuperTabControl
+    Friend WithEvents SuperTabControlPanel3 As DevComponents.DotNetBar.SuperTabControlPanel
+    Friend WithEvents pnl_Prescription As DevComponents.DotNetBar.PanelEx
+    Friend WithEvents sPnl_History As DevComponents.DotNetBar.Controls.SlidePanel
+    Friend WithEvents PanelEx5 As DevComponents.DotNetBar.PanelEx
+    Public WithEvents sTab_CodeSearch As DevComponents.DotNetBar.SuperTabControl
+    Friend WithEvents SuperTabControlPanel32 As DevComponents.DotNetBar.SuperTabControlPanel
+    Friend WithEvents Tab_CodeSearch0 As DevComponents.DotNetBar.SuperTabItem
+    Friend WithEvents SuperTabControlPanel19 As DevComponents.DotNetBar.SuperTabControlPanel
+    Friend WithEvents Tab_CodeSearch6 As DevComponents.DotNetBar.SuperTabItem
+    Friend WithEvents SuperTabControlPanel18 As DevComponents.DotNetBar.SuperTabControlPanel
+    Friend WithEvents Tab_CodeSearch5 As DevComponents.DotNetBar.SuperTabItem
+    Friend WithEvents SuperTabControlPanel37 As DevComponents.DotNetBar.SuperTabControlPanel
+    Friend WithEvents Tab_CodeSearch4 As DevComponents.DotNetBar.SuperTabItem
+    Friend WithEvents SuperTabControlPanel29 As DevComponents.DotNetBar.SuperTabControlPanel
+    Friend WithEvents Tab_CodeSearch2 As DevComponents.DotNetBar.SuperTabItem
+    Friend WithEvents SuperTabControlPanel30 As DevComponents.DotNetBar.SuperTabControlPanel
+    Friend WithEvents Tab_CodeSearch1 As DevComponents.DotNetBar.SuperTabItem
+    Friend WithEvents SuperTabControlPanel13 As DevComponents.DotNetBar.SuperTabControlPanel
+    Friend WithEvents SuperTabControlPanel31 As DevComponents.DotNetBar.SuperTabControlPanel
+    Friend WithEvents SuperTabControlPanel33 As DevComponents.DotNetBar.SuperTabControlPanel
+    Friend WithEvents SuperTabControlPanel35 As DevComponents.DotNetBar.SuperTabControlPanel
+    Friend WithEvents SuperTabControlPanel36 As DevComponents.DotNetBar.SuperTabControlPanel
+    Friend WithEvents AdvTree1 As DevComponents.AdvTree.AdvTree
+    Friend WithEvents NodeConnector2 As DevComponents.AdvTree.NodeConnector
+    Friend WithEvents ElementStyle2 As DevComponents.DotNetBar.ElementStyle
+    Friend WithEvents sTabi_Prescription As DevComponents.DotNetBar.SuperTabItem
+    Friend WithEvents SuperTabControlPanel4 As DevComponents.DotNetBar.SuperTabControlPanel
+    Friend WithEvents Pnl_NurseRecord As DevComponents.DotNetBar.PanelEx
+    Friend WithEvents sPnl_NurseCode As DevComponents.DotNetBar.Controls.SlidePanel
+    Friend WithEvents PanelEx9 As DevComponents.DotNetBar.PanelEx
+    Friend WithEvents PanelEx10 As DevComponents.DotNetBar.PanelEx
+    Friend WithEvents sTab_Record As DevComponents.DotNetBar.SuperTabControl
+    Friend WithEvents SuperTabControlPanel1 As DevComponents.DotNetBar.SuperTabControlPanel
+    Friend WithEvents PanelEx3 As DevComponents.DotNetBar.PanelEx
+    Friend WithEvents SuperTabItem6 As DevComponents.DotNetBar.SuperTabItem
+    Friend WithEvents SuperTabControlPanel2 As DevComponents.DotNetBar.SuperTabControlPanel
+    Friend WithEvents PanelEx7 As DevComponents.DotNetBar.PanelEx
+    Friend WithEvents SuperTabItem7 As DevComponents.DotNetBar.SuperTabItem
+End Class

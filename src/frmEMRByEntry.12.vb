@@ -1,0 +1,6 @@
+Imports pelnodexCalculateStructure.clsCalculateStructure
+Imports ComPublic
+
+Partial Public Class frmEMRByEntry
+
+End Class

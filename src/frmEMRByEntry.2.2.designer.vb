@@ -1,0 +1,4 @@
+Partial Class frmEMRByEntry
+    Inherits DevComponents.DotNetBar.OfficeForm
+
+End Class

@@ -1,0 +1,5 @@
+Imports ComPublic
+
+Partial Public Class frmEMRByEntry
+
+End Class

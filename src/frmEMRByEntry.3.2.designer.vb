@@ -1,0 +1,5 @@
+Imports DevComponents.DotNetBar.Controls
+
+Partial Public Class frmEMRByEntry
+
+End Class

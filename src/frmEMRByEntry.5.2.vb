@@ -1,0 +1,7 @@
+Imports ComPublic
+Imports System.Windows.Forms
+Imports DevComponents.DotNetBar
+
+Partial Public Class frmEMRByEntry
+
+End Class

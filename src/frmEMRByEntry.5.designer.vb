@@ -1,0 +1,51 @@
+Partial Class frmEMRByEntry
+    Inherits DevComponents.DotNetBar.OfficeForm
+
+    Friend WithEvents ItemPanel1 As DevComponents.DotNetBar.ItemPanel
+    Friend WithEvents btn_Viewer As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Gumsa As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Xray As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Pandok As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_bloodIn As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_WardRecord As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Field As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem8 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnPickUp As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnActing As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_LtcDRG As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnBST As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnBesik As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_mSave As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_reSave As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_mPrint As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_mCancel As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_mExit As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnBatchNs As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnBatchToyak As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnBatchVital As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnBatchPrescription As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnBatchBesik As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnBatchDementia As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnNsPsy As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Barcode As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_HyangPrint As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Setting As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ControlContainerItem1 As DevComponents.DotNetBar.ControlContainerItem
+    Friend WithEvents btnSelf As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnCommonForm As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents pnl_History As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents stabi_History As DevComponents.DotNetBar.TabItem
+    Friend WithEvents pnlTop As Panel
+    Friend WithEvents pnlJd_Ib As Panel
+    Friend WithEvents Splitter5 As Splitter
+    Friend WithEvents pnlTopRight As Panel
+    Friend WithEvents Splitter4 As Splitter
+    Friend WithEvents pnlFood As Panel
+    Friend WithEvents pnlSave As DevComponents.DotNetBar.PanelEx
+    Friend WithEvents LabelX4 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents Splitter3 As Splitter
+    Friend WithEvents pnlTopLeft As Panel
+    Friend WithEvents Splitter1 As Splitter
+    Friend WithEvents pnlBottom As Panel
+    Friend WithEvents Splitter6 As Splitter
+End Class

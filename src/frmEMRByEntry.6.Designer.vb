@@ -1,0 +1,66 @@
+Partial Class frmEMRByEntry
+    Inherits DevComponents.DotNetBar.OfficeForm
+
+    Friend WithEvents stab_History As DevComponents.DotNetBar.TabControl
+    Friend WithEvents pnl_History_Ganho As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents stabi_History_Ganho As DevComponents.DotNetBar.TabItem
+    Friend WithEvents pnl_History_Order As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents stabi_History_Order As DevComponents.DotNetBar.TabItem
+    Friend WithEvents pnl_History_McCode As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents stabi_History_McCode As DevComponents.DotNetBar.TabItem
+    Friend WithEvents pnl_History_Bunryu As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents stabi_History_Bunryu As DevComponents.DotNetBar.TabItem
+    Friend WithEvents pnl_History_YsCode As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents stabi_History_Yscode As DevComponents.DotNetBar.TabItem
+    Friend WithEvents pnlBody As System.Windows.Forms.Panel
+    Public WithEvents stab_Main As DevComponents.DotNetBar.TabControl
+    Friend WithEvents pnlPrescription As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents stabi_Main_ALL As DevComponents.DotNetBar.TabItem
+    Friend WithEvents pnlNs As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents btnCC As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents stab_Ns As DevComponents.DotNetBar.TabControl
+    Friend WithEvents pnlNurseRecord As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents stabiNs As DevComponents.DotNetBar.TabItem
+    Friend WithEvents pnlNsDRG As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents TabItem16 As DevComponents.DotNetBar.TabItem
+    Friend WithEvents TabItem5 As DevComponents.DotNetBar.TabItem
+    Friend WithEvents pnlJinryoImage As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents TabItem6 As DevComponents.DotNetBar.TabItem
+    Friend WithEvents pnl_Main_NsBatch As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents stabi_Main_AllNs As DevComponents.DotNetBar.TabItem
+    Friend WithEvents pnlPrescription2 As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents stabi_Main_Order As DevComponents.DotNetBar.TabItem
+    Friend WithEvents pnlInsulin As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents TabItem10 As DevComponents.DotNetBar.TabItem
+    Friend WithEvents pnlPT As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents TabItem9 As DevComponents.DotNetBar.TabItem
+    Friend WithEvents pnlIOSheet As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents TabItem1 As DevComponents.DotNetBar.TabItem
+    Friend WithEvents pnlNTPR As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents TabItem8 As DevComponents.DotNetBar.TabItem
+    Friend WithEvents pnlTreatment As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents TabItem2 As DevComponents.DotNetBar.TabItem
+    Friend WithEvents pnlVital As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents TabItem3 As DevComponents.DotNetBar.TabItem
+    Friend WithEvents Splitter7 As System.Windows.Forms.Splitter
+    Friend WithEvents sTab_Records As DevComponents.DotNetBar.TabControl
+    Friend WithEvents pnlDoctorRecord As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents stabiDoctorRecord As DevComponents.DotNetBar.TabItem
+    Friend WithEvents pnlElapsedRecord As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents stabiElapsedRecord As DevComponents.DotNetBar.TabItem
+    Friend WithEvents stab_Etc As DevComponents.DotNetBar.TabControl
+    Friend WithEvents pnl_Etc_Memo As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents stabi_Etc_Memo As DevComponents.DotNetBar.TabItem
+    Friend WithEvents pnl_Etc_HbA1c As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents stabi_Etc_HbA1c As DevComponents.DotNetBar.TabItem
+    Friend WithEvents pnl_Etc_Dementia As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents stabi_Etc_Dementia As DevComponents.DotNetBar.TabItem
+    Friend WithEvents pnl_Etc_Susul As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents stabi_Etc_Susul As DevComponents.DotNetBar.TabItem
+    Friend WithEvents pnl_Etc_Skcode As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents stabi_Etc_SkCode As DevComponents.DotNetBar.TabItem
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents btnSave_stab_etc_Memo As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents cpbtn_Font As DevComponents.DotNetBar.ColorPickerButton
+
+End Class

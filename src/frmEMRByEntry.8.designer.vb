@@ -1,0 +1,50 @@
+Partial Class frmEMRByEntry
+    Inherits DevComponents.DotNetBar.OfficeForm
+
+    Public WithEvents chk_Pregnant As DevComponents.DotNetBar.Controls.CheckBoxX
+    Public WithEvents txt_Yewe As DevComponents.DotNetBar.Controls.TextBoxX
+    Public WithEvents txt_SmartCheck As DevComponents.DotNetBar.Controls.TextBoxX
+    Public WithEvents txt_Joje As DevComponents.DotNetBar.Controls.TextBoxX
+    Public WithEvents txt_Gigan As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents chkPulv As DevComponents.DotNetBar.Controls.CheckBoxX
+    Public WithEvents chk_NotIbwon As DevComponents.DotNetBar.Controls.CheckBoxX
+    Public WithEvents chk_Request As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents btnFall As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnAche As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnBed As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnMMSE As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnGDS As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnCDR As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnCommonFormMain As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents sprFixedForm As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprFixedForm_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents sprPState As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprPState_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents btnNsDelete As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnNsSave As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnTop_일괄전자서명 As DevComponents.DotNetBar.ButtonItem
+    Public WithEvents com_nShift As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents btnNsNextSave As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnFall2 As DevComponents.DotNetBar.ButtonItem
+    Public WithEvents chk감염X As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents btnTop_참고 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents TabControlPanel2 As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents stabi_검안결과 As DevComponents.DotNetBar.TabItem
+    Friend WithEvents UserInput1 As cspControls.userInput
+    Friend WithEvents btn화재대피유형 As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnTop_안과검사 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnTop환자안전사고보고 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnJJD As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents bBtn원내약전체출력 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents bBtn원내약퇴원약출력 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer1 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents itemContainer As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents bBtn당일퇴원약미리보기 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents bBtn원내약전체출력미리보기 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer2 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents bBtn원내약주사출력 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents bBtn원내약주사출력미리보기 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents bBtn원내역전체출력미리보기 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Menu1 As Menu
+    Friend WithEvents ButtonX1 As DevComponents.DotNetBar.ButtonX
+End Class
