@@ -1,7 +1,7 @@
 Imports DevComponents.DotNetBar.SuperGrid
 Imports DevComponents.DotNetBar
 Imports DevComponents.DotNetBar.Rendering
-Imports cspModCommon
+Imports pelnodexModCommon
 
 Partial Public Class frmByBlood
     Inherits DevComponents.DotNetBar.OfficeForm

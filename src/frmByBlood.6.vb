@@ -1,7 +1,7 @@
 Imports FarPoint.CalcEngine
 Imports DevComponents.DotNetBar.SuperGrid.Style
-Imports cspControls
-Imports cspModCommon
+Imports pelnodexControls
+Imports pelnodexModCommon
 Imports MySql.Data.MySqlClient
 
 Partial Public Class frmByBlood

@@ -100,7 +100,7 @@ Partial Public Class frmByEntry
         ''' oJy must also be sized with ReDim before use, and a copied record still points at the
         ''' same array.
         ''' </summary>
-        Dim oJy() As cspCalculateStructure.clsCalculateStructure.jyRecord
+        Dim oJy() As pelnodexCalculateStructure.clsCalculateStructure.jyRecord
     End Structure
 
     Structure progSetRecord

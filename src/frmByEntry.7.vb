@@ -1,8 +1,8 @@
 Imports ComPublic.CommonConst
 Imports ComPublic.CommonProc
-Imports cspCalculateStructure.clsCalculateStructure
-Imports cspModCommon
-Imports cspModComRecord.clsSPREAD
+Imports pelnodexCalculateStructure.clsCalculateStructure
+Imports pelnodexModCommon
+Imports pelnodexModComRecord.clsSPREAD
 Imports MySql.Data.MySqlClient
 
 ''' <summary>

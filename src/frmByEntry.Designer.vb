@@ -299,7 +299,7 @@ Partial Class frmByEntry
         Me.chk_spglist0 = New DevComponents.DotNetBar.Controls.CheckBoxX()
         Me.Timer_Reflesh = New System.Windows.Forms.Timer(Me.components)
         Me.Menu1 = New Menu()
-        Me.tClickCaller = New cspControls.TClickCaller(Me.components)
+        Me.tClickCaller = New pelnodexControls.TClickCaller(Me.components)
         CType(Me.AdmissionDatePicker, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.pnl_Top.SuspendLayout()
         Me.PanelEx6.SuspendLayout()

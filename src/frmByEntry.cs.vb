@@ -1,14 +1,14 @@
 Imports ComPublic.PublicVar
 
-Imports cspControls
+Imports pelnodexControls
 
 Imports ComPublic
 
-Imports cspCalculateStructure.clsCalculateStructure
+Imports pelnodexCalculateStructure.clsCalculateStructure
 
-Imports cspModCommon.modCommon
+Imports pelnodexModCommon.modCommon
 
-Imports cspModCommon.modPublic
+Imports pelnodexModCommon.modPublic
 
 Partial Public Class frmByEntry
     Inherits DevComponents.DotNetBar.OfficeForm

@@ -1,6 +1,6 @@
 Imports DevComponents.DotNetBar.SuperGrid
 Imports System.Threading
-Imports cspModCommon
+Imports pelnodexModCommon
 Imports System.Data.SqlClient
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
@@ -123,12 +123,12 @@ Partial Public Class frmByEntry
     Friend WithEvents pnlHistorySet As DevExpress.XtraEditors.PanelControl
     Friend WithEvents cmbHistorySet As DevExpress.XtraEditors.ComboBoxEdit
     Friend WithEvents LabelControl2 As DevExpress.XtraEditors.LabelControl
-    Friend WithEvents tClickCaller As cspControls.TClickCaller
+    Friend WithEvents tClickCaller As pelnodexControls.TClickCaller
     ''' <summary>
     ''' Public and WithEvents, so code outside this form can assign it. Each assignment rewires the
     ''' Handles-bound methods of this class to the new object.
     ''' </summary>
-    Public WithEvents tabMoving As cspModCommon.TabMoving
+    Public WithEvents tabMoving As pelnodexModCommon.TabMoving
 
     ''' <summary>
     ''' Dim at class level is Private, so tipInfo is reachable only inside this class, unlike the
@@ -164,25 +164,25 @@ Partial Public Class frmByEntry
 
 #Region "structures"
 
-    Public Claim As cspCalculateStructure.clsCalculateStructure.jrRecord
+    Public Claim As pelnodexCalculateStructure.clsCalculateStructure.jrRecord
     ''' <summary>
     ''' Declared without bounds, so each of these arrays is Nothing until ReDim or an assignment.
     ''' Reading Length or UBound before then throws instead of giving zero.
     ''' </summary>
-    Public JyRecords() As cspCalculateStructure.clsCalculateStructure.jyRecord
-    Public JsRecords() As cspCalculateStructure.clsCalculateStructure.jsRecord
-    Public JcRecords() As cspCalculateStructure.clsCalculateStructure.jcRecord
-    Public JnRecord As cspCalculateStructure.clsCalculateStructure.jnRecord
-    Public AdmissionRecord As cspCalculateStructure.clsCalculateStructure.ittRecord
-    Public AccidentRecord As cspCalculateStructure.clsCalculateStructure.wjtRecord
-    Public KBYS As cspCalculateStructure.clsCalculateStructure.kibonRecord
-    Public careR As cspCalculateStructure.clsCalculateStructure.careSupplyRecord
+    Public JyRecords() As pelnodexCalculateStructure.clsCalculateStructure.jyRecord
+    Public JsRecords() As pelnodexCalculateStructure.clsCalculateStructure.jsRecord
+    Public JcRecords() As pelnodexCalculateStructure.clsCalculateStructure.jcRecord
+    Public JnRecord As pelnodexCalculateStructure.clsCalculateStructure.jnRecord
+    Public AdmissionRecord As pelnodexCalculateStructure.clsCalculateStructure.ittRecord
+    Public AccidentRecord As pelnodexCalculateStructure.clsCalculateStructure.wjtRecord
+    Public KBYS As pelnodexCalculateStructure.clsCalculateStructure.kibonRecord
+    Public careR As pelnodexCalculateStructure.clsCalculateStructure.careSupplyRecord
 
 #End Region
 
 #Region "user Variables"
 
-    Public CurrentUser As cspVarSetup.clsVarSetup.userRecord
+    Public CurrentUser As pelnodexVarSetup.clsVarSetup.userRecord
     Public _ctRecordValue As ctRecord
     ''' <summary>
     ''' Declared without bounds, so it is Nothing until ReDim or an assignment. Check for Nothing

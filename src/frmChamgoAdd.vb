@@ -1,6 +1,6 @@
 Option Explicit On
 
-Imports cspModCommon
+Imports pelnodexModCommon
 
 Public Class frmChamgoAdd
     Public Public_Main As Object = New Object
@@ -55,7 +55,7 @@ Public Class frmChamgoAdd
             End If
         End If
     End Sub
-    Private Function ChamgoRead(JR As cspCalculateStructure.clsCalculateStructure.jrRecord, spCode As String)
+    Private Function ChamgoRead(JR As pelnodexCalculateStructure.clsCalculateStructure.jrRecord, spCode As String)
         Dim mTable As New DataTable
         Dim fileDate As String = JR.Ymd
         Dim fileName As String = ""

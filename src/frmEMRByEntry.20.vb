@@ -1,9 +1,9 @@
 Imports ComPublic
-Imports cspModCommon
-Imports cspVarSetup
-Imports cspCalculateStructure
-Imports cspModels
-Imports cspRefInterface
+Imports pelnodexModCommon
+Imports pelnodexVarSetup
+Imports pelnodexCalculateStructure
+Imports pelnodexModels
+Imports pelnodexRefInterface
 
 Partial Public Class frmEMRByEntry
     Inherits DevComponents.DotNetBar.OfficeForm
@@ -340,7 +340,7 @@ Partial Public Class frmEMRByEntry
     ''' Which save runs depends on the tab. The 처방내역 tab goes through JrSave. Otherwise the selected
     ''' tab tag of frmJd_ib decides between pickup and acting. Any other tag returns False.
     ''' </summary>
-    Public Function JinryoSave(JR As cspCalculateStructure.clsCalculateStructure.jrRecord, Jinchal As String, Optional saveGubun As Integer = 0, Optional daegiYn As Boolean = False) As Boolean
+    Public Function JinryoSave(JR As pelnodexCalculateStructure.clsCalculateStructure.jrRecord, Jinchal As String, Optional saveGubun As Integer = 0, Optional daegiYn As Boolean = False) As Boolean
         JinryoSave = False
         Dim TabTag As String = Trim(frmJd_ib.Tab_Main.SelectedTab.Tag)
         If stab_Main.SelectedTab.Text = "처방내역" Then

@@ -1,14 +1,14 @@
 Imports System.ComponentModel
 Imports ComPublic
-Imports cspCalculateStructure
-Imports cspModels
+Imports pelnodexCalculateStructure
+Imports pelnodexModels
 Imports FarPoint.Win.Spread
 Imports DevComponents.AdvTree
-Imports cspControls
-Imports cspModCommon
-Imports cspVarSetup.clsVarSetup
-Imports cspModComSpread.modComSpread
-Imports cspCalculateStructure.clsCalculateStructure
+Imports pelnodexControls
+Imports pelnodexModCommon
+Imports pelnodexVarSetup.clsVarSetup
+Imports pelnodexModComSpread.modComSpread
+Imports pelnodexCalculateStructure.clsCalculateStructure
 Imports System.Data.OleDb
 Imports DevComponents.DotNetBar
 Imports ComPublic.modPublicFunction
@@ -94,7 +94,7 @@ Partial Public Class frmEMRByEntry
         MyBase.New()
         InitializeComponent()
 
-        Call cspModCommon.ControlEvent.TextBoxMouseRightClick_BaseEvent(txt_WardMemo)
+        Call pelnodexModCommon.ControlEvent.TextBoxMouseRightClick_BaseEvent(txt_WardMemo)
 
         Call SpreadSetCursor(Me)
 

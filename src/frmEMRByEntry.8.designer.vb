@@ -30,7 +30,7 @@ Partial Class frmEMRByEntry
     Friend WithEvents btnTop_참고 As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents TabControlPanel2 As DevComponents.DotNetBar.TabControlPanel
     Friend WithEvents stabi_검안결과 As DevComponents.DotNetBar.TabItem
-    Friend WithEvents UserInput1 As cspControls.userInput
+    Friend WithEvents UserInput1 As pelnodexControls.userInput
     Friend WithEvents btn화재대피유형 As DevComponents.DotNetBar.ButtonX
     Friend WithEvents btnTop_안과검사 As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents btnTop환자안전사고보고 As DevComponents.DotNetBar.ButtonItem

@@ -17,7 +17,7 @@ Partial Public Class frmEMRByEntry
     Friend WithEvents 주민번호보이기ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents btn장기요양등급 As DevComponents.DotNetBar.ButtonX
     Friend WithEvents btnDeDiaper As DevExpress.XtraEditors.SimpleButton
-    Friend WithEvents tClickCaller As cspControls.TClickCaller
+    Friend WithEvents tClickCaller As pelnodexControls.TClickCaller
     Friend WithEvents pnlWardMemo As DevExpress.XtraEditors.PanelControl
     Friend WithEvents LabelX3 As DevComponents.DotNetBar.LabelX
     Friend WithEvents Splitter9 As System.Windows.Forms.Splitter
@@ -32,9 +32,9 @@ Partial Public Class frmEMRByEntry
     Friend WithEvents stabi_투석실경과기록 As DevComponents.DotNetBar.TabItem
     ''' <summary>
     ''' As with itemContainer, this field's name equals its type name when case is ignored, so the
-    ''' type has to be written as cspModCommon.TabMoving inside this class.
+    ''' type has to be written as pelnodexModCommon.TabMoving inside this class.
     ''' </summary>
-    Friend WithEvents tabMoving As cspModCommon.TabMoving
+    Friend WithEvents tabMoving As pelnodexModCommon.TabMoving
 
     ''' <summary>
     ''' This is not WithEvents, so no Handles clause can bind to tipInfo and any handlers need
@@ -119,20 +119,20 @@ Partial Public Class frmEMRByEntry
     ''' All four names are Integer through the single As clause, and each starts at 0.
     ''' </summary>
     Public MAXJYSEQ, MAXJISEQ, SCHONGTO, SHAESU As Integer
-    Public Patient As cspCalculateStructure.clsCalculateStructure.jrRecord
+    Public Patient As pelnodexCalculateStructure.clsCalculateStructure.jrRecord
     ''' <summary>
     ''' These arrays are declared without bounds and hold Nothing until an array is assigned or
     ''' allocated with ReDim. Indexing them or calling UBound on them before that throws.
     ''' </summary>
-    Public Jy() As cspCalculateStructure.clsCalculateStructure.jyRecord
-    Public Js() As cspCalculateStructure.clsCalculateStructure.jsRecord
-    Public ChartSections() As cspCalculateStructure.clsCalculateStructure.jcRecord
-    Public JN As cspCalculateStructure.clsCalculateStructure.jnRecord
-    Public Admission As cspCalculateStructure.clsCalculateStructure.ittRecord
-    Public Accident As cspCalculateStructure.clsCalculateStructure.wjtRecord
-    Public KBYS As cspCalculateStructure.clsCalculateStructure.kibonRecord
-    Public careR As cspCalculateStructure.clsCalculateStructure.careSupplyRecord
-    Public CurrentUser As cspVarSetup.clsVarSetup.userRecord
+    Public Jy() As pelnodexCalculateStructure.clsCalculateStructure.jyRecord
+    Public Js() As pelnodexCalculateStructure.clsCalculateStructure.jsRecord
+    Public ChartSections() As pelnodexCalculateStructure.clsCalculateStructure.jcRecord
+    Public JN As pelnodexCalculateStructure.clsCalculateStructure.jnRecord
+    Public Admission As pelnodexCalculateStructure.clsCalculateStructure.ittRecord
+    Public Accident As pelnodexCalculateStructure.clsCalculateStructure.wjtRecord
+    Public KBYS As pelnodexCalculateStructure.clsCalculateStructure.kibonRecord
+    Public careR As pelnodexCalculateStructure.clsCalculateStructure.careSupplyRecord
+    Public CurrentUser As pelnodexVarSetup.clsVarSetup.userRecord
     Public GanhoSummary As GanhoRec
     ''' <summary>
     ''' Like Jy, GHDD stays Nothing until an array is assigned or allocated with ReDim.

@@ -1,8 +1,8 @@
-Imports cspCalculateStructure.clsCalculateStructure
-Imports cspModels
-Imports cspModCommon
-Imports cspModCommon.modCommon
-Imports cspVarSetup.clsVarSetup
+Imports pelnodexCalculateStructure.clsCalculateStructure
+Imports pelnodexModels
+Imports pelnodexModCommon
+Imports pelnodexModCommon.modCommon
+Imports pelnodexVarSetup.clsVarSetup
 Imports FarPoint.Win.Spread
 Imports System.Runtime.CompilerServices
 Imports System.Runtime.InteropServices
@@ -1253,7 +1253,7 @@ LOOP_END:
 
 
     ' login access log
-    Public Sub lalRecordSetting(llAuto As Double, mUsrR As cspVarSetup.clsVarSetup.userRecord, Program As String,
+    Public Sub lalRecordSetting(llAuto As Double, mUsrR As pelnodexVarSetup.clsVarSetup.userRecord, Program As String,
         Kind As String, kindName As String, Chart As String, Suname As String, Sex As String, birthDay As String)
 
         ' Builds one access-log row for the current user and computer and writes it at once.

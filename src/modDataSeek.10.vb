@@ -3,7 +3,7 @@ Imports MySql.Data.MySqlClient
 Partial Module modDataSeek
     '20230240 수진자 자동입력 처리....
     '입/외/응양
-    Public Sub Message4Save(ByVal careR As cspCalculateStructure.clsCalculateStructure.careSupplyRecord, ByVal wjSuname As String, ByVal jRjinchal As String)
+    Public Sub Message4Save(ByVal careR As pelnodexCalculateStructure.clsCalculateStructure.careSupplyRecord, ByVal wjSuname As String, ByVal jRjinchal As String)
         Dim myDt As DataTable
         Dim searchSql, updateSql As String
         Dim autoNum As Double, jinchal As String
@@ -113,7 +113,7 @@ Partial Module modDataSeek
     ''' Returns True with vCode set to the first listed V/F code found. Otherwise vCode is left as
     ''' "".
     ''' </summary>
-    Private Function vCodeExist(ByVal wjsR() As cspCalculateStructure.clsCalculateStructure.jsRecord, ByRef vCode As String) As Boolean
+    Private Function vCodeExist(ByVal wjsR() As pelnodexCalculateStructure.clsCalculateStructure.jsRecord, ByRef vCode As String) As Boolean
         Dim i As Long
         Dim ret As Boolean
         vCode = ""
@@ -139,7 +139,7 @@ Partial Module modDataSeek
     ''' Returns True only when staff answer No to a warning, meaning the save should stop. Every
     ''' other path, including a skipped check, returns False.
     ''' </summary>
-    Public Function nMsgDisCheck(ByVal wjrR As cspCalculateStructure.clsCalculateStructure.jrRecord, ByVal wjsR() As cspCalculateStructure.clsCalculateStructure.jsRecord, ByRef errMessage As String) As Boolean
+    Public Function nMsgDisCheck(ByVal wjrR As pelnodexCalculateStructure.clsCalculateStructure.jrRecord, ByVal wjsR() As pelnodexCalculateStructure.clsCalculateStructure.jsRecord, ByRef errMessage As String) As Boolean
         Dim myDt As DataTable
         Dim tempVa2, tempVa3, tempSql As String
         Dim tempVa As String
@@ -247,7 +247,7 @@ Partial Module modDataSeek
     ''' Slot 0 of the result is never filled, and codes start at index 1. Unlike vCodeExist, every
     ''' code beginning with V or F is kept, not just the listed ones. Duplicates are kept too.
     ''' </summary>
-    Private Function jsToVcodes(ByVal wjsR() As cspCalculateStructure.clsCalculateStructure.jsRecord) As String()
+    Private Function jsToVcodes(ByVal wjsR() As pelnodexCalculateStructure.clsCalculateStructure.jsRecord) As String()
         Dim sArray(0) As String
         Dim k As Integer
         k = 0

@@ -1,14 +1,14 @@
 Option Strict Off
 Option Explicit On
-Imports cspCalculateStructure.clsCalculateStructure
-Imports cspControls
-Imports cspModCommon.modCommon
-Imports cspModComRecord.modComRecord
-Imports cspModComSpread.modComSpread
-Imports cspModels
-Imports cspRefInterface
-Imports cspVarSetup.Dataset
-Imports cspVarSetup.modVarSetup
+Imports pelnodexCalculateStructure.clsCalculateStructure
+Imports pelnodexControls
+Imports pelnodexModCommon.modCommon
+Imports pelnodexModComRecord.modComRecord
+Imports pelnodexModComSpread.modComSpread
+Imports pelnodexModels
+Imports pelnodexRefInterface
+Imports pelnodexVarSetup.Dataset
+Imports pelnodexVarSetup.modVarSetup
 Imports DevComponents.DotNetBar.Controls
 Imports DevComponents.DotNetBar.SuperGrid
 Imports DevComponents.DotNetBar.SuperGrid.Style

@@ -1,11 +1,11 @@
-Imports cspModCommon
-Imports cspModCommon.modCommon
+Imports pelnodexModCommon
+Imports pelnodexModCommon.modCommon
 
 Partial Module modDataSeek
     Public Sub jyTableUpdate(
         DBNAME As String,
-        ojrR As cspCalculateStructure.clsCalculateStructure.jrRecord,
-        ojyR As cspCalculateStructure.clsCalculateStructure.jyRecord,
+        ojrR As pelnodexCalculateStructure.clsCalculateStructure.jrRecord,
+        ojyR As pelnodexCalculateStructure.clsCalculateStructure.jyRecord,
         jyInserted As Boolean,
         jyTbl As String,
         syTbl As String,
@@ -13,7 +13,7 @@ Partial Module modDataSeek
         PJINCHAL As String,
         EMRSignAuto As String,
         EMRDocSignAuto As String,
-        mUsrR As cspVarSetup.clsVarSetup.userRecord,
+        mUsrR As pelnodexVarSetup.clsVarSetup.userRecord,
         Optional callFromEntry As Boolean = False,
         Optional callFromByEntry As Boolean = False,
         Optional PickUpActing As Boolean = False,

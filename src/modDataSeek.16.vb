@@ -1,6 +1,6 @@
-Imports cspCalculateStructure.clsCalculateStructure
-Imports cspModCommon
-Imports cspModCommon.modCommon
+Imports pelnodexCalculateStructure.clsCalculateStructure
+Imports pelnodexModCommon
+Imports pelnodexModCommon.modCommon
 Partial Module modDataSeek
 
     ''' <summary>
@@ -117,19 +117,19 @@ Partial Module modDataSeek
                 ' Tables are created only when the yyyyMM part changes, so once for each month the
                 ' span touches.
                 If Trim(pSaup) <> Left(LDate, 6) Then
-                    Dim clsTbl As New List(Of cspVarSetup.clsVarSetup.CreateTableRecord)
-                    clsTbl.Add(New cspVarSetup.clsVarSetup.CreateTableRecord(DBName & .jrR.Saup, .jrTbl, strHanbang))
-                    clsTbl.Add(New cspVarSetup.clsVarSetup.CreateTableRecord(DBName & .jrR.Saup, .jyTbl, strHanbang))
-                    clsTbl.Add(New cspVarSetup.clsVarSetup.CreateTableRecord(DBName & .jrR.Saup, .jnTbl, strHanbang))
-                    clsTbl.Add(New cspVarSetup.clsVarSetup.CreateTableRecord(DBName & .jrR.Saup, .jcTbl, strHanbang))
-                    clsTbl.Add(New cspVarSetup.clsVarSetup.CreateTableRecord(DBName & .jrR.Saup, .kbTbl, strHanbang))
+                    Dim clsTbl As New List(Of pelnodexVarSetup.clsVarSetup.CreateTableRecord)
+                    clsTbl.Add(New pelnodexVarSetup.clsVarSetup.CreateTableRecord(DBName & .jrR.Saup, .jrTbl, strHanbang))
+                    clsTbl.Add(New pelnodexVarSetup.clsVarSetup.CreateTableRecord(DBName & .jrR.Saup, .jyTbl, strHanbang))
+                    clsTbl.Add(New pelnodexVarSetup.clsVarSetup.CreateTableRecord(DBName & .jrR.Saup, .jnTbl, strHanbang))
+                    clsTbl.Add(New pelnodexVarSetup.clsVarSetup.CreateTableRecord(DBName & .jrR.Saup, .jcTbl, strHanbang))
+                    clsTbl.Add(New pelnodexVarSetup.clsVarSetup.CreateTableRecord(DBName & .jrR.Saup, .kbTbl, strHanbang))
                     ' The entry path creates only the five per-day tables. The ji table is created
                     ' only when EMRJINSU is nonzero.
                     If callFromEntry = False Then
-                        clsTbl.Add(New cspVarSetup.clsVarSetup.CreateTableRecord(DBName & .jrR.Saup, .syTbl, strHanbang))
-                        clsTbl.Add(New cspVarSetup.clsVarSetup.CreateTableRecord(WSREC.DBDir, .chTbl, If(tHanbang, "hsupport", "support")))
-                        If tHanbang = False Then clsTbl.Add(New cspVarSetup.clsVarSetup.CreateTableRecord(WSREC.DBDir, .laTbl, "support"))
-                        If EMRJINSU <> 0 Then clsTbl.Add(New cspVarSetup.clsVarSetup.CreateTableRecord(DBName & .jrR.Saup, .jiTbl, strHanbang))
+                        clsTbl.Add(New pelnodexVarSetup.clsVarSetup.CreateTableRecord(DBName & .jrR.Saup, .syTbl, strHanbang))
+                        clsTbl.Add(New pelnodexVarSetup.clsVarSetup.CreateTableRecord(WSREC.DBDir, .chTbl, If(tHanbang, "hsupport", "support")))
+                        If tHanbang = False Then clsTbl.Add(New pelnodexVarSetup.clsVarSetup.CreateTableRecord(WSREC.DBDir, .laTbl, "support"))
+                        If EMRJINSU <> 0 Then clsTbl.Add(New pelnodexVarSetup.clsVarSetup.CreateTableRecord(DBName & .jrR.Saup, .jiTbl, strHanbang))
                     End If
 
                     modCommon.TableCreate(modCommon.myCon, clsTbl)

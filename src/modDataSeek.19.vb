@@ -1,10 +1,10 @@
-Imports cspCalculateStructure.clsCalculateStructure
-Imports cspVarSetup.clsVarSetup
+Imports pelnodexCalculateStructure.clsCalculateStructure
+Imports pelnodexVarSetup.clsVarSetup
 Imports ComPublic.clsPublic
-Imports cspModCommon
-Imports cspModCommon.modCommon
-Imports cspModComRecord.modComRecord
-Imports cspModComSpread.modComSpread
+Imports pelnodexModCommon
+Imports pelnodexModCommon.modCommon
+Imports pelnodexModComRecord.modComRecord
+Imports pelnodexModComSpread.modComSpread
 Imports MySql.Data.MySqlClient
 Imports FarPoint.Win.Spread
 

@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 Imports MySql.Data.MySqlClient
-Imports cspModCommon
+Imports pelnodexModCommon
 
 Partial Module modDataSeek
 

@@ -1,9 +1,9 @@
-Imports cspCalculateStructure
-Imports cspCalculateStructure.clsCalculateStructure
-Imports cspModCommon
-Imports cspModCommon.modCommon
-Imports cspModComRecord
-Imports cspModComRecord.modComRecord
+Imports pelnodexCalculateStructure
+Imports pelnodexCalculateStructure.clsCalculateStructure
+Imports pelnodexModCommon
+Imports pelnodexModCommon.modCommon
+Imports pelnodexModComRecord
+Imports pelnodexModComRecord.modComRecord
 Imports MySql.Data.MySqlClient
 
 Partial Module modDataSeek

@@ -1,5 +1,5 @@
-Imports cspCalculateStructure.clsCalculateStructure
-Imports cspModCommon.modCommon
+Imports pelnodexCalculateStructure.clsCalculateStructure
+Imports pelnodexModCommon.modCommon
 Imports MySql.Data.MySqlClient
 
 Partial Module modDataSeek

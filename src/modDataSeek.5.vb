@@ -1,9 +1,9 @@
 Option Strict Off
 Option Explicit On
 
-Imports cspModCommon
-Imports cspModCommon.modCommon
-Imports cspVarSetup
+Imports pelnodexModCommon
+Imports pelnodexModCommon.modCommon
+Imports pelnodexVarSetup
 
 Partial Module modDataSeek
     ''' <summary>
@@ -598,7 +598,7 @@ Partial Module modDataSeek
         dr = Nothing
     End Function
 
-    Public Function EMRSignRequest(tUsrR As cspVarSetup.clsVarSetup.userRecord, signFile As String, Program As String, Ymd As String, tPJinchal As String, ByRef tEMRSignAuto As String, Optional ByRef tEMRDocSignAuto As String = "") As Boolean
+    Public Function EMRSignRequest(tUsrR As pelnodexVarSetup.clsVarSetup.userRecord, signFile As String, Program As String, Ymd As String, tPJinchal As String, ByRef tEMRSignAuto As String, Optional ByRef tEMRDocSignAuto As String = "") As Boolean
         Dim Query As String
         Dim tEmrSignTbl As String = "emrsign" & Mid(Ymd, 1, 4)
         Dim esAuto As Double

@@ -1,12 +1,12 @@
 Imports ComPublic.clsData
 Imports ComPublic.clsEncrypt
-Imports cspCalculateStructure
-Imports cspCalculateStructure.EFreqType
-Imports cspModCommon.modCommon
-Imports cspModels.Cs2002
-Imports cspModels.Cs9999
-Imports cspVarSetup
-Imports cspVarSetup.clsVarSetup
+Imports pelnodexCalculateStructure
+Imports pelnodexCalculateStructure.EFreqType
+Imports pelnodexModCommon.modCommon
+Imports pelnodexModels.Cs2002
+Imports pelnodexModels.Cs9999
+Imports pelnodexVarSetup
+Imports pelnodexVarSetup.clsVarSetup
 Imports MySql.Data.MySqlClient
 
 Partial Module modDataSeek
@@ -79,7 +79,7 @@ Partial Module modDataSeek
             If Trim(Yuhyung) <> "" Then
                 Sql += " AND jd_yuhyung = @Yuhyung "
             End If
-            Dim dd = DpQuery(Of cspModels.Cs2002.Jd)(myCon, Sql, New With {Ymd, Jinchal, Chart, Yuhyung}, "cs2002")
+            Dim dd = DpQuery(Of pelnodexModels.Cs2002.Jd)(myCon, Sql, New With {Ymd, Jinchal, Chart, Yuhyung}, "cs2002")
             ' If several rows match, the values of the last row read are kept.
             For Each jd In dd
                 Dim hn As String = jd.Chart

@@ -21,13 +21,13 @@ Partial Module modDataSeek
         Return "`" + If(name, "").Replace("`", "``") + "`"
     End Function
 
-    Public Function JiwonExist(Jr As cspCalculateStructure.clsCalculateStructure.jrRecord, Ymd As String, ysCode As String, jyAuto As Double, Gubun As String, ByRef JiwonMyung As String, Optional Hanbang As Boolean = False) As Boolean
+    Public Function JiwonExist(Jr As pelnodexCalculateStructure.clsCalculateStructure.jrRecord, Ymd As String, ysCode As String, jyAuto As Double, Gubun As String, ByRef JiwonMyung As String, Optional Hanbang As Boolean = False) As Boolean
 
         ' When only psychotropic and narcotic items are checked, only Gubun "01" and "02" items
         ' whose ys_etc2 is '1' or '2' go on to the ch lookup. Every other item returns False
         ' without touching ch.
         If Hanbang = False Then
-            If cspModCommon.modCommon.WSREC.지원데이타체크_향정마약만 Then
+            If pelnodexModCommon.modCommon.WSREC.지원데이타체크_향정마약만 Then
                 Select Case Gubun
                     Case "01", "02"
                         Dim SQL01 As String = " SELECT 1 FROM ys "
@@ -35,7 +35,7 @@ Partial Module modDataSeek
                         SQL01 += " AND ys_etc2 IN ('1', '2') "
 
                         Dim DtSql As DataTable
-                        DtSql = cspModCommon.modCommon.My_SELECT(cspModCommon.modCommon.myCon, SQL01, cspModCommon.modCommon.WSREC.DBDir)
+                        DtSql = pelnodexModCommon.modCommon.My_SELECT(pelnodexModCommon.modCommon.myCon, SQL01, pelnodexModCommon.modCommon.WSREC.DBDir)
 
                         If DtSql.Rows.Count = 0 Then
                             DtSql.Dispose()
@@ -65,7 +65,7 @@ Partial Module modDataSeek
         SQL += " AND ch_dc <> '1' "
 
         Dim xxChk As DataTable
-        xxChk = cspModCommon.modCommon.My_SELECT(cspModCommon.modCommon.myCon, SQL, cspModCommon.modCommon.WSREC.DBDir)
+        xxChk = pelnodexModCommon.modCommon.My_SELECT(pelnodexModCommon.modCommon.myCon, SQL, pelnodexModCommon.modCommon.WSREC.DBDir)
 
         JiwonExist = False
 
@@ -76,7 +76,7 @@ Partial Module modDataSeek
 
             ' For industrial-accident radiology the receipt flag ch_sutakchk counts as done
             ' instead of ch_chk. Only the first matching row is looked at.
-            If Trim(Gubun) = "05" And cspModCommon.modCommon.WSREC.SanjaeYn = True Then
+            If Trim(Gubun) = "05" And pelnodexModCommon.modCommon.WSREC.SanjaeYn = True Then
                 If Trim(xxChk.Rows(0)("ch_sutakchk") & "") = "1" Then
                     bBangsunkChk = True
                 Else
@@ -103,7 +103,7 @@ Partial Module modDataSeek
                     Case "04"
                         JiwonMyung = If(Hanbang = True, "침구실", "물리치료실")
                     Case "05"
-                        If cspModCommon.modCommon.WSREC.SanjaeYn = True Then
+                        If pelnodexModCommon.modCommon.WSREC.SanjaeYn = True Then
                             JiwonMyung = "방사선접수"
                         Else
                             JiwonMyung = "방사선실"
@@ -144,7 +144,7 @@ Partial Module modDataSeek
         sSql = sSql + ControlChars.Lf + "WHERE ch_saup = '" + SqlText(Saup) + "' "
 
         If Hanbang = False Then
-            If cspModCommon.modCommon.WSREC.지원데이타체크_향정마약만 Then
+            If pelnodexModCommon.modCommon.WSREC.지원데이타체크_향정마약만 Then
                 sSql += " AND ch_gubun IN ('01', '02') "
                 sSql += " AND EXISTS(SELECT 1 FROM ys WHERE ys_code = ch_yscode AND ys_etc2 IN ('1', '2')) "
             End If
@@ -155,8 +155,8 @@ Partial Module modDataSeek
         sSql = sSql + ControlChars.Lf + "  AND ch_yuhyung = '" + SqlText(Yuhyung) + "' "
         ' CInt(Saup) needs a numeric Saup. The visit number is matched only when this site's
         ' kSetup10 is "M" or kSetup28 is "Y".
-        If UCase(Trim(cspModCommon.modCommon.WKSREC(CInt(Saup)).kSetup10)) = "M" _
-            Or UCase(Trim(cspModCommon.modCommon.WKSREC(CInt(Saup)).kSetup28)) = "Y" Then
+        If UCase(Trim(pelnodexModCommon.modCommon.WKSREC(CInt(Saup)).kSetup10)) = "M" _
+            Or UCase(Trim(pelnodexModCommon.modCommon.WKSREC(CInt(Saup)).kSetup28)) = "Y" Then
             sSql = sSql + ControlChars.Lf + "  AND ch_jinchal = '" + SqlText(Jinchal) + "' "
         End If
 
@@ -166,7 +166,7 @@ Partial Module modDataSeek
 
         ' Uses the same completion rule as JiwonExist. With SanjaeYn set, radiology counts by
         ' ch_sutakchk and everything else by ch_chk.
-        If cspModCommon.modCommon.WSREC.SanjaeYn = True Then
+        If pelnodexModCommon.modCommon.WSREC.SanjaeYn = True Then
             sSql += ControlChars.Lf + "  AND (( ch_gubun = '05' AND ch_sutakchk = '1' ) OR ( ch_gubun <> '05' AND ch_chk = '1' )) "
         Else
             sSql += ControlChars.Lf + "  AND ch_chk = '1' "
@@ -175,7 +175,7 @@ Partial Module modDataSeek
         sSql += " AND ch_dc <> '1' "
         sSql += " AND ch_outage <> '2' "
 
-        dtTmp = cspModCommon.modCommon.My_SELECT(cspModCommon.modCommon.myCon, sSql, cspModCommon.modCommon.WSREC.DBDir)
+        dtTmp = pelnodexModCommon.modCommon.My_SELECT(pelnodexModCommon.modCommon.myCon, sSql, pelnodexModCommon.modCommon.WSREC.DBDir)
 
         If dtTmp.Rows.Count = 0 Then
             dtTmp.Dispose()
@@ -183,7 +183,7 @@ Partial Module modDataSeek
             JiwonAllExists = False
         Else
             ' The user is warned here, so callers only need the True result to stop the change.
-            cspModCommon.modCommon.Msg(Suname + "(" + Chart + ")님의 " & If(Len(Ymd) = 8, cspModCommon.modCommon.sFormat(Ymd, "0000년 00월 00일"), cspModCommon.modCommon.sFormat(Ymd, "0000년 00월")) & " 진료내역중 지원실에서 처리완료된 내역이 있습니다.!!", MessageBoxButtons.OK, 1, "")
+            pelnodexModCommon.modCommon.Msg(Suname + "(" + Chart + ")님의 " & If(Len(Ymd) = 8, pelnodexModCommon.modCommon.sFormat(Ymd, "0000년 00월 00일"), pelnodexModCommon.modCommon.sFormat(Ymd, "0000년 00월")) & " 진료내역중 지원실에서 처리완료된 내역이 있습니다.!!", MessageBoxButtons.OK, 1, "")
             dtTmp.Dispose()
             dtTmp = Nothing
             JiwonAllExists = True
@@ -196,12 +196,12 @@ Partial Module modDataSeek
     ''' returns Nothing. For example, "x" tab "1.5" tab "3" tab "9" tab "tid" followed by "|" yields
     ''' one record with ilto 1.5, Haesu 3 and Chongto 9. The empty piece after "|" is skipped.
     ''' </summary>
-    Public Function GetList_OrderNeyong(OrderListStr As String) As List(Of cspCalculateStructure.clsCalculateStructure.jyRecord.OrderlistRecord)
+    Public Function GetList_OrderNeyong(OrderListStr As String) As List(Of pelnodexCalculateStructure.clsCalculateStructure.jyRecord.OrderlistRecord)
         If OrderListStr <> "" Then
             Dim temps() As String = Split(OrderListStr, "|")
 
             If temps.Length > 1 Then
-                Dim result As New List(Of cspCalculateStructure.clsCalculateStructure.jyRecord.OrderlistRecord)
+                Dim result As New List(Of pelnodexCalculateStructure.clsCalculateStructure.jyRecord.OrderlistRecord)
 
                 For i As Integer = 0 To UBound(temps)
                     Dim temp() As String = Split(temps(i), vbTab)
@@ -209,8 +209,8 @@ Partial Module modDataSeek
                     ' Pieces with fewer than five fields are dropped. Fields that don't parse keep
                     ' their default values.
                     If temp.Length >= 5 Then
-                        Dim Orderlist As cspCalculateStructure.clsCalculateStructure.jyRecord.OrderlistRecord
-                        Orderlist = New cspCalculateStructure.clsCalculateStructure.jyRecord.OrderlistRecord
+                        Dim Orderlist As pelnodexCalculateStructure.clsCalculateStructure.jyRecord.OrderlistRecord
+                        Orderlist = New pelnodexCalculateStructure.clsCalculateStructure.jyRecord.OrderlistRecord
 
                         If IsDate(temp(0)) Then
                             Orderlist.Date = CDate(temp(0))
@@ -243,7 +243,7 @@ Partial Module modDataSeek
         SQL = " SELECT br_mcode FROM br "
         ' Billing codes are stored under an "08" prefix.
         SQL = SQL + " WHERE br_code = '08" + SqlText(sCode) + "' "
-        R = cspModCommon.modCommon.My_SELECT(cspModCommon.modCommon.myCon, SQL, cspModCommon.modCommon.WSREC.DBDir)
+        R = pelnodexModCommon.modCommon.My_SELECT(pelnodexModCommon.modCommon.myCon, SQL, pelnodexModCommon.modCommon.WSREC.DBDir)
 
         If R.Rows.Count = 0 Then
             bonGubunSeek = "0"

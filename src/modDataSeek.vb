@@ -1,9 +1,9 @@
-Imports cspCalculateStructure.clsCalculateStructure
-Imports cspModCommon.modCommon
+Imports pelnodexCalculateStructure.clsCalculateStructure
+Imports pelnodexModCommon.modCommon
 Imports MySql.Data.MySqlClient
 Imports System.Runtime.InteropServices.Marshal
-Imports cspControls.EGDCodeControl
-Imports cspControls.DCodeControl
+Imports pelnodexControls.EGDCodeControl
+Imports pelnodexControls.DCodeControl
 
 Partial Module modDataSeek
 

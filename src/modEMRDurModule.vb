@@ -1,9 +1,9 @@
 Option Strict Off
 Option Explicit On
 Imports FarPoint.Win.Spread
-Imports cspModCommon
-Imports cspModCommon.modCommon
-Imports cspModComRecord.modComRecord
+Imports pelnodexModCommon
+Imports pelnodexModCommon.modCommon
+Imports pelnodexModComRecord.modComRecord
 Module modEMRDurModule
     Public Structure durRecords
         Dim Ymd As String
@@ -15,7 +15,7 @@ Module modEMRDurModule
         Dim skCode As String
         Dim Vcode As String
         Dim InOut As String
-        Dim oJy() As cspCalculateStructure.clsCalculateStructure.jyRecord
+        Dim oJy() As pelnodexCalculateStructure.clsCalculateStructure.jyRecord
     End Structure
 
     Private Function SqlText(value As String) As String
@@ -131,8 +131,8 @@ Module modEMRDurModule
         Return nRtn
     End Function
 
-    Public Function HIRADUR2Check(sv As SheetView, wJr As cspCalculateStructure.clsCalculateStructure.jrRecord, wJy As cspCalculateStructure.clsCalculateStructure.jyRecord,
-                                  Ymd As String, wWj As cspCalculateStructure.clsCalculateStructure.wjtRecord) As Boolean
+    Public Function HIRADUR2Check(sv As SheetView, wJr As pelnodexCalculateStructure.clsCalculateStructure.jrRecord, wJy As pelnodexCalculateStructure.clsCalculateStructure.jyRecord,
+                                  Ymd As String, wWj As pelnodexCalculateStructure.clsCalculateStructure.wjtRecord) As Boolean
         '-- Return값이 True이면 처방, False이면 처방취소
         '-- 계산코드를 체크하고 DUR Checking한다.
         '   1. 안전성문제로 허가취소된 의약품 => Error Message & 처방취소
@@ -494,8 +494,8 @@ NextPrn:
     End Function
 
 
-    Public Sub prnDurAdd(ByRef ojyR() As cspCalculateStructure.clsCalculateStructure.jyRecord, oprnR() As prnRecord, Jinchal As String, Ymd As String)
-        Dim wojyR As New cspCalculateStructure.clsCalculateStructure.jyRecord
+    Public Sub prnDurAdd(ByRef ojyR() As pelnodexCalculateStructure.clsCalculateStructure.jyRecord, oprnR() As prnRecord, Jinchal As String, Ymd As String)
+        Dim wojyR As New pelnodexCalculateStructure.clsCalculateStructure.jyRecord
         Dim Uoj As Long = 0
         Dim i As Long = 0
 
@@ -758,7 +758,7 @@ NextPrnRow:
 
     End Sub
 
-    Public Sub jyRecordClear(ojyR As cspCalculateStructure.clsCalculateStructure.jyRecord)
+    Public Sub jyRecordClear(ojyR As pelnodexCalculateStructure.clsCalculateStructure.jyRecord)
         With ojyR
             .Auto = 0
             .oAuto = 0
@@ -995,10 +995,10 @@ NextPrnRow:
         End With
     End Sub
 
-    Public Function jyReadForDUR(dbName As String, jyIndex As String, ojrR As cspCalculateStructure.clsCalculateStructure.jrRecord, ByRef ojyR() As cspCalculateStructure.clsCalculateStructure.jyRecord, Optional callFromEntry As Boolean = False) As Boolean
+    Public Function jyReadForDUR(dbName As String, jyIndex As String, ojrR As pelnodexCalculateStructure.clsCalculateStructure.jrRecord, ByRef ojyR() As pelnodexCalculateStructure.clsCalculateStructure.jyRecord, Optional callFromEntry As Boolean = False) As Boolean
         Dim jyTable As DataTable
         Dim sSql As String
-        Dim wojyR As New cspCalculateStructure.clsCalculateStructure.jyRecord
+        Dim wojyR As New pelnodexCalculateStructure.clsCalculateStructure.jyRecord
         Dim Uoj As Long
         Dim jyIndexYM As String = jyIndex + Mid(ojrR.Ymd, 1, 6)
 
