@@ -173,7 +173,7 @@ Partial Public Class frmByBlood
                 ' For inpatients, a gd_spchk colour set later replaces the gd_techk colour.
                 If Trim(Mydt.Rows(i)("gd_weibgu")) = "1" Then
                     If Trim(Mydt.Rows(i)("gd_techk")) = "1" Then
-                        mRows.CellStyles.Default.Background = New DevComponents.DotNetBar.SuperGrid.Style.Background(ConvertToRbg("FFCOCO"))
+                        mRows.CellStyles.Default.Background = New DevComponents.DotNetBar.SuperGrid.Style.Background(ConvertToRbg("FFC0C0"))
                     End If
 
                     If Trim(Mydt.Rows(i)("gd_spchk")) = "1" Then

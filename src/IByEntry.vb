@@ -21,5 +21,7 @@ Public Interface IByEntry
     Function GetEMRSign() As Integer
     Function GetEMRSignFile() As String
     Function GetEMRDocSignAuto() As String
-    
+    ReadOnly Property JinchalX As String
+    ReadOnly Property WjX As wjtRecord
+
 End Interface

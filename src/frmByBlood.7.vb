@@ -39,7 +39,7 @@ Partial Public Class frmByBlood
         '2020-02-22 waiting list에서 접수했을때 바코드 생성 안되는 경우 있어서 추가
         TableCreate(myCon, "support", WSREC.DBDir, TheTable)
 
-        jinchalMyungSeek(LKey.Jinchal, LKey.Ymd, MidCodeName)
+        JinchalMyung(myCon, LKey.Jinchal, MidCodeName, LKey.Ymd)
 
         Erase BarPrts
         ' Slot 0 stays empty and groups start at index 1. With no rows, UBound stays 0 and the
@@ -158,13 +158,6 @@ Partial Public Class frmByBlood
 
         Return mName
     End Function
-
-    Private Function SqlText(Value As String) As String
-        ' Nothing is treated as an empty string, and the value is escaped for a MySQL string
-        ' literal.
-        Return MySql.Data.MySqlClient.MySqlHelper.EscapeString(If(Value, ""))
-    End Function
-
 
     ''' <summary>
     ''' Takes the next yearly number and writes it to barlist. REPLACE overwrites any existing row

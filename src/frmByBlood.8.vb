@@ -44,6 +44,32 @@ Partial Public Class frmByBlood
         Return MySqlHelper.EscapeString(If(value, ""))
     End Function
 
+    ''' <summary>
+    ''' Prints the specimen label of barNo on the label printer that client setting 0002/82 names, as many
+    ''' times as it says. A reprint prints whatever the auto-print flag is.
+    ''' </summary>
+    Private Sub BarCodePrint(ByVal barNo As String, ByVal LKey As GdKey, ByVal rePrint As Boolean)
+        Dim pMethod As Integer = 1
+        Dim Maesu As Integer = 1
+        Dim barPrinter As String = ""
+
+        If SetupChecking(pMethod, Maesu, barPrinter, LKey.Weibgu, rePrint) = False Then Exit Sub
+
+        Dim cmd As New MySqlCommand("SELECT bar_barcode, bar_samplemyung, bar_midcode FROM " & modCommon.WSREC.DBDir & ".barlist WHERE bar_ymd = @ymd AND bar_barno = @barno", modCommon.myCon)
+        cmd.Parameters.AddWithValue("@ymd", If(LKey.Ymd, ""))
+        cmd.Parameters.AddWithValue("@barno", If(barNo, ""))
+        Dim iDt As New DataTable
+        iDt.Load(cmd.ExecuteReader())
+        If iDt.Rows.Count = 0 Then Exit Sub
+
+        Dim Label As String = Trim(LKey.Suname) & " " & Trim(LKey.Sex) & "/" & Trim(LKey.Nai) & " " & Trim(LKey.Chart) & vbCrLf &
+                              Trim(LKey.Byungsil) & " " & Trim(iDt.Rows(0)("bar_samplemyung") & "") & " " & Trim(iDt.Rows(0)("bar_midcode") & "") & vbCrLf &
+                              Trim(barNo) & vbCrLf & Trim(iDt.Rows(0)("bar_barcode") & "")
+        For i As Integer = 1 To Maesu
+            LabelPrinter.Print(barPrinter, pMethod, Label)
+        Next
+    End Sub
+
     Private Function SetupChecking(ByVal pMethod As Integer, ByRef Maesu As Integer, ByRef barPrinter As String, ByVal Weibgu As String, Optional ByVal prtTrue As Boolean = False) As Boolean
         Dim Lret As Boolean
 

@@ -357,6 +357,53 @@ Partial Public Class frmByEntry
 
     End Sub
 
+    Public Function GetJr() As jrRecord Implements IByEntry.GetJr
+        Return Claim
+    End Function
+    Public Function GetYmd() As String Implements IByEntry.GetYmd
+        Return Format(Schedule, "yyyyMMdd")
+    End Function
+    Public Function GetEMRSignAuto() As String Implements IByEntry.GetEMRSignAuto
+        Return EMRSignAuto
+    End Function
+    Public Function GetWeibgu() As String Implements IByEntry.GetWeibgu
+        Return Claim.Weibgu
+    End Function
+    Public Function GetUsrR() As pelnodexVarSetup.clsVarSetup.userRecord Implements IByEntry.GetUsrR
+        Return CurrentUser
+    End Function
+    Public Function GetWj() As wjtRecord Implements IByEntry.GetWj
+        Return AccidentRecord
+    End Function
+    Public Function GetIt() As ittRecord Implements IByEntry.GetIt
+        Return AdmissionRecord
+    End Function
+    Public Function GetHanbang() As Boolean Implements IByEntry.GetHanbang
+        Return HANBANG
+    End Function
+    Public Function GetJINSU() As Boolean Implements IByEntry.GetJINSU
+        Return JINSU
+    End Function
+    Public Function GetEMRSign() As Integer Implements IByEntry.GetEMRSign
+        Return EMRSIGN
+    End Function
+    Public Function GetEMRSignFile() As String Implements IByEntry.GetEMRSignFile
+        Return EMRSignFile
+    End Function
+    Public Function GetEMRDocSignAuto() As String Implements IByEntry.GetEMRDocSignAuto
+        Return EMRDocSignAuto
+    End Function
+    Public ReadOnly Property JinchalX As String Implements IByEntry.JinchalX
+        Get
+            Return PJINCHAL
+        End Get
+    End Property
+    Public ReadOnly Property WjX As wjtRecord Implements IByEntry.WjX
+        Get
+            Return AccidentRecord
+        End Get
+    End Property
+
     Private Sub btn_mSave_Click(sender As Object, e As EventArgs) Handles btn_mSave.Click
         saveButtonClicked()
     End Sub

@@ -49,11 +49,6 @@ Partial Public Class frmByEntry
             JinryoRequest2020 = Trim(Claim.Ymd) >= "20200101" And UCase(WKSREC(CInt(Val(Claim.Saup))).kSetup4) = "Y"   '/20191128
         End Get
     End Property
-    Public Property frmHistory As frmHistorys
-    Public Property frmNHistory As frmHistorys
-    Public Property frmPTresult As frmPTresult
-    Public Property frmJinryoImage As frmJinryoImage
-    Public Property frmChamgo As frmConsultation
     ''' <summary>
     ''' Clears first so fields not copied below, such as Jumin and nShift, end blank rather than
     ''' keeping the previous patient's values.

@@ -396,38 +396,19 @@ Partial Public Class frmByEntry
 
     Public WithEvents frmChamgo As New frmConsultation
 
-    ''' <summary>
-    ''' Holds three yes/no flags (childY, pregY, cancerY) kept for this form in _ctRecordValue.
-    ''' </summary>
-    Private Structure ctRecord
-        Public childY As Boolean
-        Public pregY As Boolean
-        Public cancerY As Boolean
-    End Structure
-
-    ''' <summary>
-    ''' Holds the four ganho/gangi flags kept for this form in GanhoData.
-    ''' </summary>
-    Private Structure GanhoRec
-        Public ganho_가감산 As Boolean
-        Public gangi_가감산 As String
-        Public ganho_5일자_가감산 As Boolean
-        Public Gangi As Boolean
-    End Structure
-
 #Region "[Form Variables]"
-    Private HANBANG As Boolean = False   ' 한방 구분 : True = 한방 , False = 양방
+    Public HANBANG As Boolean = False   ' 한방 구분 : True = 한방 , False = 양방
     Private Saving As Boolean = False
-    Private EMRSignFile As String = ""
-    Private EMRSignAuto As String = ""
-    Private EMRDocSignAuto As String = ""
-    Private PGNAME As String = "병동등록"
+    Public EMRSignFile As String = ""
+    Public EMRSignAuto As String = ""
+    Public EMRDocSignAuto As String = ""
+    Public PGNAME As String = "병동등록"
     Private SAUP As String = ""
     Private SPGroup As String = ""
-    Private Station As String = ""
+    Public Station As String = ""
     Private JINSU As Boolean = True
 
-    Private PJINCHAL As String = ""
+    Public PJINCHAL As String = ""
 
     Private AdmissionType As String = "1"
     Private JungjiCode As String = ""
@@ -437,7 +418,7 @@ Partial Public Class frmByEntry
     '-- Setting Value
     Private JinChFlag As Boolean = False
 
-    Private DBNAME As String = ""
+    Public DBNAME As String = ""
     Private JITEM As String = "" '컬럼 구문
     Private JRTABLE As String = "" '테이블
     Private JYTABLE As String = "" '테이블
@@ -450,7 +431,7 @@ Partial Public Class frmByEntry
     Private CHTABLE As String = ""
     Private LATABLE As String = ""
     Private SNTABLE As String = ""
-    Private logAuto As Double = 0
+    Public logAuto As Double = 0
 
 
     Private FormLoadChk As Boolean = False
@@ -635,7 +616,7 @@ Partial Public Class frmByEntry
         itemValueChanged = False
     End Sub
 
-    Public Sub User_Setting()
+    Public Sub User_Setting() Implements IPublicMain.User_Setting
         ' Chart and type are read before the clear calls below. The chart is reopened only if both
         ' were non-blank.
         Dim ThisChart As String = Claim.Chart

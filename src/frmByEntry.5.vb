@@ -251,7 +251,7 @@ Partial Public Class frmByEntry
         End If
     End Sub
 
-    Public Sub Environment_Setting()
+    Public Sub Environment_Setting() Implements IPublicMain.Environment_Setting
 
         ' A control has only one parent, so adding it to pnl after Me.Controls moves it; it ends
         ' up inside pnl. Passing False leaves Public_Main unassigned here.
@@ -614,6 +614,6 @@ Partial Public Class frmByEntry
 
     End Sub
 
-    Public Sub Main_Display()
+    Public Sub Main_Display() Implements IPublicMain.Main_Display
     End Sub
 End Class

@@ -379,7 +379,7 @@ Partial Public Class frmByEntry
         txt_FirstCC.Text = ""
         txt_WardMemo.Text = ""
 
-        strSelect = " SELECT sjc_index, sjc_jc, sjc_rtf FROM " & Me!sjc
+        strSelect = " SELECT sjc_index, sjc_jc, sjc_rtf FROM " & Tbl("sjc")
         strSelect = strSelect & " WHERE sjc_chart = '" & MySqlHelper.EscapeString(Claim.Chart & "") & "'    "
 
         dtTbl = My_SELECT(myCon, strSelect, WSREC.DBDir)

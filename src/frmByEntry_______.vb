@@ -66,7 +66,7 @@ Partial Public Class frmByEntry
 
     End Sub
 
-    Public Sub Kicho_DbSetting()
+    Public Sub Kicho_DbSetting() Implements ComPublic.IPublicMain.Kicho_DbSetting
 
         ' These forms receive the values currently in the fields, so they get whatever Table_Name
         ' last set. The bare prefixes carry no month suffix.
@@ -105,7 +105,7 @@ Partial Public Class frmByEntry
 
     '테이블네임셋....
 
-    Public Sub Table_Name()
+    Public Sub Table_Name() Implements ComPublic.IPublicMain.Table_Name
 
         If FromEntry = False Then
             If HANBANG = False Then

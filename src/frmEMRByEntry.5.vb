@@ -47,7 +47,7 @@ Partial Public Class frmEMRByEntry
     End Function
     Public Sub Read_IB(ByVal jdR As JdIbRecord) Implements IByEntry.Read_IB
         Dim Ymd As String = Format(Schedule, "yyyyMMdd")
-        With New GanhoRec
+        With New frmByEntry.GanhoRec
             .Chart = jdR.Chart
             .Yuhyung = jdR.Yuhyung
             .Suname = jdR.Suname

@@ -102,7 +102,7 @@ Partial Public Class frmEMRByEntry
     End Sub
 
     Public Sub Gan_Load()
-        GanhoSummary = New GanhoRec
+        GanhoSummary = New frmByEntry.GanhoRec
 
         With GanhoSummary
             .Saup = Patient.Saup

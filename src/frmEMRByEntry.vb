@@ -46,7 +46,7 @@ Partial Public Class frmEMRByEntry
     ''' Public fields such as these can be read and replaced by any code holding the form, and the
     ''' form has no setter through which to notice the change.
     ''' </summary>
-    Public ctR As ctRecord
+    Public ctR As frmByEntry.ctRecord
     ''' <summary>
     ''' The three HiraDur members are typed by interface, so the assigned implementation decides how
     ''' they behave. Each is Nothing until it is set.
@@ -57,6 +57,7 @@ Partial Public Class frmEMRByEntry
 
     Public frmCalendar As ComPublic.frmCalendar
     Public frmJd_ib As ComPublic.frmJdIb
+    Public frmPrescription As ComPublic.frmPrescriptions
     Public frmChamgo As ComPublic.frmConsultation
     Public frmSkcodes As ComPublic.frmSkCodes
     Public frmTreatment As ComPublic.frmTreatment
@@ -133,11 +134,11 @@ Partial Public Class frmEMRByEntry
     Public KBYS As pelnodexCalculateStructure.clsCalculateStructure.kibonRecord
     Public careR As pelnodexCalculateStructure.clsCalculateStructure.careSupplyRecord
     Public CurrentUser As pelnodexVarSetup.clsVarSetup.userRecord
-    Public GanhoSummary As GanhoRec
+    Public GanhoSummary As frmByEntry.GanhoRec
     ''' <summary>
     ''' Like Jy, GHDD stays Nothing until an array is assigned or allocated with ReDim.
     ''' </summary>
-    Public GHDD() As GhCal
+    Public GHDD() As frmByEntry.GhCal
 
     Public DBNAME As String
     Public JITEM As String

@@ -51,7 +51,7 @@ Partial Module modDataSeek
         If Trim(ojyR.Etc10) = "" Then ojyR.Etc10 = ojrR.Jr6
 
         Dim actTime = System.DateTime.Now
-        ojyR.OrderListStr = Format(actTime, "yyyy-MM-dd HH: mm:ss") & vbTab & ojyR.Ilto & vbTab & ojyR.Haesu & vbTab & ojyR.Chongto & vbTab & ojyR.Yongbup
+        ojyR.OrderListStr = Format(actTime, "yyyy-MM-dd HH:mm:ss") & vbTab & ojyR.Ilto & vbTab & ojyR.Haesu & vbTab & ojyR.Chongto & vbTab & ojyR.Yongbup
 
         If Hanbang = False Then
             sSql = $"

@@ -44,9 +44,6 @@ Partial Module modDataSeek
         Return nAuto
     End Function
 
-    Private Function EscapeSqlText(ByVal value As String) As String
-        Return MySqlHelper.EscapeString(If(value, ""))
-    End Function
 
     Private Sub ChUpdate(ByVal chTbl As String, ByVal Gubun As String, ByVal chJupchk As String, ByVal gdR As gdRecord, ByVal ojrR As jrRecord)
         Dim strSql As String = ""

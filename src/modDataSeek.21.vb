@@ -298,14 +298,6 @@ Partial Module modDataSeek
         Return True
     End Function
 
-    ''' <summary>
-    ''' Nothing becomes "", so queries compare against an empty literal. The result carries no
-    ''' quotes, so callers must wrap it in single quotes.
-    ''' </summary>
-    Private Function EscapeSqlValue(ByVal value As String) As String
-        If value Is Nothing Then Return ""
-        Return MySqlHelper.EscapeString(value)
-    End Function
 
     Function BeforeCheck(ByVal tusrR As userRecord, ByVal preCheckMessage As String, ByVal pHandle As Integer, ByVal jrR As jrRecord, ByVal itR As ittRecord, Optional ByVal inSaved As Boolean = False) As Boolean
         ' Once the record is saved, the check runs only when preCheckMethod is "Y".

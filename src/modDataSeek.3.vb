@@ -485,12 +485,43 @@ ORDER BY ya_ymd DESC "
         ktDT = Nothing
     End Function
 
+
     ''' <summary>
-    ''' Turns Nothing into "" before escaping. The result goes inside the single quotes written
-    ''' around it in each query.
+    ''' "Y" followed by doctor_saup (2) and doctor_kwamok of the doctor row active on Ymd, or "N" when there is none.
     ''' </summary>
-    Private Function EscapeSqlText(ByVal value As String) As String
-        Return MySqlHelper.EscapeString(If(value, ""))
+    Public Function JinchalCheck2(ByVal Jinchal As String, ByVal Ymd As String, ByVal Jr5 As String, ByVal Jr6 As String, Optional ByVal Gubun As String = "", Optional ByVal Etc As String = "") As String
+        Dim cmd As New MySqlCommand("SELECT doctor_saup, doctor_kwamok FROM " & WSREC.DBDir & ".doctor
+                WHERE doctor_code = @jinchal
+                  AND ((doctor_jungji = '' AND doctor_ymd <= @ymd) OR (doctor_jungji <> '' AND doctor_ymd <= @ymd AND doctor_jungji >= @ymd))
+                ORDER BY doctor_ymd DESC LIMIT 1", myCon)
+        cmd.Parameters.AddWithValue("@jinchal", If(Jinchal, ""))
+        cmd.Parameters.AddWithValue("@ymd", If(Ymd, ""))
+        Using dtRead As MySqlDataReader = cmd.ExecuteReader()
+            If Not dtRead.Read() Then Return "N"
+            Return "Y" & Left(Trim(dtRead("doctor_saup") & "") & "  ", 2) & Trim(dtRead("doctor_kwamok") & "")
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Patient-state flags of the stay, as saved on or before Ymd: key 1 is the first character of ps_value.
+    ''' </summary>
+    Public Function GetDic_PState(ByVal Chart As String, ByVal Ibymd As String, ByVal Ymd As String) As Dictionary(Of Integer, String)
+        Dim rtn As New Dictionary(Of Integer, String)
+        Dim cmd As New MySqlCommand("SELECT ps_value FROM " & WSREC.DBDir & ".patientstate
+                WHERE ps_chart = @chart AND ps_ibymd = @ibymd AND ps_ymd <= @ymd
+                ORDER BY ps_ymd DESC LIMIT 1", myCon)
+        cmd.Parameters.AddWithValue("@chart", If(Chart, ""))
+        cmd.Parameters.AddWithValue("@ibymd", If(Ibymd, ""))
+        cmd.Parameters.AddWithValue("@ymd", If(Ymd, ""))
+        Dim value As String = Trim(cmd.ExecuteScalar() & "")
+        For i As Integer = 1 To Len(value)
+            rtn.Add(i, Mid(value, i, 1))
+        Next
+        Return rtn
+    End Function
+
+    Public Function Get_PStateArr() As String()
+        Return BaseListR.PStateArr.ToArray()
     End Function
 
 End Module

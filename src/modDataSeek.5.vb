@@ -501,7 +501,7 @@ Partial Module modDataSeek
         End If
 
         If Chart <> "" Then
-            Dim hTable As String = HistoryTableNameSeek(Chart, tHanbang)
+            Dim hTable As String = DDTABLESeek(Chart, tHanbang)
 
             tTableRecord.Add(New clsVarSetup.CreateTableRecord(WSREC.DBDir, hTable, If(tHanbang, "h", "") & "history"))
 
