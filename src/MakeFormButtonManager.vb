@@ -46,4 +46,15 @@ Partial Public Class MakeFormButtonManager
         Return result
     End Function
 
+    ''' <summary>
+    ''' Opens the fixed form of the button's Name (its makefixform code) for the view's patient.
+    ''' </summary>
+    Private Sub ButtonClick(sender As Object, e As EventArgs)
+        If Trim(_view.GetJr.Chart) = "" Then
+            Msg("환자를 선택하세요.!!", MessageBoxButtons.OK, 1, "")
+            Exit Sub
+        End If
+        pelnodexModCommon.FormManager.ShowFixedForm(_view.GetUsrR, _view.GetJr, _view.GetIt, CType(sender, ButtonItem).Name, _view.GetEMRSign, _view.GetEMRSignAuto)
+    End Sub
+
 End Class

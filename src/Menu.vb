@@ -137,7 +137,7 @@ Public Class Menu
             복약지도정보당일ToolStripMenuItem.Visible = False
         End If
 
-        진료정보교류사업ToolStripMenuItem.Visible = Not Hanbang AndAlso UCase(Left(WSREC.YoungsuPrt, 1)) = "Y"
+        진료정보교류사업ToolStripMenuItem.Visible = Not Hanbang AndAlso UCase(Strings.Left(WSREC.YoungsuPrt, 1)) = "Y"
 
     End Sub
 
@@ -184,8 +184,7 @@ Public Class Menu
         ' With no patient selected, the click does nothing and shows no message.
         If String.IsNullOrEmpty(Jr.Chart) Then Exit Sub
 
-        Dim isf As New ComPublic.frmKichoGumsa(Jr, MUsrR, Sub()
-                                                          End Sub)
+        Dim isf As New frmKichoGamsa With {.Public_Main = New With {.mUsrR = MUsrR, .txt_Chart = New TextBox With {.Text = Jr.Chart}}}
         isf.ShowDialog()
     End Sub
 
@@ -319,7 +318,7 @@ Public Class Menu
                                   ' The first three characters of the resolved value are the ward
                                   ' key. If nothing was found, newJinchal stays "", and Left gives
                                   ' "".
-                                  Dim newsBD As String = Left(newJinchal, 3)
+                                  Dim newsBD As String = Strings.Left(newJinchal, 3)
 
                                   ' Ward restriction applies only to Bu "11" users whose own
                                   ' Jinchal is not "00". A "00" user may open any ward.

@@ -738,4 +738,291 @@ Partial Public Class frmByEntry
         Dispose()
     End Sub
 
+    ''' <summary>
+    ''' Prints the day's outside prescription: issue number (a new one when the combo has none), days,
+    ''' patient, doctor and the claim's drug rows.
+    ''' </summary>
+    Private Sub ChPrint(ByVal Ymd As String)
+        Dim sGyobu As Integer = gyobuSeekFromCombo(Claim.Saup, Ymd)
+        Dim cmd As New MySqlCommand("SELECT jy_myung, jy_ilto, jy_haesu, jy_chongto, jy_yongbup FROM " & DBNAME & Claim.Saup & "." & JYTABLE & Strings.Left(Ymd, 6) &
+                                    " WHERE jy_chart = @chart AND jy_ymd = @ymd AND jy_jinchal = @jinchal AND jy_hcode = '03' AND jy_dc <> '1'", myCon)
+        cmd.Parameters.AddWithValue("@chart", Claim.Chart) : cmd.Parameters.AddWithValue("@ymd", Ymd) : cmd.Parameters.AddWithValue("@jinchal", Claim.Jinchal)
+        Dim dt As New DataTable
+        dt.Load(cmd.ExecuteReader())
+        Dim lines As New List(Of String) From {"원외처방전   교부번호 " & sGyobu & "   투약일수 " & CherbangIlsu(sGyobu),
+            Claim.Chart & " " & Claim.Suname & " " & Claim.Sex & "/" & Claim.Age & "   " & Dtrim(Ymd) & "   " & com_Jinchal.Text, ""}
+        For Each r As DataRow In dt.Rows
+            lines.Add(Trim(r("jy_myung") & "") & "  " & r("jy_ilto") & " x " & r("jy_haesu") & " x " & r("jy_chongto") & "  " & Trim(r("jy_yongbup") & ""))
+        Next
+        Dim doc As New Printing.PrintDocument With {.DocumentName = "원외처방전"}
+        AddHandler doc.PrintPage, Sub(s, ev) ev.Graphics.DrawString(String.Join(vbCrLf, lines), Font, Brushes.Black, 40, 40)
+        Using dlg As New PrintPreviewDialog With {.Document = doc}
+            dlg.ShowDialog(Me)
+        End Using
+    End Sub
+
+    Public Sub Read_Nurse(chk As String, nurseString As String)
+        If sTab_Main.SelectedTab.Text = "간호기록" Then frmNurseRecord.CodeRecord(chk, nurseString)
+    End Sub
+
+    Private Sub ControlsLoad()
+        examComboSet()
+        com_Font.Text = "돋움"
+        com_FontSize.Text = "9"
+        btn_TextColor.SelectedColor = Color.Black
+        rtfText = txt_WardMemo
+    End Sub
+
+    Private Sub SettingLoad()
+        Dim settings As New My.MySettings
+        If settings.ByEntry_ControlsSize?.Count > 0 Then ControlsSize_Load(Me, settings.ByEntry_ControlsSize)
+        If settings.ByEntry_Maximize Then WindowState = FormWindowState.Maximized
+        chkBSname.Checked = settings.BsNameUse
+        chkUseBlink.Checked = settings.UseBlink
+        chkNotSelf.Checked = settings.NotSelf
+        cmbHistorySet.SelectedIndex = settings.HistorySet
+    End Sub
+
+    Private Sub SettingLoad_TabMoving()
+        tabMoving.Load((New My.MySettings).ByEntry_TabMainSetting)
+    End Sub
+
+#Region "화면 설정"
+    Private Sub btnSetting_Click(sender As Object, e As EventArgs) Handles btnSetting.Click
+        pnlSetting.Visible = Not pnlSetting.Visible
+        pnlSetting.BringToFront()
+    End Sub
+
+    Private Sub btnSettingSave_Click(sender As Object, e As EventArgs) Handles btnSettingSave.Click
+        Dim settings As New My.MySettings
+        settings.BsNameUse = chkBSname.Checked
+        settings.UseBlink = chkUseBlink.Checked
+        settings.NotSelf = chkNotSelf.Checked
+        settings.Save()
+        EntrySetting = chkBSname.Checked
+        pnlSetting.Visible = False
+        Msg("설정이 저장되었습니다.", MessageBoxButtons.OK, 1, "")
+    End Sub
+
+    Private Sub chkUseBlink_CheckedChanged(sender As Object, e As EventArgs) Handles chkUseBlink.CheckedChanged
+        frmPrescription.UseBlink = chkUseBlink.Checked
+    End Sub
+
+    Private Sub chkNotSelf_CheckedChanged(sender As Object, e As EventArgs) Handles chkNotSelf.CheckedChanged
+        frmYscode.NotSelf = chkNotSelf.Checked
+        frmPrescription.NotSelf = chkNotSelf.Checked
+    End Sub
+
+    Private Sub cmbHistorySet_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbHistorySet.SelectedIndexChanged
+        Dim settings As New My.MySettings
+        settings.HistorySet = cmbHistorySet.SelectedIndex
+        settings.Save()
+    End Sub
+
+    Private Sub btnActingTimeSetting_Click(sender As Object, e As EventArgs) Handles btnActingTimeSetting.Click
+        Call New clsEMRByEntry().ActingTimeSettingLoad(HANBANG)
+    End Sub
+
+    Private Sub btnDispSave_Click(sender As Object, e As EventArgs) Handles btnDispSave.Click
+        Dim settings As New My.MySettings
+        If tabMoving.GetSaveString() <> "" Then settings.ByEntry_TabMainSetting = tabMoving.GetSaveString()
+        ControlsSize_MakeCollection(Me, settings.ByEntry_ControlsSize)
+        settings.ByEntry_Maximize = (WindowState = FormWindowState.Maximized)
+        settings.Save()
+        Msg("현재 화면구성이 저장되었습니다.", MessageBoxButtons.OK, 1, "")
+    End Sub
+
+    Private Sub btnDispReset_Click(sender As Object, e As EventArgs) Handles btnDispReset.Click
+        Dim settings As New My.MySettings
+        settings.ByEntry_TabMainSetting = Nothing
+        settings.ByEntry_ControlsSize = Nothing
+        settings.ByEntry_Maximize = False
+        settings.Save()
+        Msg("화면구성의 설정이 초기화되었습니다. 재접속시 적용됩니다.", MessageBoxButtons.OK, 1, "")
+    End Sub
+#End Region
+
+#Region "메모 서식"
+    ''' <summary>
+    ''' The font menu works on the memo it was opened on.
+    ''' </summary>
+    Private Sub Memo_Enter(sender As Object, e As EventArgs) Handles txt_WardMemo.Enter, txt_WardMemo.MouseDown, Txt_Special.Enter, Txt_Special.MouseDown
+        rtfText = sender
+    End Sub
+
+    Private Sub com_Font_SelectedIndexChanged(sender As Object, e As EventArgs) Handles com_Font.SelectedIndexChanged, com_FontSize.SelectedIndexChanged
+        If Not FormLoadChk OrElse rtfText Is Nothing OrElse Val(com_FontSize.Text) <= 0 Then Exit Sub
+        Dim oldFont As Font = If(rtfText.SelectionFont, rtfText.Font)
+        rtfText.SelectionFont = New Font(If(com_Font.Text <> "", com_Font.Text, oldFont.FontFamily.Name), CSng(Val(com_FontSize.Text)), oldFont.Style)
+    End Sub
+
+    Private Sub btn_FontBold_Click(sender As Object, e As EventArgs) Handles btn_FontBold.Click, btn_FontItalic.Click, btn_Underline.Click, btn_FontStrike.Click
+        If rtfText Is Nothing Then Exit Sub
+        Dim oldFont As Font = If(rtfText.SelectionFont, rtfText.Font)
+        Dim nStyle As FontStyle = If(sender Is btn_FontBold, FontStyle.Bold, If(sender Is btn_FontItalic, FontStyle.Italic, If(sender Is btn_Underline, FontStyle.Underline, FontStyle.Strikeout)))
+        rtfText.SelectionFont = New Font(oldFont, oldFont.Style Xor nStyle)
+        rtfText.Focus()
+    End Sub
+
+    Private Sub btn_TextColor_SelectedColorChanged(sender As Object, e As EventArgs) Handles btn_TextColor.SelectedColorChanged
+        If FormLoadChk AndAlso rtfText IsNot Nothing Then rtfText.SelectionColor = btn_TextColor.SelectedColor
+    End Sub
+
+    Private Sub btn_Font_Edit_Click(sender As Object, e As EventArgs) Handles btn_Font_Undo.Click, btn_Font_Cut.Click, btn_Font_Copy.Click, btn_Font_Paste.Click, btn_Font_All.Click
+        If rtfText Is Nothing Then Exit Sub
+        If sender Is btn_Font_Undo Then rtfText.Undo()
+        If sender Is btn_Font_Cut Then rtfText.Cut()
+        If sender Is btn_Font_Copy Then rtfText.Copy()
+        If sender Is btn_Font_Paste Then rtfText.Paste()
+        If sender Is btn_Font_All Then rtfText.SelectAll()
+    End Sub
+
+    ''' <summary>
+    ''' Saves the ward memo (sjc/hsjc index 1) as text and RTF. The other memos are read-only here.
+    ''' </summary>
+    Private Sub btn_Font_Save_Click(sender As Object, e As EventArgs) Handles btn_Font_Save.Click
+        If Trim(Claim.Chart) = "" OrElse rtfText IsNot txt_WardMemo Then Exit Sub
+        Dim cmd As New MySqlCommand("UPDATE " & WSREC.DBDir & "." & Tbl("sjc") & " SET sjc_jc = @jc, sjc_rtf = @rtf WHERE sjc_index = '1' AND sjc_chart = @chart", myCon)
+        cmd.Parameters.AddWithValue("@jc", RTrim(txt_WardMemo.Text)) : cmd.Parameters.AddWithValue("@rtf", txt_WardMemo.Rtf) : cmd.Parameters.AddWithValue("@chart", Claim.Chart)
+        If cmd.ExecuteNonQuery() = 0 Then
+            cmd.CommandText = "INSERT INTO " & WSREC.DBDir & "." & Tbl("sjc") & " (sjc_index, sjc_chart, sjc_jc, sjc_rtf, sjc_etc1, sjc_etc2, sjc_etc3) VALUES ('1', @chart, @jc, @rtf, '', '', '')"
+            cmd.ExecuteNonQuery()
+        End If
+        Msg("병동메모가 저장되었습니다.", MessageBoxButtons.OK, 1, "")
+    End Sub
+#End Region
+
+    ''' <summary>
+    ''' Saves the diagnosis/operation of the stay for the claim day (po).
+    ''' </summary>
+    Private Sub btn_sJindanSave_Click(sender As Object, e As EventArgs) Handles btn_sJindanSave.Click
+        If Trim(Claim.Chart) = "" Then Exit Sub
+        Dim cmd As New MySqlCommand("UPDATE " & WSREC.DBDir & ".po SET po_susulymd = @susul, po_remark = @remark, po_operation = @operation, po_upuser = @user, " &
+                                    "po_update = DATE_FORMAT(now(),'%Y%m%d%H%i%s') WHERE po_chart = @chart AND po_ibymd = @ibymd AND po_ymd = @ymd", myCon)
+        cmd.Parameters.AddWithValue("@susul", Mtrim(OpenDateInput.Text)) : cmd.Parameters.AddWithValue("@remark", Trim(txt_Diagnosis.Text))
+        cmd.Parameters.AddWithValue("@operation", Trim(txt_Operation.Text)) : cmd.Parameters.AddWithValue("@user", CurrentUser.ID)
+        cmd.Parameters.AddWithValue("@chart", Claim.Chart) : cmd.Parameters.AddWithValue("@ibymd", AdmissionRecord.Ibymd)
+        cmd.Parameters.AddWithValue("@ymd", Claim.Ymd) : cmd.Parameters.AddWithValue("@gubun", AdmissionRecord.Gubun)
+        If cmd.ExecuteNonQuery() = 0 Then
+            cmd.CommandText = "INSERT INTO " & WSREC.DBDir & ".po (po_chart, po_ibymd, po_ymd, po_itgubun, po_susulymd, po_remark, po_operation, po_username, po_upuser, po_indate, po_update, po_etc1, po_etc2, po_etc3) " &
+                              "VALUES (@chart, @ibymd, @ymd, @gubun, @susul, @remark, @operation, @user, '', DATE_FORMAT(now(),'%Y%m%d%H%i%s'), '', '', '', '')"
+            cmd.ExecuteNonQuery()
+        End If
+        Msg("진단/수술명이 저장되었습니다.", MessageBoxButtons.OK, 1, "")
+    End Sub
+
+#Region "버튼"
+    Private Sub btnCC_Click(sender As Object, e As EventArgs) Handles btnCC.Click
+        frmNurseRecord.CC_Kicho()
+    End Sub
+
+    Private Sub btnTop_일괄전자서명_Click(sender As Object, e As EventArgs) Handles btnTop_일괄전자서명.Click
+        batchCertList(CurrentUser, PGNAME, HANBANG, False)
+    End Sub
+
+    Private Sub btn_Consultation_Click(sender As Object, e As EventArgs) Handles btn_Consultation.Click
+        frmChamgo.Visible = True
+    End Sub
+
+    Private Sub btn_Field_Click(sender As Object, e As EventArgs) Handles btn_Field.Click
+        DllReflection("cspEMRNewViewer.dll", "clsEMRNewViewer").EMRFieldList(CurrentUser, Format(Schedule, "yyyyMMdd"))
+    End Sub
+
+    Private Sub btn_Viewer_Click(sender As Object, e As EventArgs) Handles btn_Viewer.Click
+        If Trim(Claim.Chart) = "" Then Exit Sub
+        DllReflection("cspEMRNewViewer.dll", "clsEMRNewViewer").EMRViewer(CurrentUser, Claim.Chart, Claim.Ymd)
+    End Sub
+
+    Private Sub btn_Gumsa_Click(sender As Object, e As EventArgs) Handles btn_Gumsa.Click, btn_Xray.Click, btn_Pandok.Click, btn_bloodIn.Click
+        If Trim(Claim.Chart) = "" Then Exit Sub
+        If sender Is btn_Xray OrElse sender Is btn_Pandok Then
+            FormManager.Show방사선결과(CurrentUser, Claim, AccidentRecord, HANBANG, Format(Schedule, "yyyyMMdd"), JINSU, Nothing)
+        Else
+            FormManager.Show검사결과(CurrentUser, Claim, AccidentRecord, HANBANG, Format(Schedule, "yyyyMMdd"), JINSU, Nothing)
+        End If
+    End Sub
+
+    Private Sub btn_WardRecord_Click(sender As Object, e As EventArgs) Handles btn_WardRecord.Click
+        FormManager.Show병동기록지(CurrentUser, Claim, AdmissionRecord, HANBANG, EMRSIGN, EMRSignAuto, IIf(SettingsBool.병동_새창당력일자적용, Format(Schedule, "yyyyMMdd"), ""))
+    End Sub
+
+    Private Sub btn_mMpLtcDRG_Click(sender As Object, e As EventArgs) Handles btn_mMpLtcDRG.Click
+        FormManager.ShowDRG점검표(CurrentUser, Claim, AdmissionRecord)
+    End Sub
+
+    Private Sub btn_mBatch_Click(sender As Object, e As EventArgs) Handles btn_mBatch_ns.Click, btn_mBatch_Injuk.Click, btn_mBatch_Vital.Click, btn_mBatchs_Order.Click, btn_mBDays_Besik.Click, btn_mpDementia.Click
+        FormManager.Show일괄입력(CurrentUser, HANBANG, Format(Schedule, "yyyyMMdd"), CType(sender, ButtonItem).Text)
+    End Sub
+
+    Private Sub btnDementia_Click(sender As Object, e As EventArgs) Handles btnDementia.Click
+        FormManager.Show치매검사(CurrentUser, Claim, AdmissionRecord)
+    End Sub
+
+    Private Sub btnSelf_Click(sender As Object, e As EventArgs) Handles btnSelf.Click
+        FormManager.Show지참약(CurrentUser, Claim, AdmissionRecord, HANBANG)
+    End Sub
+
+    Private Sub btnNsPsy_Click(sender As Object, e As EventArgs) Handles btnNsPsy.Click
+        FormManager.Show전송간호기록확인(CurrentUser, HANBANG, Format(Schedule, "yyyyMMdd"))
+    End Sub
+
+    Private Sub btn_Barcode_Click(sender As Object, e As EventArgs) Handles btn_Barcode.Click
+        FormManager.Show처방바코드출력(CurrentUser, Claim)
+    End Sub
+
+    Private Sub btn_HyangPint_Click(sender As Object, e As EventArgs) Handles btn_HyangPint.Click
+        FormManager.Show마약향정출력(CurrentUser, Claim)
+    End Sub
+
+    Private Sub btn환자안전사고보고_Click(sender As Object, e As EventArgs) Handles btn환자안전사고보고.Click
+        FormManager.Show환자안전사고보고(CurrentUser, Claim)
+    End Sub
+
+    Private Sub btn_mainBST_Click(sender As Object, e As EventArgs) Handles btn_mainBST.Click
+        FormManager.ShowBST(CurrentUser, Claim, AdmissionRecord)
+    End Sub
+
+    Private Sub btn_mainFood_Click(sender As Object, e As EventArgs) Handles btn_mainFood.Click
+        sTab_etc.SelectedTab = SuperTabItem17
+    End Sub
+
+    ''' <summary>
+    ''' Turns the ward list to its acting or pick-up tab (the tab whose Tag names it).
+    ''' </summary>
+    Private Sub btn_mainActing_Click(sender As Object, e As EventArgs) Handles btn_mainActing.Click, btn_mainPickup.Click
+        Dim sTag As String = If(sender Is btn_mainActing, "ACTING", "PICKUP")
+        For Each t As SuperTabItem In JinryoMainForm.Tab_Main.Tabs
+            If Trim(t.Tag & "") = sTag Then JinryoMainForm.Tab_Main.SelectedTab = t
+        Next
+    End Sub
+
+    Private Sub btn_Pnlwidth_Click(sender As Object, e As EventArgs) Handles btn_Pnlwidth.Click
+        pnl_jd_ib.Width = If(pnl_jd_ib.Width > 357, 357, 714)
+    End Sub
+
+    Private Sub 주민번호보이기ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 주민번호보이기ToolStripMenuItem.Click
+        If Trim(AccidentRecord.Jumin) <> "" Then lbl_Jumin.Text = Strings.Left(AccidentRecord.Jumin, 6) & "-" & Mid(AccidentRecord.Jumin, 7)
+    End Sub
+#End Region
+
+    Private Sub chkNRImportant_CheckedChanged(sender As Object, e As EventArgs) Handles chkNRImportant.CheckedChanged
+        If Not FormLoadChk OrElse Trim(Claim.Chart) = "" Then Exit Sub
+        frmNurseRecord.ImportantOnly = chkNRImportant.Checked
+        frmNurseRecord.mSearch()
+    End Sub
+
+    Private Sub chk_spglist_CheckedChanged(sender As Object, e As EventArgs) Handles chk_spglist0.CheckedChanged, chk_spglist1.CheckedChanged, chk_spglist2.CheckedChanged, chk_spglist3.CheckedChanged, chk_spglist4.CheckedChanged, chk_spglist5.CheckedChanged
+        If FormLoadChk Then JinryoMainForm.mSearch()
+    End Sub
+
+    Private Sub com_nShift_SelectedIndexChanged(sender As Object, e As EventArgs) Handles com_nShift.SelectedIndexChanged
+        If FormLoadChk Then JinryoMainForm.SetColor_BsDataExists(Claim.Ymd)
+    End Sub
+
+    Private Sub stab_Ns_SelectedTabChanged(sender As Object, e As EventArgs) Handles stab_Ns.SelectedTabChanged
+        If Not FormLoadChk OrElse Trim(Claim.Chart) = "" Then Exit Sub
+        chkNRImportant.Visible = (stab_Ns.SelectedTab.Text = "간호기록")
+        SheetSearch(Format(Schedule, "yyyyMMdd"))
+    End Sub
+
 End Class

@@ -478,7 +478,7 @@ Partial Public Class frmByEntry
 
     End Sub
 
-    Public Sub ChartCheck(ByVal Chart As String, Optional ByVal Yuhyung As String = "") Implements IPublicMain.ChartCheck
+    Public Sub ChartCheck(ByVal Chart As String, ByVal Yuhyung As String) Implements IPublicMain.ChartCheck
 
         Dim Ymd As String = ""
 

@@ -414,4 +414,96 @@ Partial Public Class frmByEntry
 
     End Sub
 
+    ''' <summary>
+    ''' Loads the patient of Chart for the day Ymd: registration (wj/bh), the stay (it), the day's
+    ''' claim (jr, or a new one), then the header, memos, issue numbers, first/repeat visit and the
+    ''' day's orders. A chart that cannot be loaded leaves txt_Chart blank.
+    ''' </summary>
+    Public Sub JrSet(ByVal Chart As String, ByVal Yuhyung As String, ByVal Jinchal As String, ByVal Ymd As String,
+                     Optional ByVal Chojae As String = "", Optional ByVal tTime As String = "", Optional ByVal Ibymd As String = "",
+                     Optional ByVal Teymd As String = "", Optional ByVal Yewe As String = "", Optional ByVal Gongje As String = "",
+                     Optional ByVal Dd As String = "", Optional ByVal Gigan As Integer = 0, Optional ByVal Cherbang As String = "",
+                     Optional ByVal bohunGubun As String = "00", Optional ByVal Itauto As Integer = 0, Optional ByVal Chauto As Integer = 0,
+                     Optional ByVal entryInput As Boolean = False, Optional ByVal ddTextReset As Boolean = False)
+        txt_Chart.Text = ""
+        If Trim(Chart) = "" Then Exit Sub
+
+        Dim wjMsg As String = wjRead(Chart, Yuhyung, Ymd)
+        If wjMsg <> "" Then Msg(Mid(wjMsg, 3), MessageBoxButtons.OK, 1, "")
+        If Strings.Left(wjMsg, 1) = "N" Then Exit Sub
+
+        If Trim(Jinchal) = "" Then Jinchal = If(Trim(PJINCHAL) <> "", PJINCHAL, com_Jinchal.SelectedValue & "")
+        Dim sJinchal As String = JinchalCheck2(Jinchal, Ymd, "", "")
+        If Strings.Left(sJinchal, 1) <> "Y" Then Msg("진료실을 확인하세요.!!!", MessageBoxButtons.OK, 1, "") : Exit Sub
+
+        ' The stay that covers Ymd (or the one given by Itauto / Ibymd).
+        Dim cmd As New MySql.Data.MySqlClient.MySqlCommand("SELECT * FROM " & WSREC.DBDir & ".it WHERE it_chart = @chart AND it_ibymd <= @ymd " &
+            "AND (@ibymd = '' OR it_ibymd = @ibymd) AND (@itauto = 0 OR it_auto = @itauto) ORDER BY it_ibymd DESC LIMIT 1", myCon)
+        cmd.Parameters.AddWithValue("@chart", Chart) : cmd.Parameters.AddWithValue("@ymd", Ymd)
+        cmd.Parameters.AddWithValue("@ibymd", Trim(Ibymd)) : cmd.Parameters.AddWithValue("@itauto", Itauto)
+        Dim dt As New DataTable
+        dt.Load(cmd.ExecuteReader())
+        If dt.Rows.Count > 0 Then
+            Dim r As DataRow = dt.Rows(0)
+            With AdmissionRecord
+                .Chart = Chart : .Yuhyung = Trim(r("it_yuhyung") & "") : .Ibymd = Trim(r("it_ibymd") & "") : .Teymd = Trim(r("it_teymd") & "")
+                .Saup = Trim(r("it_saup") & "") : .Jinchal = Trim(r("it_jinchal") & "") : .Gubun = Trim(r("it_gubun") & "") : .Chungymd = Trim(r("it_chungymd") & "")
+                .Byungsil = Trim(r("it_byungsil") & "") : .Bscode = Trim(r("it_bscode") & "") : .Kwamok = Trim(r("it_kwamok") & "")
+                .Gongsang = Trim(r("it_gongsang") & "") : .Jaboyn = Trim(r("it_jaboyn") & "")
+                .It5 = Trim(r("it_it5") & "") : .It6 = Trim(r("it_it6") & "") : .It18 = Trim(r("it_it18") & "")
+                .It10 = If(Trim(r("it_it10") & "") <> "", Trim(r("it_it10") & ""), .Ibymd)
+            End With
+        End If
+
+        With Claim
+            .Saup = Mid(sJinchal, 2, 2) : .Kwamok = Mid(sJinchal, 4, 2) : .Weibgu = "1"
+            .Chart = Chart : .Yuhyung = If(Trim(Yuhyung) = "", AccidentRecord.Yuhyung, Yuhyung) : .Jinchal = Jinchal : .Ymd = Ymd
+            .Suname = AccidentRecord.Suname : .Jumin = AccidentRecord.Jumin : .SaupKiho = AccidentRecord.SaupKiho : .Jungno = AccidentRecord.Jungno
+            .Piboname = AccidentRecord.Piboname : .Jongbl = AccidentRecord.Jongbl : .SisulKiho = AccidentRecord.SisulKiho
+            .Gongsang = AdmissionRecord.Gongsang : .Yewe = Yewe : .Gongje = Gongje : .Dd = Dd : .Cherbang = Cherbang
+            .birthDay = birthDaySeek(.Jumin) : .Sex = If(Val(Mid(.Jumin, 7, 1)) Mod 2 = 1, "M", "F")
+            If IsDate(Dtrim(.birthDay)) Then
+                ' Whole months from the birthday to Ymd, counted down when the day is not reached yet.
+                Dim nMonth As Integer = DateDiff("m", Dtrim(.birthDay), Dtrim(Ymd)) - If(Strings.Right(Ymd, 2) < Strings.Right(.birthDay, 2), 1, 0)
+                .Age = nMonth \ 12 : .Gaewol = nMonth Mod 12
+            End If
+            jinryoTableCheck(FromEntry, .Saup, Ymd, HANBANG, Chart)
+            .Auto = jrAutoSeek(DBNAME, JRTABLE & Strings.Left(Ymd, 6), .Saup, .Weibgu, .Chart, .Yuhyung, .Jinchal, Ymd, .Time, .Jr3, .Jr4, .Jr12, .Chojae, .Jy, bohunGubun, , , .Jr1, .notInfectSupervision)
+            If Trim(Chojae) <> "" Then .Chojae = Chojae
+            If Trim(tTime) <> "" Then .Time = tTime
+        End With
+
+        ChojaeSetting()
+        If Claim.Auto = 0 AndAlso Trim(Claim.Chojae) = "" Then
+            ChojaeCheck(Ymd, tTime, entryInput)
+            Claim.Chojae = com_Chojae.SelectedValue & ""
+        End If
+
+        txt_Chart.Text = Chart
+        InjukSetting()
+        If Gigan > 0 Then txt_Gigan.Text = Gigan
+        patient_main()
+        patient_sub()
+        GyobuQuery(MaxGyobuQuery(DBNAME, KBTABLE & Strings.Left(Ymd, 6), Claim.Saup, Ymd))
+        SutakJungji()
+        Gan_Load()
+
+        ' The chart lock that Clear_IB releases.
+        If UCase(WSREC.Setup107) = "Y" Then
+            Dim usingMsg As String = ChartUsing(Claim.Saup, Claim.Weibgu, Claim.Chart, Claim.Suname, Claim.Yuhyung, Claim.Jinchal, Ymd, CurrentUser.ID)
+            If usingMsg <> "" Then Msg(usingMsg, MessageBoxButtons.OK, 1, "")
+        End If
+
+        SheetSearch(Ymd)
+    End Sub
+
+    Private Sub EMRFormTabletShow(ByVal PrtDisp As String, ByVal TabletFileName As String)
+    End Sub
+
+    Private Sub EMRFormChartShow()
+    End Sub
+
+    Private Sub EMRChartTabletShow(ByVal ctAuto As Double, ByVal PrtDisp As String, ByVal TabletFileName As String)
+    End Sub
+
 End Class

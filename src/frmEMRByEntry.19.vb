@@ -470,7 +470,7 @@ Partial Public Class frmEMRByEntry
         Admission.Initialize()
         careR = New careSupplyRecord
         careR.Initialize()
-        GanhoSummary = New GanhoRec
+        GanhoSummary = New frmByEntry.GanhoRec
 
         ' The title is set before the first chart load so the load sees the title for the current
         ' type.
@@ -478,7 +478,7 @@ Partial Public Class frmEMRByEntry
 
         Methods.FirstChartLoadByEntry(Me, CurrentUser, Patient, PGNAME, EMRSignAuto)
     End Sub
-    Public Sub Read_Acting(ByVal jdR As ComPublic.JdIbRecord)
+    Public Sub Read_Acting(ByVal jdR As ComPublic.JdIbRecord) Implements IByEntry.Read_Acting
         Dim tYmd As String = Format(Schedule, "yyyyMMdd")
 
         ' Clear_IB runs first because it still reads Patient.Chart to remove the chart-in-use
@@ -503,7 +503,7 @@ Partial Public Class frmEMRByEntry
             txt_Chart.Focus()
         End If
     End Sub
-    Public Sub Read_CalDB()
+    Public Sub Read_CalDB() Implements IByEntry.Read_CalDB
         ' The control values are captured before Clear_Sub and Clear_Data reset the form. Clear_IB
         ' is not called, so the header fields stay as they are.
         Dim Chart As String = txt_Chart.Text
@@ -535,7 +535,7 @@ Partial Public Class frmEMRByEntry
 
     End Sub
 
-    Public Function Read_HistoryToNurse(ddR As ddRecord) As Boolean
+    Public Function Read_HistoryToNurse(ddR As ddRecord) As Boolean Implements IByEntry.Read_HistoryToNurse
         Dim i_Tab As String = stab_Main.SelectedTab.Text
         ' False tells the caller the history item was not sent to nursing because the nursing tab
         ' is not active.
@@ -572,6 +572,53 @@ Partial Public Class frmEMRByEntry
                 i_Gubun = "09"
         End Select
         GyulKwa(i_Gubun)
+    End Sub
+
+    ''' <summary>
+    ''' Results of the current patient: 03 lab, 05 radiology, 09 reading; the blood-in button
+    ''' passes no kind and gets the lab results.
+    ''' </summary>
+    Private Sub GyulKwa(ByVal Gubun As String)
+        If Trim(Patient.Chart) = "" Then
+            Msg("환자를 선택하세요.!!", MessageBoxButtons.OK, 1, "")
+            Exit Sub
+        End If
+        If Gubun = "05" Or Gubun = "09" Then
+            pelnodexModCommon.FormManager.Show방사선결과(CurrentUser, Patient, Accident, Hanbang, Format(Schedule, "yyyyMMdd"), JINSU, Nothing)
+        Else
+            pelnodexModCommon.FormManager.Show검사결과(CurrentUser, Patient, Accident, Hanbang, Format(Schedule, "yyyyMMdd"), JINSU, Nothing)
+        End If
+    End Sub
+
+    Private Sub EMRFormListShow()
+        Call New pelnodexControls.EMRFormContextMenuStrip().ShowFormList(CurrentUser, Patient.Chart, Patient.Ymd, Patient.Weibgu)
+    End Sub
+
+    Private Sub EMRFormChartShow()
+        Dim Emr As Object = DllReflection("cspEMRNewViewer.dll", "clsEMRNewViewer")
+        Emr.EMRViewer(CurrentUser, Patient.Chart, Format(Schedule, "yyyyMMdd"))
+    End Sub
+
+    ''' <summary>
+    ''' Emptying a rich box through Text keeps the last selection's font and colour, which then
+    ''' travel with the next copy into it; each memo box is set back to its own font first.
+    ''' </summary>
+    Private Sub BugFixRtfCopyError()
+        For Each rtb As RichTextBox In New RichTextBox() {txt_WardMemo, txt_FirstCC, Txt_Special}
+            rtb.SelectAll()
+            rtb.SelectionFont = rtb.Font
+            rtb.SelectionColor = rtb.ForeColor
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The sub-screens that never joined a panel are not disposed with the form.
+    ''' </summary>
+    Private Sub memoryDispose()
+        For Each f As IDisposable In New IDisposable() {frmChamgo, frmPsyList, frmHbA1c, frmHsubOrder}
+            f?.Dispose()
+        Next
+        GC.Collect()
     End Sub
 End Class
 #Enable Warning BC40000 '타입 또는 멤버가 사용되지 않습니다.

@@ -199,7 +199,7 @@ Partial Public Class frmEMRByEntry
         Return True
     End Function
 
-    Public Function SaveRtn(saveGubun As Integer, Optional EMRCertTrue As Boolean = False) As Boolean
+    Public Function SaveRtn(saveGubun As Integer, Optional EMRCertTrue As Boolean = False) As Boolean Implements IPublicMainBy.SaveRtn
         Dim StatusChk = False
         Dim tmpYmd As String
         tmpYmd = Format(Schedule, "yyyyMMdd")

@@ -568,4 +568,58 @@ Partial Public Class frmEMRByEntry
         Return EMRSignFile
     End Function
 
+    Public Function GetEMRSignAuto() As String Implements IByEntry.GetEMRSignAuto
+        Return EMRSignAuto
+    End Function
+
+    Public Function GetJr() As jrRecord Implements IByEntry.GetJr
+        Return Patient
+    End Function
+
+    Public Function GetYmd() As String Implements IByEntry.GetYmd
+        Return Format(Schedule, "yyyyMMdd")
+    End Function
+
+    Public Function GetWeibgu() As String Implements IByEntry.GetWeibgu
+        Return Weibgu
+    End Function
+
+    Public Function GetUsrR() As pelnodexVarSetup.clsVarSetup.userRecord Implements IByEntry.GetUsrR
+        Return CurrentUser
+    End Function
+
+    Public Function GetWj() As wjtRecord Implements IByEntry.GetWj
+        Return Accident
+    End Function
+
+    Public Function GetIt() As ittRecord Implements IByEntry.GetIt
+        Return Admission
+    End Function
+
+    Public Function GetHanbang() As Boolean Implements IByEntry.GetHanbang
+        Return Hanbang
+    End Function
+
+    Public Function GetJINSU() As Boolean Implements IByEntry.GetJINSU
+        Return JINSU
+    End Function
+
+    Public ReadOnly Property JinchalX As String Implements IByEntry.JinchalX
+        Get
+            Return PJINCHAL
+        End Get
+    End Property
+
+    Public ReadOnly Property WjX As wjtRecord Implements IByEntry.WjX
+        Get
+            Return Accident
+        End Get
+    End Property
+
+    Public Sub Read_JinryoGaesan() Implements IByEntry.Read_JinryoGaesan
+    End Sub
+
+    Public Sub clientButtonEvent(ByVal parentButtonIndex As Integer) Implements IPublicMainBy.clientButtonEvent
+    End Sub
+
 End Class

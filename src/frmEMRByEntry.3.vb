@@ -40,8 +40,6 @@ Partial Public Class frmEMRByEntry
         .BackColor = Color.LightSteelBlue
     }
 
-    Private WithEvents tabMover As TabMoving
-
     Private _isToosuk As Boolean = False
 #End Region
 
@@ -198,8 +196,8 @@ Partial Public Class frmEMRByEntry
 
         ' TabMoving must exist before SettingControl1 receives it. ShowTabMainSubItems is also run
         ' once directly, so the tab state is set at startup.
-        tabMover = New TabMoving(Me, stab_Main, New Object() {stabi_Main_ALL, stabi_Main_Order}, New TabMoving.DelegateTabVisibleFunction(AddressOf ShowTabMainSubItems))
-        SettingControl1.SetVariables(Me, tabMover)
+        tabMoving = New pelnodexModCommon.TabMoving(Me, stab_Main, New Object() {stabi_Main_ALL, stabi_Main_Order}, New pelnodexModCommon.TabMoving.DelegateTabVisibleFunction(AddressOf ShowTabMainSubItems))
+        SettingControl1.SetVariables(Me, tabMoving)
 
         ShowTabMainSubItems()
 

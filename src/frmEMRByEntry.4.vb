@@ -37,15 +37,12 @@ Imports pelnodexModCommon.clsEmr
 
 Imports pelnodexModComRecord
 Imports System.Threading.Timer
-Imports dradeLor.modAcupunctureFn
 
 Imports pelnodexModels.EntryModels.Jinchal
 Imports pelnodexModels.EntryModels
 Imports pelnodexModels.EntryModels.OrderFn
 Imports pelnodexModels.EntryModels.OrderModels
 Imports pelnodexModels.EntryModels.OrderCodeFn
-Imports dradeLor.VBToOLD
-Imports dradeLor.QR
 Imports pelnodexVarSetup
 Imports pelnodexModCommon
 

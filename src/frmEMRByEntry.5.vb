@@ -47,7 +47,8 @@ Partial Public Class frmEMRByEntry
     End Function
     Public Sub Read_IB(ByVal jdR As JdIbRecord) Implements IByEntry.Read_IB
         Dim Ymd As String = Format(Schedule, "yyyyMMdd")
-        With New frmByEntry.GanhoRec
+        Dim ganho As New frmByEntry.GanhoRec
+        With ganho
             .Chart = jdR.Chart
             .Yuhyung = jdR.Yuhyung
             .Suname = jdR.Suname

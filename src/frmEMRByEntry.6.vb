@@ -258,5 +258,103 @@ Partial Public Class frmEMRByEntry
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Loads one patient's day: registration (wj/bh), the stay (it), the day's jr row when one was
+    ''' saved, then the header, memos, issue numbers and orders. A chart that cannot be read leaves
+    ''' the chart box empty, which the callers take as "nothing loaded".
+    ''' </summary>
+    Public Sub JrSet(Chart As String, Yuhyung As String, Jinchal As String, Ymd As String, Chojae As String, tdbTime As String,
+                     Ibymd As String, Yewe As String, Etc1 As String, Etc2 As String, Etc3 As String, Gyobu As Integer,
+                     Etc4 As String, Dd As String, Itauto As Integer, Chauto As Integer,
+                     Optional Daegi As Boolean = False, Optional ddTextReset As Boolean = False)
+        If Trim(Chart) = "" Then txt_Chart.Text = "" : Exit Sub
+
+        Dim wjMsg As String = wjRead(Chart, Yuhyung, Ymd)
+        If wjMsg <> "" Then Msg(Mid(wjMsg, 3), MessageBoxButtons.OK, 1, "")
+        If Mid(wjMsg, 1, 1) = "N" Then txt_Chart.Text = "" : Exit Sub
+        If Trim(Yuhyung) = "" Then Yuhyung = Accident.Yuhyung
+        If Trim(Jinchal) = "" Then Jinchal = IIf(Accident.Jinchal <> "", Accident.Jinchal, com_Jinchal.SelectedValue & "")
+        Dim sJinchal As String = JinchalCheck2(Jinchal, Ymd, "", "")
+        If Mid(sJinchal, 1, 1) = "N" Then
+            Msg("기초자료 => 의사등록에서 진찰실을 등록하세요.!!!", MessageBoxButtons.OK, 1, "") : txt_Chart.Text = "" : Exit Sub
+        End If
+
+        ' The stay of Ibymd, or else the latest one begun by Ymd.
+        Dim cmd As New MySqlCommand("SELECT * FROM " & WSREC.DBDir & ".it WHERE it_chart = @chart AND it_ibymd <= @ymd" &
+                                    If(Trim(Ibymd) <> "", " AND it_ibymd = @ibymd", "") & " ORDER BY it_ibymd DESC LIMIT 1", myCon)
+        cmd.Parameters.AddWithValue("@chart", Chart)
+        cmd.Parameters.AddWithValue("@ymd", Ymd)
+        cmd.Parameters.AddWithValue("@ibymd", Trim(Ibymd))
+        Dim dt As New DataTable
+        dt.Load(cmd.ExecuteReader())
+        Admission.Initialize()
+        If dt.Rows.Count > 0 Then
+            Dim r As DataRow = dt.Rows(0)
+            Admission.itAuto = Val(Col(r, "it_auto"))
+            Admission.Chart = Chart : Admission.Saup = Col(r, "it_saup") : Admission.Yuhyung = Col(r, "it_yuhyung")
+            Admission.Jinchal = Col(r, "it_jinchal") : Admission.Ibymd = Col(r, "it_ibymd") : Admission.Teymd = Col(r, "it_teymd")
+            Admission.Gubun = Col(r, "it_gubun") : Admission.Byungsil = Col(r, "it_byungsil") : Admission.Bscode = Col(r, "it_bscode")
+            Admission.Chungymd = Col(r, "it_chungymd") : Admission.Gongsang = Col(r, "it_gongsang") : Admission.Chojae = Col(r, "it_chojae")
+            Admission.It5 = Col(r, "it_it5") : Admission.It6 = Col(r, "it_it6") : Admission.It18 = Col(r, "it_it18")
+            Admission.It10 = IIf(Col(r, "it_it10") <> "", Col(r, "it_it10"), Admission.Ibymd)
+            Admission.FIbymd = Col(r, "it_fibymd") : Admission.lastRoom = Col(r, "it_lastroom") : Admission.Jaboyn = Col(r, "it_jaboyn")
+            Admission.Sex = Col(r, "it_sex")
+        End If
+
+        Patient.Initialize()
+        With Patient
+            .Saup = Mid(sJinchal, 2, 2) : .Kwamok = Mid(sJinchal, 4, 2) : .Weibgu = Weibgu
+            .Chart = Chart : .Yuhyung = Yuhyung : .Jinchal = Jinchal : .Ymd = Ymd : .ibymd = Admission.Ibymd
+            .Suname = Accident.Suname : .Jumin = Accident.Jumin : .SaupKiho = Accident.SaupKiho
+            .Jungno = Accident.Jungno : .Piboname = Accident.Piboname : .Jongbl = Accident.Jongbl
+            .Sex = IIf(Mid(.Jumin, 7, 1) <> "" AndAlso InStr("13579", Mid(.Jumin, 7, 1)) > 0, "M", "F")
+            Dim birth As String = birthDaySeek(.Jumin)
+            If IsDate(Dtrim(birth)) And IsDate(Dtrim(Ymd)) Then
+                Dim months As Integer = DateDiff("m", CDate(Dtrim(birth)), CDate(Dtrim(Ymd))) - IIf(Mid(Ymd, 7, 2) < Mid(birth, 7, 2), 1, 0)
+                .Age = months \ 12 : .Gaewol = CStr(months Mod 12)
+            End If
+        End With
+
+        ' The day's saved row, if there is one, gives the visit's own values.
+        TableCreate(myCon, JITEM, DBNAME & Patient.Saup, JRTABLE & Mid(Ymd, 1, 6))
+        cmd = New MySqlCommand("SELECT * FROM " & DBNAME & Patient.Saup & "." & JRTABLE & Mid(Ymd, 1, 6) &
+                               " WHERE jr_saup = @saup AND jr_weibgu = @weibgu AND jr_chart = @chart AND jr_yuhyung = @yuhyung AND jr_ymd = @ymd AND jr_dc <> '1'", myCon)
+        cmd.Parameters.AddWithValue("@saup", Patient.Saup)
+        cmd.Parameters.AddWithValue("@weibgu", Patient.Weibgu)
+        cmd.Parameters.AddWithValue("@chart", Chart)
+        cmd.Parameters.AddWithValue("@yuhyung", Yuhyung)
+        cmd.Parameters.AddWithValue("@ymd", Ymd)
+        dt = New DataTable
+        dt.Load(cmd.ExecuteReader())
+        If dt.Rows.Count > 0 Then
+            Dim r As DataRow = dt.Rows(0)
+            Patient.Auto = Val(Col(r, "jr_auto")) : Patient.Chojae = Col(r, "jr_chojae") : Patient.Time = Col(r, "jr_time")
+            Patient.Yewe = Col(r, "jr_yewe") : Patient.Gongje = Col(r, "jr_gongje") : Patient.Toyak = Val(Col(r, "jr_toyak"))
+            Patient.Pulv = Col(r, "jr_pulv") : Patient.Etc7 = Col(r, "jr_etc7") : Patient.Etc15 = Col(r, "jr_etc15")
+            Patient.Username = Col(r, "jr_username") : Patient.ChkTime = Col(r, "jr_chktime") : Patient.Gigan = Val(Col(r, "jr_gigan"))
+        Else
+            ' A new day starts on the first visit kind the site offers for this stay.
+            Dim dic = GetDic_Chojae(Hanbang, Ymd, Patient.Weibgu, Chart, Admission.It5, Admission.It6)
+            If dic.Count > 0 Then Patient.Chojae = dic.Keys.First
+        End If
+        If Trim(Chojae) <> "" Then Patient.Chojae = Chojae
+        If Trim(tdbTime) <> "" Then Patient.Time = tdbTime
+        If Trim(Yewe) <> "" Then Patient.Yewe = Yewe
+
+        txt_Chart.Text = Chart
+        Call SutakJungji()
+        Call InjukSetting()
+        Call patient_main()
+        Call patient_sub()
+        Call GyobuQuery(MaxGyobuQuery(DBNAME, KBTABLE & Mid(Ymd, 1, 6), Patient.Saup, Ymd))
+        Call Gan_Load()
+        Call ReadJc(Ymd)
+        Call InjukInformation()
+        Call SheetSearch(Ymd, False, ddTextReset)
+    End Sub
+
+    Private Shared Function Col(r As DataRow, name As String) As String
+        Return If(r.Table.Columns.Contains(name), Trim(r(name) & ""), "")
+    End Function
 
 End Class

@@ -110,11 +110,11 @@ Namespace Global.pelnodexCalculateStructure
             Public orderNumber, durNumber, jyEtc1, jyEtc2, jyEtc3, jyEtc4 As String
             Public jyEtc5, jyEtc6, jyEtc7, jyEtc8, jyEtc9, jyEtc10 As String
             Public ActingTime, Basis, buBCode, ChangeOrder, Chim, gubun As String
-            Public Hyul1, Hyul2, Hyul3, JGubun, JunyongMyung, NotPulv As String
-            Public NotReChongto As String
+            Public Hyul1, Hyul2, Hyul3, JGubun, JunyongMyung, jyEtc15 As String
+            Public Kind, NotPulv, NotReChongto As String
             Public OrderCount As Integer
-            Public OrderListStr, pBasis, pChim, pHyul1, pHyul2, pHyul3 As String
-            Public pNotPulv, pojang, pSeCode, ReIn, seCode As String
+            Public OrderListStr, pBasis, pChim, pgName, pHyul1, pHyul2 As String
+            Public pHyul3, pNotPulv, pojang, pSeCode, ReIn, seCode As String
 
             ''' <summary>One day of an order list (jy_etc22): date, dose, times, days, usage.</summary>
             Public Structure OrderlistRecord
@@ -153,75 +153,67 @@ Namespace Global.pelnodexCalculateStructure
 
         ''' <summary>The admission (it row).</summary>
         Public Structure ittRecord
+            Public Chart, Yuhyung, Ibymd, Saup, Jinchal, Ibtime As String
+            Public Chungymd, Teymd, Tetime, Chojae, Gubun, Toyakilsu As String
+            Public Byungsil, Chamoney, Sikdae, Drgcode, Gongsang, Gongjae As String
+            Public Jaboyn, Bscode, Doload, Ibload, Kwamok, Chamgo As String
+            Public LDRGIlsu, Ibwonilsu, Icuilsu, Isoilsu, DaebulKumak As Double
+            Public Gongdong, Jongbl, Sang, LDRG, LDRGGubun, LDRGEnd As String
+            Public IbYuhyung, TeYuhyung, TeStay, Ing, Np, Group As String
+            Public sangGubun As String
+            Public sangKumak As Double
+            Public It1, It2, It3, It4, It5, It6 As String
+            Public It7, It8, It9, It10, It11, It12 As String
+            Public It13, It14, It15, It16, It17, It18 As String
+            Public It19, It20, It21, It22, It23, It24 As String
+            Public It25, It26, It27, It28, It29, It30 As String
             Public encType, birthDay, Sex, highRisk, itEtc1, itEtc2 As String
             Public itEtc3, itEtc4, itEtc5, itEtc6, itEtc7, itEtc8 As String
-            Public itEtc9, itEtc10, Saup, Chart, Yuhyung, Jinchal As String
-            Public Kwamok, Gubun, Jongbl, ToyakIlsu, Bscode, Byungsil As String
-            Public Chamgo, Chamoney, Chojae, Chungymd As String
-            Public DaebulKumak As Double
-            Public Doload, Drgcode, FIbymd, Gongdong, Gongjae, Gongsang As String
-            Public Group, Ibload, Ibtime As String
-            Public Ibwonilsu As Double
-            Public Ibymd, IbYuhyung As String
-            Public Icuilsu As Double
-            Public Ing As String
-            Public Isoilsu As Double
-            Public It1, It10, It11, It12, It13, It14 As String
-            Public It15, It16, It17, It18, It19, It2 As String
-            Public It20, It21, It22, It23, It24, It25 As String
-            Public It26, It27, It28, It29, It3, It30 As String
-            Public It4, It5, It6, It7, It8, It9 As String
+            Public itEtc9, itEtc10, FIbymd As String
             Public itAuto As Double
-            Public Jaboyn, lastRoom, LDRG, LDRGEnd, LDRGGubun As String
-            Public LDRGIlsu As Double
-            Public Np, Sang, sangGubun As String
-            Public sangKumak As Double
-            Public Sikdae, TeStay, Tetime, Teymd, TeYuhyung As String
+            Public lastRoom As String
 
             ''' <summary>Text fields to "", numbers to 0.</summary>
             Public Sub Initialize()
-                encType = "" : birthDay = "" : Sex = "" : highRisk = "" : itEtc1 = "" : itEtc2 = "" : itEtc3 = "" : itEtc4 = ""
-                itEtc5 = "" : itEtc6 = "" : itEtc7 = "" : itEtc8 = "" : itEtc9 = "" : itEtc10 = "" : Saup = "" : Chart = ""
-                Yuhyung = "" : Jinchal = "" : Kwamok = "" : Gubun = "" : Jongbl = "" : ToyakIlsu = "" : Bscode = "" : Byungsil = ""
-                Chamgo = "" : Chamoney = "" : Chojae = "" : Chungymd = "" : DaebulKumak = 0 : Doload = "" : Drgcode = "" : FIbymd = ""
-                Gongdong = "" : Gongjae = "" : Gongsang = "" : Group = "" : Ibload = "" : Ibtime = "" : Ibwonilsu = 0 : Ibymd = ""
-                IbYuhyung = "" : Icuilsu = 0 : Ing = "" : Isoilsu = 0 : It1 = "" : It10 = "" : It11 = "" : It12 = ""
-                It13 = "" : It14 = "" : It15 = "" : It16 = "" : It17 = "" : It18 = "" : It19 = "" : It2 = ""
-                It20 = "" : It21 = "" : It22 = "" : It23 = "" : It24 = "" : It25 = "" : It26 = "" : It27 = ""
-                It28 = "" : It29 = "" : It3 = "" : It30 = "" : It4 = "" : It5 = "" : It6 = "" : It7 = ""
-                It8 = "" : It9 = "" : itAuto = 0 : Jaboyn = "" : lastRoom = "" : LDRG = "" : LDRGEnd = "" : LDRGGubun = ""
-                LDRGIlsu = 0 : Np = "" : Sang = "" : sangGubun = "" : sangKumak = 0 : Sikdae = "" : TeStay = "" : Tetime = ""
-                Teymd = "" : TeYuhyung = ""
+                Chart = "" : Yuhyung = "" : Ibymd = "" : Saup = "" : Jinchal = "" : Ibtime = "" : Chungymd = "" : Teymd = ""
+                Tetime = "" : Chojae = "" : Gubun = "" : Toyakilsu = "" : Byungsil = "" : Chamoney = "" : Sikdae = "" : Drgcode = ""
+                Gongsang = "" : Gongjae = "" : Jaboyn = "" : Bscode = "" : Doload = "" : Ibload = "" : Kwamok = "" : Chamgo = ""
+                LDRGIlsu = 0 : Ibwonilsu = 0 : Icuilsu = 0 : Isoilsu = 0 : DaebulKumak = 0 : Gongdong = "" : Jongbl = "" : Sang = ""
+                LDRG = "" : LDRGGubun = "" : LDRGEnd = "" : IbYuhyung = "" : TeYuhyung = "" : TeStay = "" : Ing = "" : Np = ""
+                Group = "" : sangGubun = "" : sangKumak = 0 : It1 = "" : It2 = "" : It3 = "" : It4 = "" : It5 = ""
+                It6 = "" : It7 = "" : It8 = "" : It9 = "" : It10 = "" : It11 = "" : It12 = "" : It13 = ""
+                It14 = "" : It15 = "" : It16 = "" : It17 = "" : It18 = "" : It19 = "" : It20 = "" : It21 = ""
+                It22 = "" : It23 = "" : It24 = "" : It25 = "" : It26 = "" : It27 = "" : It28 = "" : It29 = ""
+                It30 = "" : encType = "" : birthDay = "" : Sex = "" : highRisk = "" : itEtc1 = "" : itEtc2 = "" : itEtc3 = ""
+                itEtc4 = "" : itEtc5 = "" : itEtc6 = "" : itEtc7 = "" : itEtc8 = "" : itEtc9 = "" : itEtc10 = "" : FIbymd = ""
+                itAuto = 0 : lastRoom = ""
             End Sub
         End Structure
 
         ''' <summary>The accident/insurance detail of the patient (wj row).</summary>
         Public Structure wjtRecord
+            Public wjAuto, bhAuto As Double
+            Public Chart, Yuhyung, SaupKiho, Saupmyung, Suname, Jumin As String
+            Public Tel, Post, Bunji, Gonjeno, Fymd, Lymd As String
+            Public Jinchal, Xray, IbDc, WeDc, Mansung, Kwamok As String
+            Public Chamgo, Chymd, Piboname, Pibojumin, Kwange, Jongbl As String
+            Public Jungno, Upchemyung, Sungkiho, Sagoymd, Okymd, Email As String
+            Public SisulKiho, BirthDay, BigupDc, Um, Black, Memo As String
             Public Wekuk, Wj1, Wj2, Wj3, Wj4, Wj5 As String
             Public Wj6, Wj7, Wj8, Wj9, Wj10, Wj11 As String
             Public Wj12, Wj13, Wj14, Wj15, Wj16, Wj17 As String
-            Public Wj18, Wj19, Wj20, Username, Chart, Yuhyung As String
-            Public Jinchal, Kwamok, Chamgo, Jongbl As String
-            Public bhAuto As Double
-            Public BigupDc, BirthDay, Black, Bunji, Chymd, Email As String
-            Public Fymd, Gonjeno, IbDc, Jumin, Jungno, Kwange As String
-            Public Lymd, Mansung, Memo, Okymd, Pibojumin, Piboname As String
-            Public Post, Rtf, Sagoymd, SaupKiho, Saupmyung, SisulKiho As String
-            Public Suname, Sungkiho, Tel, Um, Upchemyung, WeDc As String
-            Public Wj25 As String
-            Public wjAuto As Double
-            Public Xray As String
+            Public Wj18, Wj19, Wj20, Username, Rtf, Wj25 As String
 
             ''' <summary>Text fields to "", numbers to 0.</summary>
             Public Sub Initialize()
-                Wekuk = "" : Wj1 = "" : Wj2 = "" : Wj3 = "" : Wj4 = "" : Wj5 = "" : Wj6 = "" : Wj7 = ""
-                Wj8 = "" : Wj9 = "" : Wj10 = "" : Wj11 = "" : Wj12 = "" : Wj13 = "" : Wj14 = "" : Wj15 = ""
-                Wj16 = "" : Wj17 = "" : Wj18 = "" : Wj19 = "" : Wj20 = "" : Username = "" : Chart = "" : Yuhyung = ""
-                Jinchal = "" : Kwamok = "" : Chamgo = "" : Jongbl = "" : bhAuto = 0 : BigupDc = "" : BirthDay = "" : Black = ""
-                Bunji = "" : Chymd = "" : Email = "" : Fymd = "" : Gonjeno = "" : IbDc = "" : Jumin = "" : Jungno = ""
-                Kwange = "" : Lymd = "" : Mansung = "" : Memo = "" : Okymd = "" : Pibojumin = "" : Piboname = "" : Post = ""
-                Rtf = "" : Sagoymd = "" : SaupKiho = "" : Saupmyung = "" : SisulKiho = "" : Suname = "" : Sungkiho = "" : Tel = ""
-                Um = "" : Upchemyung = "" : WeDc = "" : Wj25 = "" : wjAuto = 0 : Xray = ""
+                wjAuto = 0 : bhAuto = 0 : Chart = "" : Yuhyung = "" : SaupKiho = "" : Saupmyung = "" : Suname = "" : Jumin = ""
+                Tel = "" : Post = "" : Bunji = "" : Gonjeno = "" : Fymd = "" : Lymd = "" : Jinchal = "" : Xray = ""
+                IbDc = "" : WeDc = "" : Mansung = "" : Kwamok = "" : Chamgo = "" : Chymd = "" : Piboname = "" : Pibojumin = ""
+                Kwange = "" : Jongbl = "" : Jungno = "" : Upchemyung = "" : Sungkiho = "" : Sagoymd = "" : Okymd = "" : Email = ""
+                SisulKiho = "" : BirthDay = "" : BigupDc = "" : Um = "" : Black = "" : Memo = "" : Wekuk = "" : Wj1 = ""
+                Wj2 = "" : Wj3 = "" : Wj4 = "" : Wj5 = "" : Wj6 = "" : Wj7 = "" : Wj8 = "" : Wj9 = ""
+                Wj10 = "" : Wj11 = "" : Wj12 = "" : Wj13 = "" : Wj14 = "" : Wj15 = "" : Wj16 = "" : Wj17 = ""
+                Wj18 = "" : Wj19 = "" : Wj20 = "" : Username = "" : Rtf = "" : Wj25 = ""
             End Sub
         End Structure
 
@@ -232,6 +224,14 @@ Namespace Global.pelnodexCalculateStructure
 
         ''' <summary>Medical-aid approval of the visit (nmessage2/nmessage4).</summary>
         Public Structure careSupplyRecord
+            Public Auto As Double
+            Public Saup, Weibgu, Chart, Yuhyung, Jinchal, Ymd As String
+            Public Kwamok, Gubun, Jumin, Suname, Jongbl, m2Resymd As String
+            Public m2Specialcode As String
+            Public m2dmdRest As Double
+            Public m2yKiho1, m2yKiho2, m2yKiho3, m2yKiho4, m2yMyung1, m2yMyung2 As String
+            Public m2yMyung3, m2yMyung4, m2requestYn, bonGubun As String
+            Public Ilsu, ToyakIlsu As Integer
             Public bonKumak, dmdKumak, chungKumak, dmdRest As Double
             Public skCode, outKiho, inGubun, GyobuYN, Gyobu, disNumber As String
             Public Specialcode, requestYn, clientInfo, clientJumin, sendDate, admType As String
@@ -249,38 +249,29 @@ Namespace Global.pelnodexCalculateStructure
             Public admpregYn As String
             Public admpregKumak, admpregBigup, admpregRest, canpregRest As Double
             Public Etc11, Etc12, Etc13, Etc14, Etc15 As String
-            Public Auto As Double
-            Public bonGubun, Chart, Gubun As String
-            Public Ilsu As Integer
-            Public Jinchal, Jongbl, Jumin, Kwamok As String
-            Public m2dmdRest As Double
-            Public m2requestYn, m2Resymd, m2Specialcode, m2yKiho1, m2yKiho2, m2yKiho3 As String
-            Public m2yKiho4, m2yMyung1, m2yMyung2, m2yMyung3, m2yMyung4, Saup As String
-            Public Suname As String
-            Public ToyakIlsu As Integer
-            Public Weibgu, Ymd, Yuhyung As String
 
-            ''' <summary>Text fields to "", numbers to 0.</summary>
+            ''' <summary>The cleared state: text "", numbers 0, but Gubun, bonGubun, Baby and the preg flags "0", inGubun and adminGubun "9", GyobuYN and admGyobuYN "N".</summary>
             Public Sub Initialize()
-                bonKumak = 0 : dmdKumak = 0 : chungKumak = 0 : dmdRest = 0 : skCode = "" : outKiho = "" : inGubun = "9" : GyobuYN = "N"
-                Gyobu = "" : disNumber = "" : Specialcode = "" : requestYn = "" : clientInfo = "" : clientJumin = "" : sendDate = "" : admType = ""
-                admNumber = "" : admbonGubun = "" : admIlsu = 0 : admToyakIlsu = 0 : admbonKumak = 0 : admdmdKumak = 0 : admchungKumak = 0 : admdmdRest = 0
-                admskCode = "" : adminGubun = "9" : admGyobuYN = "N" : admGyobu = "" : admdisNumber = "" : admSpecialcode = "" : admrequestYn = "" : admDate = ""
-                admProgram = "" : canType = "" : candmdRest = 0 : canDate = "" : canclientInfo = "" : canclientJumin = "" : Etc1 = "" : Etc2 = ""
-                Etc3 = "" : Etc4 = "" : Etc5 = "" : Baby = "0" : motherJumin = "" : Etc6 = "" : Etc7 = "" : Etc8 = ""
-                etc9 = "" : etc10 = "" : m2pregYn = "0" : m2pregRest = 0 : pregYn = "0" : pregKumak = 0 : pregBigup = 0 : pregRest = 0
-                admpregYn = "0" : admpregKumak = 0 : admpregBigup = 0 : admpregRest = 0 : canpregRest = 0 : Etc11 = "" : Etc12 = "" : Etc13 = ""
-                Etc14 = "" : Etc15 = "" : Auto = 0 : bonGubun = "0" : Chart = "" : Gubun = "0" : Ilsu = 0 : Jinchal = ""
-                Jongbl = "" : Jumin = "" : Kwamok = "" : m2dmdRest = 0 : m2requestYn = "" : m2Resymd = "" : m2Specialcode = "" : m2yKiho1 = ""
-                m2yKiho2 = "" : m2yKiho3 = "" : m2yKiho4 = "" : m2yMyung1 = "" : m2yMyung2 = "" : m2yMyung3 = "" : m2yMyung4 = "" : Saup = ""
-                Suname = "" : ToyakIlsu = 0 : Weibgu = "" : Ymd = "" : Yuhyung = ""
+                Auto = 0 : Saup = "" : Weibgu = "" : Chart = "" : Yuhyung = "" : Jinchal = "" : Ymd = "" : Kwamok = ""
+                Gubun = "0" : Jumin = "" : Suname = "" : Jongbl = "" : m2Resymd = "" : m2Specialcode = "" : m2dmdRest = 0 : m2yKiho1 = ""
+                m2yKiho2 = "" : m2yKiho3 = "" : m2yKiho4 = "" : m2yMyung1 = "" : m2yMyung2 = "" : m2yMyung3 = "" : m2yMyung4 = "" : m2requestYn = ""
+                bonGubun = "0" : Ilsu = 0 : ToyakIlsu = 0 : bonKumak = 0 : dmdKumak = 0 : chungKumak = 0 : dmdRest = 0 : skCode = ""
+                outKiho = "" : inGubun = "9" : GyobuYN = "N" : Gyobu = "" : disNumber = "" : Specialcode = "" : requestYn = "" : clientInfo = ""
+                clientJumin = "" : sendDate = "" : admType = "" : admNumber = "" : admbonGubun = "" : admIlsu = 0 : admToyakIlsu = 0 : admbonKumak = 0
+                admdmdKumak = 0 : admchungKumak = 0 : admdmdRest = 0 : admskCode = "" : adminGubun = "9" : admGyobuYN = "N" : admGyobu = "" : admdisNumber = ""
+                admSpecialcode = "" : admrequestYn = "" : admDate = "" : admProgram = "" : canType = "" : candmdRest = 0 : canDate = "" : canclientInfo = ""
+                canclientJumin = "" : Etc1 = "" : Etc2 = "" : Etc3 = "" : Etc4 = "" : Etc5 = "" : Baby = "0" : motherJumin = ""
+                Etc6 = "" : Etc7 = "" : Etc8 = "" : etc9 = "" : etc10 = "" : m2pregYn = "0" : m2pregRest = 0 : pregYn = "0"
+                pregKumak = 0 : pregBigup = 0 : pregRest = 0 : admpregYn = "0" : admpregKumak = 0 : admpregBigup = 0 : admpregRest = 0 : canpregRest = 0
+                Etc11 = "" : Etc12 = "" : Etc13 = "" : Etc14 = "" : Etc15 = ""
             End Sub
         End Structure
 
         ''' <summary>A day picked in the history list.</summary>
         Public Structure ddRecord
             Public Saup, Weibgu, Yuhyung, Jinchal, Ymd, Chojae As String
-            Public Gubun, CellGubun As String
+            Public Gubun, CellGubun, Myung, Yongbup As String
+            Public Ilto, Haesu, Chongto As Double
             Public SkTabSelected As Boolean
         End Structure
 

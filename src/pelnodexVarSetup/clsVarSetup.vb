@@ -30,6 +30,7 @@ Namespace Global.pelnodexVarSetup
             Public KichoGum6, KichoGum7, KichoGum8, KichoGum9, Local, preCheckMethod, preCheckSite As String
             Public SanjaeYn, TitleInfoSetting, UseCommonForm As Boolean
             Public Yewe, YoungsuPrt As String
+            Public 지원데이타체크_향정마약만 As Boolean
         End Structure
 
         ''' <summary>The settings of one saup (WKSREC(saup)).</summary>
@@ -37,16 +38,23 @@ Namespace Global.pelnodexVarSetup
             Public Yoyangno, kSetup4, kSetup10, kSetup28 As String
         End Structure
 
-        ''' <summary>A table TableCreate makes when missing: database, table (e.g. jy202612) and the template database holding its prototype (jy).</summary>
+        ''' <summary>
+        ''' A table TableCreate makes when missing: database, table (e.g. jy202612) and the template
+        ''' database holding its prototype (jy); or, with IsView, a view over ViewSource (db.table).
+        ''' </summary>
         Public Class CreateTableRecord
             Public DbName As String
             Public TableName As String
             Public TemplateDb As String
+            Public IsView As Boolean
+            Public ViewSource As String
 
-            Public Sub New(dbName As String, tableName As String, templateDb As String)
+            Public Sub New(dbName As String, tableName As String, templateDb As String, Optional isView As Boolean = False, Optional viewSource As String = "")
                 Me.DbName = dbName
                 Me.TableName = tableName
                 Me.TemplateDb = templateDb
+                Me.IsView = isView
+                Me.ViewSource = viewSource
             End Sub
         End Class
 

@@ -76,32 +76,18 @@ Namespace DevComponents.DotNetBar
         Public Property MinimumTooltipSize As Size
     End Class
 
+    ''' <summary>Default tooltip texts and colour (not shown: no tooltip is assigned).</summary>
     Public Class SuperTooltipInfo
         Public Sub New(headerText As String, footerText As String, bodyText As String, bodyImage As Image, footerImage As Image, color As eTooltipColor)
-            Me.HeaderText = headerText
-            Me.FooterText = footerText
-            Me.BodyText = bodyText
-            Me.BodyImage = bodyImage
-            Me.FooterImage = footerImage
-            Me.Color = color
         End Sub
-        Public Property HeaderText As String
-        Public Property FooterText As String
-        Public Property BodyText As String
-        Public Property BodyImage As Image
-        Public Property FooterImage As Image
-        Public Property Color As eTooltipColor
     End Class
 End Namespace
 
 Namespace DevComponents.DotNetBar.Metro.ColorTables
+    ''' <summary>Canvas and base colour of the metro scheme (not used by the stand-ins).</summary>
     Public Class MetroColorGeneratorParameters
         Public Sub New(canvasColor As Color, baseColor As Color)
-            Me.CanvasColor = canvasColor
-            Me.BaseColor = baseColor
         End Sub
-        Public Property CanvasColor As Color
-        Public Property BaseColor As Color
     End Class
 End Namespace
 
