@@ -235,6 +235,15 @@ CREATE TABLE gd03 (
   PRIMARY KEY (gd_auto)
 );
 
+CREATE TABLE gd01 LIKE gd03;
+CREATE TABLE gd02 LIKE gd03;
+CREATE TABLE gd04 LIKE gd03;
+CREATE TABLE gd05 LIKE gd03;
+CREATE TABLE gd09 LIKE gd03;
+CREATE TABLE gd20 LIKE gd03;
+CREATE TABLE gd22 LIKE gd03;
+CREATE TABLE gd23 LIKE gd03;
+
 CREATE TABLE barlist (
   bar_barcode VARCHAR(64) NOT NULL DEFAULT '', bar_barno DOUBLE NOT NULL DEFAULT 0, bar_bartype VARCHAR(64) NOT NULL DEFAULT '',
   bar_etc1 VARCHAR(100) NOT NULL DEFAULT '', bar_etc2 VARCHAR(100) NOT NULL DEFAULT '', bar_gdauto DOUBLE NOT NULL DEFAULT 0,
@@ -924,15 +933,17 @@ CREATE TABLE mrform (
 
 -- ---------------- the rows the start needs (demo: one user, two doctors, one ward, one inpatient) ----------------
 USE cs2002;
+-- the patient came in a week before the day the schema is loaded
+SET @ib = DATE_FORMAT(CURDATE() - INTERVAL 7 DAY, '%Y%m%d');
 INSERT INTO member (user_id, user_name, user_bu, user_sebu, user_part, user_jinchal) VALUES ('admin', '관리자', '99', 'N5', '', '01');
 INSERT INTO doctor (doctor_code, doctor_myung, doctor_kwamok, doctor_saup, doctor_ymd, doctor_jungji) VALUES
   ('01', '김내과', '01', '01', '20200101', ''),
   ('81', '이한방', '80', '01', '20200101', '');
 INSERT INTO bsbase (bsb_index, bsb_station, bsb_stationname, bsb_ward) VALUES ('2', 'N5', '5병동', '5');
 INSERT INTO bs (bs_dong, bs_sil, bs_gubun, bs_type, bs_yewe, bs_yscode, bs_symd, bs_eymd) VALUES ('5', '501', '1', '', '', '', '20200101', '');
-INSERT INTO wj (wj_chart, wj_suname, wj_sex, wj_birthday, wj_jinchal, wj_kwamok, wj_fymd, wj_lymd) VALUES
-  ('00000001', '홍길동', '1', '19600101', '01', '01', '20261201', '20261201');
-INSERT INTO bh (bh_chart, bh_yuhyung, bh_chymd, bh_jongbl) VALUES ('00000001', '00', '20261201', '1');
+INSERT INTO wj (wj_chart, wj_suname, wj_jumin, wj_sex, wj_birthday, wj_jinchal, wj_kwamok, wj_fymd, wj_lymd) VALUES
+  ('00000001', '홍길동', '6001011000001', '1', '19600101', '01', '01', @ib, @ib);
+INSERT INTO bh (bh_chart, bh_yuhyung, bh_chymd, bh_jongbl, bh_saupkiho, bh_piboname) VALUES ('00000001', '00', @ib, '1', '10000001', '홍길동');
 INSERT INTO it (it_chart, it_saup, it_yuhyung, it_jinchal, it_kwamok, it_gubun, it_jongbl, it_ibymd, it_ibtime, it_teymd, it_bscode, it_byungsil) VALUES
-  ('00000001', '01', '00', '01', '01', '1', '1', '20261201', '0900', '', '501', '501');
+  ('00000001', '01', '00', '01', '01', '1', '1', @ib, '0900', '', '501', '501');
 INSERT INTO userauth (ua_id, ua_program, ua_select, ua_insert, ua_delete, ua_print) VALUES ('admin', '병동등록', '1', '1', '1', '1');

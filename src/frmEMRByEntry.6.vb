@@ -186,7 +186,7 @@ Partial Public Class frmEMRByEntry
 
         Dim sjc_Index As String, sjc_JC As String, sjc_Rtf As String
 
-        mySql = " SELECT sjc_index, sjc_jc, sjc_rtf FROM " & mRDB("sjc")
+        mySql = " SELECT sjc_index, sjc_jc, sjc_rtf FROM " & Tbl("sjc")
         mySql = mySql & " WHERE sjc_chart = '" & SqlText(Patient.Chart) & "'    "
 
         myDt = My_SELECT(myCon, mySql, WSREC.DBDir)

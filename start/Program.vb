@@ -5,17 +5,16 @@ Imports System.IO
 Imports System.Reflection
 Imports MySql.Data.MySqlClient
 Imports pelnodexVarSetup
-Imports pelnodexModCommon
 Imports pelnodexModCommon.modCommon
 
 Module Program
 
     <STAThread>
     Sub Main(args As String())
-        Application.EnableVisualStyles()
         Dim 인자 = args.Where(Function(a) Not a.StartsWith("--")).ToArray()
         Dim YangHanGubun As String = If(args.Contains("--hanbang"), "한방", "")
-        If 인자.Length < 2 OrElse (인자(0) = "byungsil" OrElse 인자(0) = "emrchart") And 인자.Length < 3 Then
+        Dim 인자수 As Integer = If({"byentry", "emr"}.Contains(인자.FirstOrDefault()), 2, If({"byungsil", "emrchart"}.Contains(인자.FirstOrDefault()), 3, 0))
+        If 인자수 = 0 OrElse 인자.Length < 인자수 Then
             Console.Error.WriteLine("start.exe byentry|emr USERID, byungsil|emrchart USERID CHART [--hanbang]")
             Environment.Exit(2)
         End If
@@ -76,6 +75,7 @@ Module Program
             End If
         End If
 
+        Application.EnableVisualStyles()
         Dim entry As New clsEMRByEntry
         Select Case 인자(0)
             Case "byentry"

@@ -23,7 +23,7 @@ Namespace Global.ComPublic
             Text = "달력"
             Dim top As New FlowLayoutPanel With {.Dock = DockStyle.Top, .Height = 28}
             top.Controls.AddRange({dt_Ymd, opt_Ib, opt_We})
-            calMonth.Dock = DockStyle.Fill
+            calMonth.Location = New Point(0, top.Height)
             Controls.Add(calMonth)
             Controls.Add(top)
             dt_Ymd.Value = Today

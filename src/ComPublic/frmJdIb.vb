@@ -98,6 +98,7 @@ Namespace Global.ComPublic
 
         ''' <summary>Patients who have orders on the day are shown in blue.</summary>
         Public Sub SetColor_BsDataExists(ymd As String)
+            If Len(ymd) <> 8 Then Exit Sub
             Dim withOrders As New Dictionary(Of String, HashSet(Of String))
             For Each item As ListViewItem In lvList.Items
                 Dim jd As JdIbRecord = item.Tag

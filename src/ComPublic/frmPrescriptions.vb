@@ -125,6 +125,7 @@ Namespace Global.ComPublic
                 Next
             Next
             AddRow(EntrySheet)
+            ActiveSheetName(SelectSheetName)
         End Sub
 
         Private Function DayOrders(chart As String, ymd As String) As DataTable
@@ -224,6 +225,12 @@ Namespace Global.ComPublic
                     Global.dradeLor.modDataSeek.jyTableInsert(db, JR, jy, jyTbl, pJinchal, signAuto, docSignAuto, user.ID, 0, Hanbang)
                     auto = Val(Rows("SELECT LAST_INSERT_ID()").Rows(0)(0) & "")
                 Else
+                    ' The saved values become the previous ones, so the order's change history is kept.
+                    Dim prev = Rows("SELECT jy_ilto, jy_haesu, jy_chongto, jy_yongbup, jy_etc22 FROM " & Tbl(JYTABLE, ymd) & " WHERE jy_auto = @auto", "@auto", auto)
+                    If prev.Rows.Count > 0 Then
+                        jy.pIlto = Val(prev.Rows(0)(0) & "") : jy.pHaesu = Val(prev.Rows(0)(1) & "") : jy.pChongto = Val(prev.Rows(0)(2) & "")
+                        jy.pYongbup = Trim(prev.Rows(0)(3) & "") : jy.OrderListStr = Trim(prev.Rows(0)(4) & "")
+                    End If
                     jy.OldJyAuto = auto
                     Global.dradeLor.modDataSeek.jyTableUpdate(db, JR, jy, True, jyTbl, "sy" & Strings.Left(ymd, 6), "병동등록", pJinchal, signAuto, docSignAuto, user,
                                               True, True, False, Hanbang, dto.SaveGubun, dto.JdTabTag)
