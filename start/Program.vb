@@ -5,9 +5,10 @@ Imports System.IO
 Imports System.Reflection
 Imports MySql.Data.MySqlClient
 Imports pelnodexVarSetup
+Imports pelnodexModCommon
 Imports pelnodexModCommon.modCommon
 
-Module Program
+Public Module Program
 
     <STAThread>
     Sub Main(args As String())
@@ -19,51 +20,20 @@ Module Program
             Environment.Exit(2)
         End If
 
-        BasePath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c, "/"c)
-        APPPATH = BasePath
-        Dim iniFile As String = Path.Combine(BasePath, "dradeLor.ini")
-
-        myCon = New MySqlConnection(IniFile_Read(iniFile, "Connection", "ConnectionString"))
-        myCon.Open()
-
-        ' Site settings: each WSREC field takes the value of the key of the same name, when set. The boxes are
-        ' held as ValueType (an Object would be copied on each pass, losing the fields set).
-        Dim o As ValueType = WSREC
-        SetFields(o, iniFile, "WSREC")
-        WSREC = o
-        ReDim WKSREC(99)
-        For i As Integer = 0 To WKSREC.Length - 1
-            o = WKSREC(i)
-            SetFields(o, iniFile, "WKSREC")
-            WKSREC(i) = o
-        Next
-        BaseListDataRead()
-
+        OpenSite(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "dradeLor.ini"))
         Dim usr As New clsVarSetup.userRecord
-        Dim cmd As New MySqlCommand("SELECT * FROM member WHERE user_id = @id", myCon)
-        cmd.Parameters.AddWithValue("@id", 인자(1))
-        Dim dt As New DataTable
-        dt.Load(cmd.ExecuteReader())
-        If dt.Rows.Count = 0 Then
+        If Not ReadUser(인자(1), usr) Then
             Console.Error.WriteLine("No member " & 인자(1))
             Environment.Exit(1)
         End If
-        With dt.Rows(0)
-            usr.ID = Trim(.Item("user_id") & "")
-            usr.Name = Trim(.Item("user_name") & "")
-            usr.Bu = Trim(.Item("user_bu") & "")
-            usr.SeBu = Trim(.Item("user_sebu") & "")
-            usr.Part = Trim(.Item("user_part") & "")
-            usr.Jinchal = Trim(.Item("user_jinchal") & "")
-        End With
 
         ' The chart's latest admission gives Byungsil / EMRByEntry_Chart their admission fields.
         Dim Chart As String = "", Yuhyung As String = "", Ibymd As String = "", Jinchal As String = "", Teymd As String = ""
         If 인자.Length > 2 Then
             Chart = 인자(2)
-            cmd = New MySqlCommand("SELECT * FROM it WHERE it_chart = @chart ORDER BY it_ibymd DESC LIMIT 1", myCon)
+            Dim cmd As New MySqlCommand("SELECT * FROM it WHERE it_chart = @chart ORDER BY it_ibymd DESC LIMIT 1", myCon)
             cmd.Parameters.AddWithValue("@chart", Chart)
-            dt = New DataTable
+            Dim dt As New DataTable
             dt.Load(cmd.ExecuteReader())
             If dt.Rows.Count > 0 Then
                 With dt.Rows(0)
@@ -93,6 +63,47 @@ Module Program
         If main IsNot Nothing Then Application.Run(main)
         myCon.Close()
     End Sub
+
+    ''' <summary>Reads the settings file, opens myCon and fills WSREC, WKSREC and BaseListR.</summary>
+    Public Sub OpenSite(iniFile As String)
+        BasePath = Path.GetDirectoryName(iniFile)
+        APPPATH = BasePath
+
+        myCon = New MySqlConnection(IniFile_Read(iniFile, "Connection", "ConnectionString"))
+        myCon.Open()
+
+        ' Site settings: each WSREC field takes the value of the key of the same name, when set. The boxes are
+        ' held as ValueType (an Object would be copied on each pass, losing the fields set).
+        Dim o As ValueType = WSREC
+        SetFields(o, iniFile, "WSREC")
+        WSREC = o
+        ReDim WKSREC(99)
+        For i As Integer = 0 To WKSREC.Length - 1
+            o = WKSREC(i)
+            SetFields(o, iniFile, "WKSREC")
+            WKSREC(i) = o
+        Next
+        BaseListDataRead()
+    End Sub
+
+    ''' <summary>The member row of this ID as a userRecord; False when there is none.</summary>
+    Public Function ReadUser(id As String, ByRef usr As clsVarSetup.userRecord) As Boolean
+        Dim cmd As New MySqlCommand("SELECT * FROM member WHERE user_id = @id", myCon)
+        cmd.Parameters.AddWithValue("@id", id)
+        Dim dt As New DataTable
+        dt.Load(cmd.ExecuteReader())
+        If dt.Rows.Count = 0 Then Return False
+        With dt.Rows(0)
+            usr.ID = Trim(.Item("user_id") & "")
+            usr.Name = Trim(.Item("user_name") & "")
+            usr.Bu = Trim(.Item("user_bu") & "")
+            usr.SeBu = Trim(.Item("user_sebu") & "")
+            usr.Part = Trim(.Item("user_part") & "")
+            usr.Jinchal = Trim(.Item("user_jinchal") & "")
+        End With
+        USERNAME = usr.Name
+        Return True
+    End Function
 
     Private Sub SetFields(rec As ValueType, iniFile As String, section As String)
         For Each fi As FieldInfo In rec.GetType().GetFields()

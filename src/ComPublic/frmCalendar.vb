@@ -11,7 +11,7 @@ Namespace Global.ComPublic
         Public WithEvents dt_Ymd As New DateTimePicker With {.Format = DateTimePickerFormat.Custom, .CustomFormat = "yyyy-MM-dd", .Width = 110}
         Public opt_Ib As New RadioButton With {.Text = "입원", .AutoSize = True}
         Public opt_We As New RadioButton With {.Text = "외래", .AutoSize = True}
-        Private WithEvents calMonth As New MonthCalendar With {.MaxSelectionCount = 1}
+        Private WithEvents calMonth As New MonthCalendar With {.MaxSelectionCount = 1, .Font = New Font(FontFamily.GenericSansSerif, 8)}
 
         Public Public_Main As IPublicMain
         Public DBNAME As String = "", JITEM As String = "", JRTABLE As String = "jr"
