@@ -1,0 +1,244 @@
+Imports System.Reflection
+
+''' <summary>
+''' J2, J5-J9, J23: frmByEntry opened through clsEMRByEntry as the start program does. Besides the demo patient (J2)
+''' the tests use a patient of their own (chart Mine, admitted ten days ago), so the orders they save and delete
+''' are theirs alone; the constructor and Dispose clear its rows.
+''' </summary>
+Public Class ByEntryTests
+    Implements IDisposable
+    Private ReadOnly dlg As New Dialogs
+    Private Const Mine As String = "00007101", MyName As String = "김병동", Code As String = "TBE7101"
+    Private ReadOnly Today8 As String = Format(Date.Today, "yyyyMMdd")
+    Private ReadOnly Earlier8 As String = Format(Date.Today.AddDays(-3), "yyyyMMdd")
+    Private ReadOnly J2Autos As New List(Of Object)
+
+    Public Sub New()
+        Dim ib = Format(Date.Today.AddDays(-10), "yyyyMMdd")
+        Clean()
+        Exec("INSERT INTO wj (wj_chart, wj_suname, wj_jumin, wj_sex, wj_birthday, wj_jinchal, wj_kwamok, wj_fymd, wj_lymd) VALUES (@p0, @p1, '7001011000001', '1', '19700101', '01', '01', @p2, @p2)", Mine, MyName, ib)
+        Exec("INSERT INTO bh (bh_chart, bh_yuhyung, bh_chymd, bh_jongbl, bh_saupkiho, bh_piboname) VALUES (@p0, '00', @p2, '1', '10000001', @p1)", Mine, MyName, ib)
+        Exec("INSERT INTO it (it_chart, it_saup, it_yuhyung, it_jinchal, it_kwamok, it_gubun, it_jongbl, it_ibymd, it_ibtime, it_teymd, it_bscode, it_byungsil) VALUES (@p0, '01', '00', '01', '01', '1', '1', @p1, '0900', '', '501', '501')", Mine, ib)
+        Exec("INSERT INTO ys (ys_code, ys_etc1) VALUES (@p0, '병동시험약')", Code)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        dlg.Dispose()
+        Clean()
+        For Each a In J2Autos
+            Exec("DELETE FROM jinryo01.jy" & Left(Today8, 6) & " WHERE jy_jrauto = @p0", a)
+            Exec("DELETE FROM jinryo01.jr" & Left(Today8, 6) & " WHERE jr_auto = @p0", a)
+        Next
+    End Sub
+
+    Private Sub Clean()
+        For Each t In {"wj WHERE wj_chart", "bh WHERE bh_chart", "it WHERE it_chart", "sjc WHERE sjc_chart", "hsjc WHERE sjc_chart", "patientstate WHERE ps_chart"}
+            Exec("DELETE FROM " & t & " = @p0", Mine)
+        Next
+        Exec("DELETE FROM ys WHERE ys_code = @p0", Code)
+        For Each db In {"jinryo01", "hjinryo01"}
+            For Each m In {Left(Today8, 6), Left(Earlier8, 6)}
+                If Scalar("SELECT COUNT(*) FROM information_schema.tables WHERE table_schema = @p0 AND table_name = @p1", db, "jr" & m) > 0 Then
+                    Exec("DELETE FROM " & db & ".jy" & m & " WHERE jy_chart = @p0", Mine)
+                    Exec("DELETE FROM " & db & ".jr" & m & " WHERE jr_chart = @p0", Mine)
+                End If
+            Next
+        Next
+    End Sub
+
+    ''' <summary>A jr row and one jy row of the code, written straight to jinryo01's month tables; returns jr_auto.</summary>
+    Private Function PutOrder(chart As String, ymd As String) As Object
+        Dim m = Left(ymd, 6)
+        Exec("CREATE TABLE IF NOT EXISTS jinryo01.jr" & m & " LIKE jinryo.jr")
+        Exec("CREATE TABLE IF NOT EXISTS jinryo01.jy" & m & " LIKE jinryo.jy")
+        Dim jr = Scalar("INSERT INTO jinryo01.jr" & m & " (jr_saup, jr_weibgu, jr_chart, jr_yuhyung, jr_jinchal, jr_ymd, jr_dc) VALUES ('01', '1', @p0, '00', '01', @p1, '0'); SELECT LAST_INSERT_ID()", chart, ymd)
+        Exec("INSERT INTO jinryo01.jy" & m & " (jy_jrauto, jy_saup, jy_weibgu, jy_chart, jy_yuhyung, jy_jinchal, jy_ymd, jy_dup, jy_yscode, jy_myung, jy_ilto, jy_haesu, jy_chongto, jy_dc)" &
+             " VALUES (@p0, '01', '1', @p1, '00', '01', @p2, 1, @p3, '병동시험약', 1, 1, 1, '0')", jr, chart, ymd, Code)
+        Return jr
+    End Function
+
+    ''' <summary>Byungsil on the chart's latest admission, as start.exe byungsil admin CHART.</summary>
+    Private Function OpenOn(chart As String) As frmByEntry
+        Dim it As New DataTable
+        Using cmd As New MySql.Data.MySqlClient.MySqlCommand("SELECT * FROM it WHERE it_chart = @c ORDER BY it_ibymd DESC LIMIT 1", myCon)
+            cmd.Parameters.AddWithValue("@c", chart)
+            it.Load(cmd.ExecuteReader())
+        End Using
+        Dim r = it.Rows(0)
+        Call New clsEMRByEntry().Byungsil(myCon, WSREC, WKSREC, BasePath, User(), chart, r("it_yuhyung"), r("it_ibymd"), r("it_jinchal"), r("it_teymd"))
+        Dialogs.Pump()
+        Return OpenForm(Of frmByEntry)()
+    End Function
+
+    Private Shared Function Sheet(f As frmByEntry) As FarPoint.Win.Spread.SheetView
+        Return f.frmPrescription.sprCb.Sheets("진료내역")
+    End Function
+
+    Private Shared Function Codes(f As frmByEntry) As List(Of String)
+        Dim sh = Sheet(f)
+        Return Enumerable.Range(0, sh.RowCount).Select(Function(r) Trim(sh.Cells(r, 0).Text)).Where(Function(c) c <> "").ToList()
+    End Function
+
+    ''' <summary>Types the code into the last (empty) row of the order sheet.</summary>
+    Private Shared Sub TypeOrder(f As frmByEntry)
+        f.frmPrescription.LastFocus()
+        Dim sh = Sheet(f)
+        sh.Cells(sh.RowCount - 1, 0).Text = Code
+    End Sub
+
+    ''' <summary>The chart's live (not DC) rows of a month table of a database.</summary>
+    Private Function Live(db As String, tbl As String, ymd As String, Optional chart As String = Mine) As Long
+        Dim p = Left(tbl, 2)
+        If Scalar("SELECT COUNT(*) FROM information_schema.tables WHERE table_schema = @p0 AND table_name = @p1", db, tbl & Left(ymd, 6)) = 0 Then Return 0
+        Return CLng(Scalar("SELECT COUNT(*) FROM " & db & "." & tbl & Left(ymd, 6) & " WHERE " & p & "_chart = @p0 AND " & p & "_ymd = @p1 AND " & p & "_dc <> '1'", chart, ymd))
+    End Function
+
+    <Fact>
+    Public Sub J2_Byungsil_loads_the_header_and_the_days_orders()
+        J2Autos.Add(PutOrder(Chart, Today8))
+        Dim f = OpenOn(Chart)
+        Assert.Equal(Chart, f.txt_Chart.Text)
+        Assert.Equal("홍길동", f.txt_Suname.Text)
+        Assert.Contains(Code, Codes(f))
+        Assert.DoesNotContain(dlg.Texts, Function(t) t.Contains("사업장기호") OrElse t.Contains("주민번호"))
+    End Sub
+
+    <Fact>
+    Public Sub J5_choosing_a_row_of_the_ward_list_loads_the_patient()
+        PutOrder(Mine, Today8)
+        Call New clsEMRByEntry().ByEnty(myCon, WSREC, WKSREC, BasePath, User())
+        Dialogs.Pump()
+        Dim f = OpenForm(Of frmByEntry)()
+        Dim list = CType(GetType(ComPublic.frmJdIb).GetProperty("lvList", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f.JinryoMainForm), ListView)
+        Dim row = list.Items.Cast(Of ListViewItem).Single(Function(i) CType(i.Tag, ComPublic.JdIbRecord).Chart = Mine)
+        row.Selected = True
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(list, {EventArgs.Empty})
+        Assert.Equal(Mine, f.txt_Chart.Text)
+        Assert.Equal(MyName, f.txt_Suname.Text)
+        Assert.Contains(Code, Codes(f))
+    End Sub
+
+    <Theory>
+    <InlineData("1")>
+    <InlineData("0")>
+    Public Sub J5_ChartCheck_loads_the_chart_only_with_the_select_right(right As String)
+        Dim f = OpenOn(Chart)
+        f.CurrentUser.aSelect = right
+        f.ChartCheck(Mine, "00")
+        If right = "1" Then
+            Assert.Equal(MyName, f.txt_Suname.Text)
+        Else
+            Assert.Contains(dlg.Texts, Function(t) t.Contains("`조회`권한이 없습니다"))
+            Assert.Equal("홍길동", f.txt_Suname.Text)
+        End If
+    End Sub
+
+    <Fact>
+    Public Sub J6_a_day_chosen_on_the_calendar_shows_that_days_orders()
+        PutOrder(Mine, Earlier8)
+        Dim f = OpenOn(Mine)
+        Assert.DoesNotContain(Code, Codes(f))
+        f.frmCalendar.dt_Ymd.Value = Date.Today.AddDays(-3)
+        Assert.Equal(Earlier8, f.GetJr().Ymd)
+        Assert.Contains(Code, Codes(f))
+    End Sub
+
+    <Fact>
+    Public Sub J7_saving_the_day_writes_jr_and_jy_rows_and_the_ward_memo()
+        Dim f = OpenOn(Mine)
+        TypeOrder(f)
+        f.txt_WardMemo.Text = "병동메모7101"
+        f.saveClicked()
+        Assert.Equal(1L, Live("jinryo01", "jr", Today8))
+        Assert.Equal(Code, Scalar("SELECT jy_yscode FROM jinryo01.jy" & Left(Today8, 6) & " JOIN jinryo01.jr" & Left(Today8, 6) & " ON jr_auto = jy_jrauto WHERE jy_chart = @p0 AND jy_ymd = @p1", Mine, Today8))
+        Assert.Equal("병동메모7101", Scalar("SELECT sjc_jc FROM sjc WHERE sjc_chart = @p0 AND sjc_index = '1'", Mine))
+    End Sub
+
+    <Theory>
+    <InlineData("insert", "`입력`권한이 없습니다")>
+    <InlineData("chart", "차트번호를 확인하세요")>
+    <InlineData("doctor", "진료실을 확인하세요")>
+    <InlineData("chojae", "초재진을 확인하세요")>
+    <InlineData("chojae Z", "초재진을 확인하세요")>
+    Public Sub J7_SaveRtn_refuses_with_its_message_and_saves_nothing(fault As String, message As String)
+        Dim f = OpenOn(Mine)
+        TypeOrder(f)
+        Select Case fault
+            Case "insert" : f.CurrentUser.aInsert = "0"
+            Case "chart" : f.txt_Chart.Text = ""
+            Case "doctor" : f.com_Jinchal.SelectedIndex = -1 : f.com_Jinchal.Text = ""
+            Case "chojae" : f.com_Chojae.SelectedIndex = -1
+            Case "chojae Z"
+                f.com_Chojae.DataSource = New BindingSource(New Dictionary(Of String, String) From {{"Z", "Z"}}, Nothing)
+                f.com_Chojae.ValueMember = "Key"
+        End Select
+        Assert.False(f.SaveRtn(1))
+        Assert.Contains(dlg.Texts, Function(t) t.Contains(message))
+        Assert.Equal(0L, Live("jinryo01", "jr", Today8))
+    End Sub
+
+    <Fact>
+    Public Sub J8_resave_updates_the_days_orders_in_place()
+        PutOrder(Mine, Today8)
+        Dim f = OpenOn(Mine)
+        Dim sh = Sheet(f)
+        Dim row = Codes(f).IndexOf(Code)
+        sh.Cells(row, 2).Value = 3
+        f.reSaveButtonClicked()
+        Assert.Equal(3.0, CDbl(Scalar("SELECT jy_ilto FROM jinryo01.jy" & Left(Today8, 6) & " WHERE jy_chart = @p0 AND jy_ymd = @p1 AND jy_dc <> '1'", Mine, Today8)))
+        Assert.Equal(1L, Live("jinryo01", "jy", Today8))
+        Assert.Equal(Mine, f.txt_Chart.Text)
+    End Sub
+
+    <Theory>
+    <InlineData("1", DialogResult.Yes, False, 1)>
+    <InlineData("2", DialogResult.Yes, True, 1)>
+    <InlineData("2", DialogResult.No, True, 0)>
+    Public Sub J8_next_day_warns_past_the_discharge_date(gubun As String, answer As DialogResult, warns As Boolean, moves As Integer)
+        Exec("UPDATE it SET it_gubun = @p1, it_teymd = @p2 WHERE it_chart = @p0", Mine, gubun, If(gubun = "2", Today8, ""))
+        Dim f = OpenOn(Mine)
+        dlg.Answer = answer
+        Dim nextDay = Format(Date.Today.AddDays(moves), "yyyyMMdd")
+        Assert.Equal(nextDay, f.nextYmdSeek(Today8))
+        Assert.Equal(warns, dlg.Texts.Any(Function(t) t.Contains("퇴원일자")))
+        Assert.Equal(nextDay, Format(f.Schedule, "yyyyMMdd"))
+    End Sub
+
+    <Fact>
+    Public Sub J9_delete_marks_the_days_jr_and_jy_rows_DC()
+        PutOrder(Mine, Today8)
+        Dim f = OpenOn(Mine)
+        dlg.Answer = DialogResult.No
+        f.deleteButtonClicked()
+        Assert.Equal(0L, Live("jinryo01", "jr", Today8))
+        Assert.Equal(0L, Live("jinryo01", "jy", Today8))
+    End Sub
+
+    <Theory>
+    <InlineData("nims", "마약류통합관리시스템")>
+    <InlineData("right", "`삭제`권한이 없습니다")>
+    Public Sub J9_delete_refuses_after_a_narcotics_report_or_without_the_right(fault As String, message As String)
+        PutOrder(Mine, Today8)
+        If fault = "nims" Then Exec("UPDATE jinryo01.jy" & Left(Today8, 6) & " SET jy_etc18 = '1' WHERE jy_chart = @p0", Mine)
+        Dim f = OpenOn(Mine)
+        If fault = "right" Then f.CurrentUser.aDelete = "0"
+        f.deleteButtonClicked()
+        Assert.Contains(dlg.Texts, Function(t) t.Contains(message))
+        Assert.Equal(1L, Live("jinryo01", "jr", Today8))
+        Assert.Equal(1L, Live("jinryo01", "jy", Today8))
+    End Sub
+
+    <Fact>
+    Public Sub J23_hanbang_mode_saves_to_the_hanbang_tables()
+        Call New clsEMRByEntry().ByEnty(myCon, WSREC, WKSREC, BasePath, User(), "한방")
+        Dialogs.Pump()
+        Dim f = OpenForm(Of frmByEntry)()
+        f.ChartCheck(Mine, "00")
+        TypeOrder(f)
+        f.txt_WardMemo.Text = "한방메모7101"
+        Assert.True(f.SaveRtn(1), dlg.All)
+        Assert.Equal(1L, Live("hjinryo01", "jr", Today8))
+        Assert.Equal(0L, Live("jinryo01", "jr", Today8))
+        Assert.Equal("한방메모7101", Scalar("SELECT sjc_jc FROM hsjc WHERE sjc_chart = @p0", Mine))
+    End Sub
+End Class
