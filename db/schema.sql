@@ -177,6 +177,10 @@ CREATE TABLE jk (
 
 CREATE TABLE hjk LIKE jk;
 
+-- yj / hyj: the order codes with their fee entries (ysNameSeek reads a code's name, jk_kormyung, by ys_code)
+CREATE VIEW yj AS SELECT ys.*, jk.* FROM ys JOIN jk ON jk.jk_code = ys.ys_code;
+CREATE VIEW hyj AS SELECT ys.*, hjk.* FROM ys JOIN hjk ON hjk.jk_code = ys.ys_code;
+
 CREATE TABLE dp (
   dp_chamgo TEXT NOT NULL DEFAULT '', dp_code VARCHAR(64) NOT NULL DEFAULT '', dp_gubun VARCHAR(64) NOT NULL DEFAULT '',
   dp_yoyangkiho VARCHAR(64) NOT NULL DEFAULT ''
@@ -857,7 +861,7 @@ CREATE TABLE hsupport.hch LIKE support.ch;
 CREATE TABLE la (
   la_auto INT NOT NULL AUTO_INCREMENT, la_abnormal VARCHAR(64) NOT NULL DEFAULT '', la_accert VARCHAR(64) NOT NULL DEFAULT '',
   la_acdate VARCHAR(14) NOT NULL DEFAULT '', la_acsign VARCHAR(50) NULL DEFAULT NULL, la_acuser VARCHAR(64) NOT NULL DEFAULT '',
-  la_barno DOUBLE NOT NULL DEFAULT 0, la_bartype VARCHAR(64) NOT NULL DEFAULT '', la_beginymd CHAR(8) NOT NULL DEFAULT '',
+  la_barno VARCHAR(64) NOT NULL DEFAULT '', la_bartype VARCHAR(64) NOT NULL DEFAULT '', la_beginymd CHAR(8) NOT NULL DEFAULT '',
   la_chamgo TEXT NOT NULL DEFAULT '', la_chauto DOUBLE NOT NULL DEFAULT 0, la_chk VARCHAR(64) NOT NULL DEFAULT '',
   la_danwi VARCHAR(64) NOT NULL DEFAULT '', la_dc CHAR(1) NOT NULL DEFAULT '', la_dup DOUBLE NOT NULL DEFAULT 0,
   la_equipcomputer VARCHAR(64) NOT NULL DEFAULT '', la_equiplink VARCHAR(64) NOT NULL DEFAULT '',
@@ -943,7 +947,7 @@ INSERT INTO bsbase (bsb_index, bsb_station, bsb_stationname, bsb_ward) VALUES ('
 INSERT INTO bs (bs_dong, bs_sil, bs_gubun, bs_type, bs_yewe, bs_yscode, bs_symd, bs_eymd) VALUES ('5', '501', '1', '', '', '', '20200101', '');
 INSERT INTO wj (wj_chart, wj_suname, wj_jumin, wj_sex, wj_birthday, wj_jinchal, wj_kwamok, wj_fymd, wj_lymd) VALUES
   ('00000001', '홍길동', '6001011000001', '1', '19600101', '01', '01', @ib, @ib);
-INSERT INTO bh (bh_chart, bh_yuhyung, bh_chymd, bh_jongbl, bh_saupkiho, bh_piboname) VALUES ('00000001', '00', @ib, '1', '10000001', '홍길동');
+INSERT INTO bh (bh_chart, bh_yuhyung, bh_chymd, bh_jongbl, bh_saupkiho, bh_piboname) VALUES ('00000001', '04', @ib, '1', '10000001', '홍길동');
 INSERT INTO it (it_chart, it_saup, it_yuhyung, it_jinchal, it_kwamok, it_gubun, it_jongbl, it_ibymd, it_ibtime, it_teymd, it_bscode, it_byungsil) VALUES
-  ('00000001', '01', '00', '01', '01', '1', '1', @ib, '0900', '', '501', '501');
+  ('00000001', '01', '04', '01', '01', '1', '1', @ib, '0900', '', '501', '501');
 INSERT INTO userauth (ua_id, ua_program, ua_select, ua_insert, ua_delete, ua_print) VALUES ('admin', '병동등록', '1', '1', '1', '1');

@@ -77,7 +77,7 @@ Partial Public Class frmByBlood
                 ' and the same ch_jyauto. One existing row for that ch_jyauto is enough to skip
                 ' creation.
                 If LaDataSeek(EKey, mJyAuto, fDup1, fYsCode, hTblLA) = False Then
-                    LaCodeSave(EKey, 0, mJyAuto, fDup1, fYsCode, fYsMyung, hTblLA, fSutak, fChamgo, fUser)
+                    LaCodeSave(EKey, fTblCH, mJyAuto, fDup1, fYsCode, fYsMyung, hTblLA, fSutak, fChamgo, fUser)
                 End If
             Next
         End If

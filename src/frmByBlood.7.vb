@@ -177,7 +177,7 @@ Partial Public Class frmByBlood
         ' The string is converted to a number before adding 1. For example, the year followed by
         ' 000041 becomes the year followed by 000042.
         MaxNo = MaxNo + 1
-        BarCode = LKey.Chart & "-" & Format(MaxNo, "0000") & "-" & Trim(Bars.SMyung) & "-" & Trim(Bars.midCode) & "-" & Trim(Bars.Slip)
+        BarCode = LKey.Chart & "-" & Format(Val(MaxNo), "0000") & "-" & Trim(Bars.SMyung) & "-" & Trim(Bars.midCode) & "-" & Trim(Bars.Slip)
 
         mSql = ""
         mSql = mSql & vbLf & "REPLACE INTO barlist "

@@ -336,6 +336,7 @@ Partial Public Class frmByEntry
     ''' logout log, closing frmChamgo and disposing the tooltip happen only in the other branch.
     ''' </summary>
     Private Sub frmEMRByEntry_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        If UCase(WSREC.Setup107) = "Y" AndAlso Trim(Claim.Chart) <> "" Then ChartUsingDelete(Claim.Saup, Claim.Weibgu, Claim.Chart, Claim.Yuhyung, Claim.Jinchal, Claim.Ymd) ' exit releases the chart lock JrSet took
         If clsCert.certExistSeek(CurrentUser, "02", CurrentUser.Jinchal) = True Then '병동 사용자 전자서명 체크
             batchCertList(CurrentUser, PGNAME, HANBANG, False)
         Else

@@ -283,6 +283,7 @@ Partial Public Class frmEMRByEntry
 
     Private Sub frmEMRByEntry_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         LoginLogInsert_Out(logAuto, CurrentUser, PGNAME)
+        If UCase(WSREC.Setup107) = "Y" AndAlso Trim(Patient.Chart) <> "" Then ChartUsingDelete(Patient.Saup, Patient.Weibgu, Patient.Chart, Patient.Yuhyung, Patient.Jinchal, Patient.Ymd) ' exit releases the patient's chart lock
 
         If clsCert.certExistSeek(CurrentUser, "02", CurrentUser.Jinchal) Then
             ' When a certificate exists, batch certification runs and the rest of the cleanup

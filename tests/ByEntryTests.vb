@@ -17,9 +17,10 @@ Public Class ByEntryTests
         Dim ib = Format(Date.Today.AddDays(-10), "yyyyMMdd")
         Clean()
         Exec("INSERT INTO wj (wj_chart, wj_suname, wj_jumin, wj_sex, wj_birthday, wj_jinchal, wj_kwamok, wj_fymd, wj_lymd) VALUES (@p0, @p1, '7001011000001', '1', '19700101', '01', '01', @p2, @p2)", Mine, MyName, ib)
-        Exec("INSERT INTO bh (bh_chart, bh_yuhyung, bh_chymd, bh_jongbl, bh_saupkiho, bh_piboname) VALUES (@p0, '00', @p2, '1', '10000001', @p1)", Mine, MyName, ib)
-        Exec("INSERT INTO it (it_chart, it_saup, it_yuhyung, it_jinchal, it_kwamok, it_gubun, it_jongbl, it_ibymd, it_ibtime, it_teymd, it_bscode, it_byungsil) VALUES (@p0, '01', '00', '01', '01', '1', '1', @p1, '0900', '', '501', '501')", Mine, ib)
-        Exec("INSERT INTO ys (ys_code, ys_etc1) VALUES (@p0, '병동시험약')", Code)
+        Exec("INSERT INTO bh (bh_chart, bh_yuhyung, bh_chymd, bh_jongbl, bh_saupkiho, bh_piboname) VALUES (@p0, '04', @p2, '1', '10000001', @p1)", Mine, MyName, ib)
+        Exec("INSERT INTO it (it_chart, it_saup, it_yuhyung, it_jinchal, it_kwamok, it_gubun, it_jongbl, it_ibymd, it_ibtime, it_teymd, it_bscode, it_byungsil) VALUES (@p0, '01', '04', '01', '01', '1', '1', @p1, '0900', '', '501', '501')", Mine, ib)
+        Exec("INSERT INTO ys (ys_code) VALUES (@p0)", Code)
+        Exec("INSERT INTO jk (jk_code, jk_ymd, jk_kormyung) VALUES (@p0, '20200101', '병동시험약')", Code)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -36,6 +37,7 @@ Public Class ByEntryTests
             Exec("DELETE FROM " & t & " = @p0", Mine)
         Next
         Exec("DELETE FROM ys WHERE ys_code = @p0", Code)
+        Exec("DELETE FROM jk WHERE jk_code = @p0", Code)
         For Each db In {"jinryo01", "hjinryo01"}
             For Each m In {Left(Today8, 6), Left(Earlier8, 6)}
                 If Scalar("SELECT COUNT(*) FROM information_schema.tables WHERE table_schema = @p0 AND table_name = @p1", db, "jr" & m) > 0 Then
@@ -51,21 +53,17 @@ Public Class ByEntryTests
         Dim m = Left(ymd, 6)
         Exec("CREATE TABLE IF NOT EXISTS jinryo01.jr" & m & " LIKE jinryo.jr")
         Exec("CREATE TABLE IF NOT EXISTS jinryo01.jy" & m & " LIKE jinryo.jy")
-        Dim jr = Scalar("INSERT INTO jinryo01.jr" & m & " (jr_saup, jr_weibgu, jr_chart, jr_yuhyung, jr_jinchal, jr_ymd, jr_dc) VALUES ('01', '1', @p0, '00', '01', @p1, '0'); SELECT LAST_INSERT_ID()", chart, ymd)
+        Dim jr = Scalar("INSERT INTO jinryo01.jr" & m & " (jr_saup, jr_weibgu, jr_chart, jr_yuhyung, jr_jinchal, jr_ymd, jr_chojae, jr_dc) VALUES ('01', '1', @p0, '04', '01', @p1, '1', '0'); SELECT LAST_INSERT_ID()", chart, ymd)
         Exec("INSERT INTO jinryo01.jy" & m & " (jy_jrauto, jy_saup, jy_weibgu, jy_chart, jy_yuhyung, jy_jinchal, jy_ymd, jy_dup, jy_yscode, jy_myung, jy_ilto, jy_haesu, jy_chongto, jy_dc)" &
-             " VALUES (@p0, '01', '1', @p1, '00', '01', @p2, 1, @p3, '병동시험약', 1, 1, 1, '0')", jr, chart, ymd, Code)
+             " VALUES (@p0, '01', '1', @p1, '04', '01', @p2, 1, @p3, '병동시험약', 1, 1, 1, '0')", jr, chart, ymd, Code)
         Return jr
     End Function
 
     ''' <summary>Byungsil on the chart's latest admission, as start.exe byungsil admin CHART.</summary>
     Private Function OpenOn(chart As String) As frmByEntry
-        Dim it As New DataTable
-        Using cmd As New MySql.Data.MySqlClient.MySqlCommand("SELECT * FROM it WHERE it_chart = @c ORDER BY it_ibymd DESC LIMIT 1", myCon)
-            cmd.Parameters.AddWithValue("@c", chart)
-            it.Load(cmd.ExecuteReader())
-        End Using
-        Dim r = it.Rows(0)
-        Call New clsEMRByEntry().Byungsil(myCon, WSREC, WKSREC, BasePath, User(), chart, r("it_yuhyung"), r("it_ibymd"), r("it_jinchal"), r("it_teymd"))
+        Dim u = User()
+        Dim r = My_SELECT(myCon, "SELECT * FROM it WHERE it_chart = '" & chart & "' ORDER BY it_ibymd DESC LIMIT 1", WSREC.DBDir).Rows(0)
+        Call New clsEMRByEntry().Byungsil(myCon, WSREC, WKSREC, BasePath, u, chart, r("it_yuhyung"), r("it_ibymd"), r("it_jinchal"), r("it_teymd"))
         Dialogs.Pump()
         Return OpenForm(Of frmByEntry)()
     End Function
@@ -87,10 +85,10 @@ Public Class ByEntryTests
     End Sub
 
     ''' <summary>The chart's live (not DC) rows of a month table of a database.</summary>
-    Private Function Live(db As String, tbl As String, ymd As String, Optional chart As String = Mine) As Long
+    Private Function Live(db As String, tbl As String, ymd As String) As Long
         Dim p = Left(tbl, 2)
         If Scalar("SELECT COUNT(*) FROM information_schema.tables WHERE table_schema = @p0 AND table_name = @p1", db, tbl & Left(ymd, 6)) = 0 Then Return 0
-        Return CLng(Scalar("SELECT COUNT(*) FROM " & db & "." & tbl & Left(ymd, 6) & " WHERE " & p & "_chart = @p0 AND " & p & "_ymd = @p1 AND " & p & "_dc <> '1'", chart, ymd))
+        Return CLng(Scalar("SELECT COUNT(*) FROM " & db & "." & tbl & Left(ymd, 6) & " WHERE " & p & "_chart = @p0 AND " & p & "_ymd = @p1 AND " & p & "_dc <> '1'", Mine, ymd))
     End Function
 
     <Fact>
@@ -124,7 +122,7 @@ Public Class ByEntryTests
     Public Sub J5_ChartCheck_loads_the_chart_only_with_the_select_right(right As String)
         Dim f = OpenOn(Chart)
         f.CurrentUser.aSelect = right
-        f.ChartCheck(Mine, "00")
+        f.ChartCheck(Mine, "04")
         If right = "1" Then
             Assert.Equal(MyName, f.txt_Suname.Text)
         Else
@@ -150,7 +148,7 @@ Public Class ByEntryTests
         f.txt_WardMemo.Text = "병동메모7101"
         f.saveClicked()
         Assert.Equal(1L, Live("jinryo01", "jr", Today8))
-        Assert.Equal(Code, Scalar("SELECT jy_yscode FROM jinryo01.jy" & Left(Today8, 6) & " JOIN jinryo01.jr" & Left(Today8, 6) & " ON jr_auto = jy_jrauto WHERE jy_chart = @p0 AND jy_ymd = @p1", Mine, Today8))
+        Assert.Equal("병동시험약", Scalar("SELECT jy_myung FROM jinryo01.jy" & Left(Today8, 6) & " JOIN jinryo01.jr" & Left(Today8, 6) & " ON jr_auto = jy_jrauto WHERE jy_chart = @p0 AND jy_ymd = @p1 AND jy_yscode = @p2", Mine, Today8, Code))
         Assert.Equal("병동메모7101", Scalar("SELECT sjc_jc FROM sjc WHERE sjc_chart = @p0 AND sjc_index = '1'", Mine))
     End Sub
 
@@ -166,7 +164,7 @@ Public Class ByEntryTests
         Select Case fault
             Case "insert" : f.CurrentUser.aInsert = "0"
             Case "chart" : f.txt_Chart.Text = ""
-            Case "doctor" : f.com_Jinchal.SelectedIndex = -1 : f.com_Jinchal.Text = ""
+            Case "doctor" : f.com_Jinchal.Enabled = True : f.com_Jinchal.SelectedIndex = -1 : f.com_Jinchal.Text = ""
             Case "chojae" : f.com_Chojae.SelectedIndex = -1
             Case "chojae Z"
                 f.com_Chojae.DataSource = New BindingSource(New Dictionary(Of String, String) From {{"Z", "Z"}}, Nothing)
@@ -208,7 +206,6 @@ Public Class ByEntryTests
     Public Sub J9_delete_marks_the_days_jr_and_jy_rows_DC()
         PutOrder(Mine, Today8)
         Dim f = OpenOn(Mine)
-        dlg.Answer = DialogResult.No
         f.deleteButtonClicked()
         Assert.Equal(0L, Live("jinryo01", "jr", Today8))
         Assert.Equal(0L, Live("jinryo01", "jy", Today8))
@@ -233,7 +230,7 @@ Public Class ByEntryTests
         Call New clsEMRByEntry().ByEnty(myCon, WSREC, WKSREC, BasePath, User(), "한방")
         Dialogs.Pump()
         Dim f = OpenForm(Of frmByEntry)()
-        f.ChartCheck(Mine, "00")
+        f.ChartCheck(Mine, "04")
         TypeOrder(f)
         f.txt_WardMemo.Text = "한방메모7101"
         Assert.True(f.SaveRtn(1), dlg.All)

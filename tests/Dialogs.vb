@@ -8,7 +8,11 @@ Public Class Dialogs
     Implements IDisposable
 
     Public ReadOnly Texts As New List(Of String)
+    ''' <summary>The modal windows answered, in order (closed, not disposed: what they were handed can be read).</summary>
+    Public ReadOnly Forms As New List(Of Form)
     Public Answer As DialogResult = DialogResult.Yes
+    ''' <summary>When set, sees each modal window first; True leaves that window to the test (which drives and closes it there).</summary>
+    Public Drive As Func(Of Form, Boolean)
     Private WithEvents Ticker As New Timer With {.Interval = 30}
 
     Public Sub New()
@@ -24,8 +28,10 @@ Public Class Dialogs
     Private Sub Ticker_Tick(sender As Object, e As EventArgs) Handles Ticker.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Modal Then Continue For
+            If Drive IsNot Nothing AndAlso Drive(f) Then Continue For
             Dim textField = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             Texts.Add(If(textField IsNot Nothing, CStr(textField.GetValue(f)), f.Text))
+            Forms.Add(f)
             Dim buttons = f.GetType().GetField("msgbox_buttons", BindingFlags.NonPublic Or BindingFlags.Instance)
             Dim kind As MessageBoxButtons = If(buttons IsNot Nothing, CType(buttons.GetValue(f), MessageBoxButtons), MessageBoxButtons.OKCancel)
             Select Case kind

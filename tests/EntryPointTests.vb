@@ -18,4 +18,16 @@ Public Class EntryPointTests
         Assert.True(f.Visible)
         Assert.Equal(before + 1, CLng(Scalar("SELECT COUNT(*) FROM loginacclog")))
     End Sub
+
+    <Fact>
+    Public Sub J3_EMRByEnty_opens_the_EMR_ward_entry_for_the_user()
+        Call New clsEMRByEntry().EMRByEnty(User())
+        Dialogs.Pump()
+        Dim f = OpenForm(Of frmEMRByEntry)()
+        Assert.NotNull(f)
+        Assert.True(f.Visible)
+        Assert.Equal("병동등록 [admin] 관리자", f.Text)
+        Assert.Equal("01", f.com_Jinchal.SelectedValue)
+        Assert.Equal("admin|병동등록|1", CStr(Scalar("SELECT CONCAT_WS('|', lal_user, lal_program, lal_kind) FROM loginacclog WHERE lal_auto = @p0", f.logAuto)))
+    End Sub
 End Class

@@ -18,6 +18,8 @@ Public Module Site
 
     Public Function User(Optional id As String = "admin") As userRecord
         Open()
+        ' The module's My_SELECT leaves myCon in the last database it read; the start program reads the user on cs2002.
+        myCon.ChangeDatabase(WSREC.DBDir)
         Dim u As New userRecord
         Assert.True(Program.ReadUser(id, u), "member " & id)
         Return u

@@ -47,6 +47,8 @@ Namespace Global.ComPublic
         ''' <summary>Hanbang (oriental-medicine) mode reads the visits from the hanbang databases.</summary>
         Public Sub SwitchChange(tHanbang As Boolean)
             Hanbang = tHanbang
+            ' The entry screen takes the mode's tables, doctors and combos (its FirstSetting leaves User_Setting to the switch).
+            If Public_Main IsNot Nothing Then Public_Main.User_Setting()
             MarkDays()
         End Sub
 

@@ -39,10 +39,13 @@ Namespace Global.ComPublic
         End Sub
         Public Sub mSave(Optional a As Boolean = False, Optional nextSave As Boolean = False)
             EditExists = False
+            ShowArgs("mSave", a)
         End Sub
         Public Sub mDelete()
+            ShowArgs("mDelete")
         End Sub
         Public Sub mPrint()
+            ShowArgs("mPrint")
         End Sub
     End Class
 
@@ -111,10 +114,13 @@ Namespace Global.ComPublic
         End Sub
         Public Sub mSave(Optional a As Boolean = False)
             EditExists = False
+            ShowArgs("mSave", a)
         End Sub
         Public Sub mDelete()
+            ShowArgs("mDelete")
         End Sub
         Public Sub mPrint()
+            ShowArgs("mPrint")
         End Sub
     End Class
 
