@@ -118,7 +118,7 @@ Partial Public Class frmByBlood
 
                 ' A caller passing prtTrue = True forces printing even when the flag is not "Y".
                 If prtTrue = False Then
-                    If True Then
+                    If UCase(Lchk) = "Y" Then
                         prtTrue = True
                     End If
                 End If
