@@ -41,7 +41,7 @@ Public Class frmLtCareGrade
     End Sub
 
     Private Sub btnExit_Click(sender As Object, e As EventArgs) Handles btnExit.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
@@ -53,7 +53,7 @@ Public Class frmLtCareGrade
             sjcInsert(v1, v)
         End If
 
-        Me.Dispose()
+        Me.Close()
     End Sub
     Private Sub sjcInsert(ByVal Chart As String, ByVal Grade As String)
         Dim sqlvalue As String = DuplicateStringSeek(myCon, WSREC.DBDir, "sjc")
@@ -83,6 +83,6 @@ Public Class frmLtCareGrade
         Dim chart As String = lblChart.Text
         ' Stores an empty grade rather than removing the row, which loads back as "none".
         sjcInsert(chart, "")
-        Me.Dispose()
+        Me.Close()
     End Sub
 End Class

@@ -72,20 +72,20 @@ Public Class EMRByEntryTests
     <Fact>
     Public Sub J12_ward_memo_is_saved_with_its_formatting_and_read_back()
         Dim f = OpenOn(MyChart)
-        f.txt_WardMemo.Text = "낙상주의 보호자 상주"
+        f.txt_WardMemo.Text = "Fall risk, guardian stays"
         f.txt_WardMemo.Select(0, 4)
         Click(Ctl(f, "btn_Font_B"))
         Click(Ctl(f, "btnSave_stab_etc_Memo"))
         Assert.Contains("병동메모가 저장되었습니다.", dlg.All)
-        Assert.Equal("낙상주의 보호자 상주", CStr(Scalar("SELECT sjc_jc FROM sjc WHERE sjc_index = '1' AND sjc_chart = @p0", MyChart)))
+        Assert.Equal("Fall risk, guardian stays", CStr(Scalar("SELECT sjc_jc FROM sjc WHERE sjc_index = '1' AND sjc_chart = @p0", MyChart)))
         Assert.Contains("\b", CStr(Scalar("SELECT sjc_rtf FROM sjc WHERE sjc_index = '1' AND sjc_chart = @p0", MyChart)))
 
-        ' Reloading the patient shows the memo again, its first word still bold.
+        ' Reloading the patient shows the memo again, its first word still bold (ASCII: Mono's RichTextBox reads RTF back in its code page).
         f.mSearch(MyChart, "00", "01", Format(Date.Now, "yyyyMMdd"), Ib)
-        Assert.Equal("낙상주의 보호자 상주", f.txt_WardMemo.Text)
+        Assert.Equal("Fall risk, guardian stays", f.txt_WardMemo.Text.TrimEnd())
         f.txt_WardMemo.Select(0, 4)
         Assert.True(f.txt_WardMemo.SelectionFont.Bold)
-        f.txt_WardMemo.Select(5, 3)
+        f.txt_WardMemo.Select(11, 8)
         Assert.False(f.txt_WardMemo.SelectionFont.Bold)
     End Sub
 
@@ -120,10 +120,9 @@ Public Class EMRByEntryTests
         sheet.GetCellFromTag(Nothing, "pState3").Value = True
         Exec("UPDATE wj SET wj_suname = '김변경' WHERE wj_chart = @p0", MyChart)
 
-        ' The user clicks the cell tagged Save (row 0).
-        Dim grid = CType(Ctl(spr, "grid"), DataGridView)
-        GetType(DataGridView).GetMethod("OnCellMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid,
-            {New DataGridViewCellMouseEventArgs(0, 0, 1, 1, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))})
+        ' The user clicks the cell tagged Save (row 0): the spread raises CellClick.
+        Dim raise = CType(Ctl(spr, "CellClickEvent"), FarPoint.Win.Spread.CellClickEventHandler)
+        raise(spr, New FarPoint.Win.Spread.CellClickEventArgs(0, 0, 1, 1, MouseButtons.Left, False, False))
         Dialogs.Pump()
 
         Assert.Contains("환자의 상태가 저장되었습니다.", dlg.All)
@@ -171,10 +170,10 @@ Public Class EMRByEntryTests
             Call New clsEMRByEntry().EMRByEnty(User())
             Dialogs.Pump()
             Dim f = OpenForm(Of frmEMRByEntry)()
-            CType(Ctl(f, "pnlWardMemo"), Control).Size = New Size(321, 123)
+            Dim sizes = String.Join("|", {"pnlSpecial", "pnlFirstCC", "pnlWardMemo"}.Select(Function(n) CType(Ctl(f, n), Control).Size).Select(Function(z) z.Width & "," & z.Height))
             Click(Ctl(Ctl(f, "SettingControl1"), "btnLayoutSave"))
             Assert.Contains("현재 화면구성이 저장되었습니다.", dlg.All)
-            Assert.EndsWith("|321,123", CStr(Settings()("pnlMemosSize")))
+            Assert.Equal(sizes, CStr(Settings()("pnlMemosSize")))
             Assert.True(CType(Settings()("EMRByEntry_ControlsSize"), Specialized.StringCollection)?.Count > 0)
 
             Click(Ctl(Ctl(f, "SettingControl1"), "btnLayoutClear"))

@@ -99,6 +99,8 @@ Namespace DevComponents.Editors.DateTimeAdv
 
         Public Overrides Property Text As String
             Get
+                ' Short (the default) shows the date as the product's ko-KR machines do, e.g. 2024-01-05.
+                If _format = eDateTimePickerFormat.Short Then Return Value.ToString("yyyy-MM-dd")
                 Return MyBase.Text
             End Get
             Set(value As String)

@@ -165,6 +165,7 @@ End Namespace
 
 Namespace DevComponents.Editors
     Public Enum eDateTimePickerFormat
+        [Short]
         [Long]
     End Enum
 
