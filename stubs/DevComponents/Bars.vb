@@ -38,7 +38,10 @@ Namespace DevComponents.DotNetBar
         End Property
 
         Private Sub RebuildStrip()
+            ' Layout waits for the refill: a layout inside Items.Clear would leave a hosted control (btn_Setting) out of the strip.
+            Strip.SuspendLayout()
             ItemViews.Fill(Strip.Items, _items)
+            Strip.ResumeLayout()
         End Sub
 
         Protected Overrides Sub OnCreateControl()
@@ -110,6 +113,10 @@ Namespace DevComponents.DotNetBar
             Dim menu As New ContextMenuStrip
             AddHandler menu.Opening, Sub(s, e)
                                          ItemViews.Fill(menu.Items, item.SubItems)
+                                         ' Mono leaves a hosted control (a combo) out of a menu that is filled again: it is put back.
+                                         For Each h In menu.Items.OfType(Of ToolStripControlHost)().Where(Function(x) x.Control.Parent Is Nothing)
+                                             menu.Controls.Add(h.Control)
+                                         Next
                                          e.Cancel = menu.Items.Count = 0
                                      End Sub
             control.ContextMenuStrip = menu

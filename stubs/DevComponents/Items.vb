@@ -378,6 +378,16 @@ Namespace DevComponents.DotNetBar
             End Get
         End Property
 
+        ''' <summary>The combo's own text; setting it selects the entry of that text.</summary>
+        Public Overrides Property Text As String
+            Get
+                Return _combo.Text
+            End Get
+            Set(value As String)
+                _combo.Text = value
+            End Set
+        End Property
+
         Public Property SelectedIndex As Integer
             Get
                 Return _combo.SelectedIndex
@@ -414,14 +424,8 @@ Namespace DevComponents.DotNetBar
             End Set
         End Property
 
+        ''' <summary>Kept only: a height set on the plain list leaves its entries blank under Mono.</summary>
         Public Property ItemHeight As Integer
-            Get
-                Return _combo.ComboBox.ItemHeight
-            End Get
-            Set(value As Integer)
-                _combo.ComboBox.ItemHeight = value
-            End Set
-        End Property
 
         ''' <summary>True lists the installed font families.</summary>
         Public Property FontCombo As Boolean

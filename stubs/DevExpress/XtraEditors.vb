@@ -350,13 +350,14 @@ Namespace DevExpress.Utils.Layout
         BottomUp
     End Enum
 
-    ''' <summary>Lays its children out in one line, across or down.</summary>
+    ''' <summary>Lays its children out in one line, across or down; scrolls to what lies past its edge.</summary>
     Public Class StackPanel
         Inherits FlowLayoutPanel
         Implements ISupportInitialize
         Private _direction As StackPanelLayoutDirection
         Public Sub New()
             WrapContents = False
+            AutoScroll = True
         End Sub
         Public Property LayoutDirection As StackPanelLayoutDirection
             Get
