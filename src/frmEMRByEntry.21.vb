@@ -63,6 +63,7 @@ Partial Public Class frmEMRByEntry
             ' hides the important-note checkbox.
             Case "간호기록"
                 btnNsDelete.Enabled = True
+                chkNRImportant.Visible = True
             Case Else
                 btnNsDelete.Enabled = False
                 chkNRImportant.Checked = False

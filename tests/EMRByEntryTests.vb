@@ -202,6 +202,8 @@ Public Class EMRByEntryTests
         Try
             Exec("REPLACE INTO makefixform (mff_code, mff_name, mff_sayonggubun) VALUES ('T2F1', '시험서식', '1')")
             Exec("REPLACE INTO baselist (bl_gubun, bl_code, bl_name, bl_value) VALUES ('공통서식추가', 'T2F1', '1', '1')")
+            Open()
+            BaseListDataRead()
             WSREC.UseCommonForm = True
             Dim f = OpenOn(MyChart)
             Dim button = CType(Ctl(f, "btnCommonForm"), DevComponents.DotNetBar.ButtonItem).SubItems.Cast(Of Object).

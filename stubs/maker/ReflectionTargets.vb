@@ -6,8 +6,11 @@
 
 Namespace Global.cspDaysOrder
     Public Class clsDaysOrder
-        ''' <summary>Batch certificate signing: no certificate service here, nothing to sign.</summary>
+        ''' <summary>The batch signing list: its stand-in window (no certificate service here, nothing is signed).</summary>
         Public Sub batchCertList(ParamArray args() As Object)
+            Dim f As New ComPublic.StandInForm("일괄전자서명")
+            f.ShowArgs("batchCertList", args)
+            f.Show()
         End Sub
     End Class
 End Namespace
