@@ -254,6 +254,12 @@ Namespace DevComponents.DotNetBar.Controls
         Public Property Border As New ElementStyle
         Public Property PreventEnterBeep As Boolean
 
+        ''' <summary>An own context menu takes the place of the default edit menu.</summary>
+        Protected Overrides Sub OnContextMenuStripChanged(e As EventArgs)
+            If ContextMenuStrip IsNot Nothing Then ContextMenu = Nothing
+            MyBase.OnContextMenuStripChanged(e)
+        End Sub
+
         Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
             If PreventEnterBeep AndAlso Not Multiline AndAlso e.KeyChar = ChrW(13) Then e.Handled = True
             MyBase.OnKeyPress(e)

@@ -28,6 +28,7 @@ Namespace Global.ComPublic
             ShowArgs("Environment_Setting", args)
         End Sub
         Public Sub CC_Kicho()
+            ShowArgs("CC_Kicho")
         End Sub
         Public Sub CodeRecord(chk As String, nurseString As String)
             ShowArgs("CodeRecord", chk, nurseString)
@@ -36,6 +37,7 @@ Namespace Global.ComPublic
             ShowArgs("CodeRecord2", chk, nurseString1, nurseString2)
         End Sub
         Public Sub mSearch()
+            ShowArgs("mSearch", If(ImportantOnly, "중요간호기록만", ""))
         End Sub
         Public Sub mSave(Optional a As Boolean = False, Optional nextSave As Boolean = False)
             EditExists = False

@@ -93,5 +93,10 @@ Namespace Global.cspEMRNewViewer
             f.ShowArgs("EMRFieldList", user, ymd)
             f.Show()
         End Sub
+        Public Sub EMRViewer(user As Object, chart As String, ymd As String)
+            Dim f As New ComPublic.StandInForm("EMR 뷰어")
+            f.ShowArgs("EMRViewer", user, chart, ymd)
+            f.Show()
+        End Sub
     End Class
 End Namespace
