@@ -116,6 +116,23 @@ Public Class ByEntryTests
         Assert.Contains(Code, Codes(f))
     End Sub
 
+    ''' <summary>The ward list's state filter boxes keep the patients whose ticked state is set on the day.</summary>
+    <Fact>
+    Public Sub Ward_list_state_filter_keeps_the_patients_with_a_ticked_state()
+        Exec("INSERT INTO patientstate (ps_chart, ps_ibymd, ps_ymd, ps_value) SELECT it_chart, it_ibymd, @p1, '010000' FROM it WHERE it_chart = @p0", Mine, Today8)
+        Call New clsEMRByEntry().ByEnty(myCon, WSREC, WKSREC, BasePath, User())
+        Dialogs.Pump()
+        Dim f = OpenForm(Of frmByEntry)()
+        Dim list = CType(GetType(ComPublic.frmJdIb).GetProperty("lvList", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f.JinryoMainForm), ListView)
+        Dim charts = Function() list.Items.Cast(Of ListViewItem).Select(Function(i) CType(i.Tag, ComPublic.JdIbRecord).Chart).ToList()
+        f.chk_spglist0.Checked = True
+        f.JinryoMainForm.mSearch()
+        Assert.DoesNotContain(Mine, charts())
+        f.chk_spglist1.Checked = True
+        f.JinryoMainForm.mSearch()
+        Assert.Equal({Mine}, charts().ToArray())
+    End Sub
+
     <Theory>
     <InlineData("1")>
     <InlineData("0")>

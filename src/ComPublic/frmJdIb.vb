@@ -55,6 +55,7 @@ Namespace Global.ComPublic
                 If Strings.Left(fromYmd, 6) <> Strings.Left(day, 6) Then fromYmd = Strings.Left(day, 6) & "01"
             End If
             Dim pending As New Dictionary(Of String, HashSet(Of String))
+            Dim states = StateFilters()
             lvList.BeginUpdate()
             lvList.Items.Clear()
             For Each r As DataRow In rows.Rows
@@ -62,6 +63,10 @@ Namespace Global.ComPublic
                 If tag <> "" Then
                     If Not pending.ContainsKey(saup) Then pending(saup) = ChartsWithOrders(saup, fromYmd, day, If(tag = "PICKUP", "jy_pudate", "jy_actdate"))
                     If Not pending(saup).Contains(Trim(r("it_chart") & "")) Then Continue For
+                End If
+                If states.Count > 0 Then
+                    Dim flags = Global.dradeLor.modDataSeek.GetDic_PState(Trim(r("it_chart") & ""), Trim(r("it_ibymd") & ""), day)
+                    If Not states.Any(Function(k) flags.ContainsKey(k) AndAlso flags(k) = "1") Then Continue For
                 End If
                 Dim jd As New JdIbRecord With {
                     .Saup = saup, .Chart = Trim(r("it_chart") & ""), .Yuhyung = Trim(r("it_yuhyung") & ""), .Jinchal = Trim(r("it_jinchal") & ""),
@@ -75,6 +80,17 @@ Namespace Global.ComPublic
             lvList.EndUpdate()
             SetColor_BsDataExists(day)
         End Sub
+
+        ''' <summary>The patient states ticked in the host screen's filter boxes (chk_spglist0-5 are states 1-6); none when it has no such boxes.</summary>
+        Private Function StateFilters() As List(Of Integer)
+            Dim r As New List(Of Integer)
+            For i As Integer = 0 To 5
+                Dim p = If(Public_Main Is Nothing, Nothing, Public_Main.GetType().GetProperty("chk_spglist" & i))
+                Dim chk = If(p Is Nothing, Nothing, TryCast(p.GetValue(Public_Main), CheckBox))
+                If chk IsNot Nothing AndAlso chk.Checked Then r.Add(i + 1)
+            Next
+            Return r
+        End Function
 
         Private Shared Function AgeOf(birthday As String, day As String) As String
             If Len(birthday) <> 8 OrElse Not IsNumeric(birthday) Then Return ""

@@ -99,15 +99,35 @@ Namespace DevComponents.Editors.DateTimeAdv
 
         Public Overrides Property Text As String
             Get
+                If _empty Then Return ""
                 ' Short (the default) shows the date as the product's ko-KR machines do, e.g. 2024-01-05.
                 If _format = eDateTimePickerFormat.Short Then Return Value.ToString("yyyy-MM-dd")
                 Return MyBase.Text
             End Get
             Set(value As String)
                 Dim d As Date
-                If Date.TryParse(value, d) Then Me.Value = d
+                If Date.TryParse(value, d) Then
+                    SetEmpty(False)
+                    Me.Value = d
+                ElseIf Trim(value) = "" AndAlso AllowEmptyState Then
+                    SetEmpty(True)
+                End If
             End Set
         End Property
+
+        ' The empty state (AllowEmptyState): no date, shown blank, until a date is set or picked.
+        Private _empty As Boolean
+
+        Private Sub SetEmpty(empty As Boolean)
+            _empty = empty
+            MyBase.CustomFormat = " "
+            MyBase.Format = If(empty, DateTimePickerFormat.Custom, DateTimePickerFormat.Long)
+        End Sub
+
+        Protected Overrides Sub OnValueChanged(e As EventArgs)
+            If _empty Then SetEmpty(False)
+            MyBase.OnValueChanged(e)
+        End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub

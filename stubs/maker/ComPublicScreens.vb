@@ -37,7 +37,7 @@ Namespace Global.ComPublic
             ShowArgs("CodeRecord2", chk, nurseString1, nurseString2)
         End Sub
         Public Sub mSearch()
-            ShowArgs("mSearch", If(ImportantOnly, "중요간호기록만", ""))
+            If ImportantOnly Then ShowArgs("mSearch", "중요간호기록만")
         End Sub
         Public Sub mSave(Optional a As Boolean = False, Optional nextSave As Boolean = False)
             EditExists = False
