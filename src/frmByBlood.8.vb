@@ -55,11 +55,8 @@ Partial Public Class frmByBlood
 
         If SetupChecking(pMethod, Maesu, barPrinter, LKey.Weibgu, rePrint) = False Then Exit Sub
 
-        Dim cmd As New MySqlCommand("SELECT bar_barcode, bar_samplemyung, bar_midcode FROM " & modCommon.WSREC.DBDir & ".barlist WHERE bar_ymd = @ymd AND bar_barno = @barno", modCommon.myCon)
-        cmd.Parameters.AddWithValue("@ymd", If(LKey.Ymd, ""))
-        cmd.Parameters.AddWithValue("@barno", If(barNo, ""))
-        Dim iDt As New DataTable
-        iDt.Load(cmd.ExecuteReader())
+        Dim iDt As DataTable = modCommon.CmdTable("SELECT bar_barcode, bar_samplemyung, bar_midcode FROM " & modCommon.WSREC.DBDir & ".barlist WHERE bar_ymd = @ymd AND bar_barno = @barno",
+                                                  "@ymd", LKey.Ymd, "@barno", barNo)
         If iDt.Rows.Count = 0 Then Exit Sub
 
         Dim Label As String = Trim(LKey.Suname) & " " & Trim(LKey.Sex) & "/" & Trim(LKey.Nai) & " " & Trim(LKey.Chart) & vbCrLf &

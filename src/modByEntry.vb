@@ -1389,10 +1389,7 @@ LOOP_END:
     ''' Returns the decrypted wj_jumin and sets Sex from wj_sex. Both are empty when the chart is not found.
     ''' </summary>
     Public Function wjJuminSeek(Chart As String, Optional ByRef Sex As String = "") As String
-        Dim cmd As New MySql.Data.MySqlClient.MySqlCommand("SELECT " & Decryptsql("wj_jumin", "wj_jumin") & ", wj_enctype, wj_sex FROM " & WSREC.DBDir & ".wj WHERE wj_chart = @chart", myCon)
-        cmd.Parameters.AddWithValue("@chart", If(Chart, ""))
-        Dim DR As New DataTable
-        DR.Load(cmd.ExecuteReader())
+        Dim DR As DataTable = CmdTable("SELECT " & Decryptsql("wj_jumin", "wj_jumin") & ", wj_enctype, wj_sex FROM " & WSREC.DBDir & ".wj WHERE wj_chart = @chart", "@chart", Chart)
         If DR.Rows.Count = 0 Then Sex = "" : Return ""
         Sex = Trim(DR.Rows(0)("wj_sex") & "")
         Return DecryptValue(Trim(DR.Rows(0)("wj_jumin") & ""), Trim(DR.Rows(0)("wj_enctype") & ""))
@@ -1403,11 +1400,8 @@ LOOP_END:
     ''' mother's), so that the name has to tell them apart; otherwise "0".
     ''' </summary>
     Public Function BabyCheck(Jumin As String, Ymd As String) As String
-        Dim cmd As New MySql.Data.MySqlClient.MySqlCommand("SELECT " & Decryptsql("wj_jumin", "wj_jumin") & ", wj_enctype FROM " & WSREC.DBDir & ".wj WHERE wj_birthday = @birthday AND wj_fymd <= @ymd", myCon)
-        cmd.Parameters.AddWithValue("@birthday", birthDaySeek(Jumin))
-        cmd.Parameters.AddWithValue("@ymd", If(Ymd, ""))
-        Dim DR As New DataTable
-        DR.Load(cmd.ExecuteReader())
+        Dim DR As DataTable = CmdTable("SELECT " & Decryptsql("wj_jumin", "wj_jumin") & ", wj_enctype FROM " & WSREC.DBDir & ".wj WHERE wj_birthday = @birthday AND wj_fymd <= @ymd",
+                                       "@birthday", birthDaySeek(Jumin), "@ymd", Ymd)
         Dim n = DR.AsEnumerable().Count(Function(r) DecryptValue(Trim(r("wj_jumin") & ""), Trim(r("wj_enctype") & "")) = Jumin)
         Return If(n > 1, "1", "0")
     End Function

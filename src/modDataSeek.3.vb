@@ -487,19 +487,13 @@ ORDER BY ya_ymd DESC "
 
 
     ''' <summary>
-    ''' "Y" followed by doctor_saup (2) and doctor_kwamok of the doctor row active on Ymd, or "N" when there is none.
+    ''' "Y" followed by doctor_saup (2) and doctor_kwamok of the doctor row active on Ymd (SaupRead, JinchalKwamokSeek),
+    ''' or "N" when there is none.
     ''' </summary>
     Public Function JinchalCheck2(ByVal Jinchal As String, ByVal Ymd As String, ByVal Jr5 As String, ByVal Jr6 As String, Optional ByVal Gubun As String = "", Optional ByVal Etc As String = "") As String
-        Dim cmd As New MySqlCommand("SELECT doctor_saup, doctor_kwamok FROM " & WSREC.DBDir & ".doctor
-                WHERE doctor_code = @jinchal
-                  AND ((doctor_jungji = '' AND doctor_ymd <= @ymd) OR (doctor_jungji <> '' AND doctor_ymd <= @ymd AND doctor_jungji >= @ymd))
-                ORDER BY doctor_ymd DESC LIMIT 1", myCon)
-        cmd.Parameters.AddWithValue("@jinchal", If(Jinchal, ""))
-        cmd.Parameters.AddWithValue("@ymd", If(Ymd, ""))
-        Using dtRead As MySqlDataReader = cmd.ExecuteReader()
-            If Not dtRead.Read() Then Return "N"
-            Return "Y" & Left(Trim(dtRead("doctor_saup") & "") & "  ", 2) & Trim(dtRead("doctor_kwamok") & "")
-        End Using
+        Dim Saup As String = SaupRead(Jinchal, Ymd)
+        If Left(Saup, 1) <> "Y" Then Return "N"
+        Return "Y" & Left(Mid(Saup, 2) & "  ", 2) & JinchalKwamokSeek(Jinchal, Ymd)
     End Function
 
     ''' <summary>
@@ -507,13 +501,9 @@ ORDER BY ya_ymd DESC "
     ''' </summary>
     Public Function GetDic_PState(ByVal Chart As String, ByVal Ibymd As String, ByVal Ymd As String) As Dictionary(Of Integer, String)
         Dim rtn As New Dictionary(Of Integer, String)
-        Dim cmd As New MySqlCommand("SELECT ps_value FROM " & WSREC.DBDir & ".patientstate
+        Dim value As String = CmdScalar("SELECT ps_value FROM " & WSREC.DBDir & ".patientstate
                 WHERE ps_chart = @chart AND ps_ibymd = @ibymd AND ps_ymd <= @ymd
-                ORDER BY ps_ymd DESC LIMIT 1", myCon)
-        cmd.Parameters.AddWithValue("@chart", If(Chart, ""))
-        cmd.Parameters.AddWithValue("@ibymd", If(Ibymd, ""))
-        cmd.Parameters.AddWithValue("@ymd", If(Ymd, ""))
-        Dim value As String = Trim(cmd.ExecuteScalar() & "")
+                ORDER BY ps_ymd DESC LIMIT 1", "@chart", Chart, "@ibymd", Ibymd, "@ymd", Ymd)
         For i As Integer = 1 To Len(value)
             rtn.Add(i, Mid(value, i, 1))
         Next
