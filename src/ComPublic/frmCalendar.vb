@@ -65,7 +65,7 @@ Namespace Global.ComPublic
             If Trim(jr.Chart) = "" OrElse Trim(jr.Saup) = "" Then Exit Sub
             Dim db = If(DBNAME <> "", DBNAME, If(Hanbang, WSREC.MisDir, WSREC.JinryoDir)) & jr.Saup
             Try
-                For Each r As DataRow In OrderDb.Rows("SELECT DISTINCT jr_ymd FROM `" & db & "`.`" & JRTABLE & Format(dt_Ymd.Value, "yyyyMM") & "`" &
+                For Each r As DataRow In CmdTable("SELECT DISTINCT jr_ymd FROM `" & db & "`.`" & JRTABLE & Format(dt_Ymd.Value, "yyyyMM") & "`" &
                                                       " WHERE jr_chart = @chart AND jr_dc <> '1'", "@chart", jr.Chart).Rows
                     Dim d As Date
                     If Date.TryParseExact(Trim(r(0) & ""), "yyyyMMdd", Nothing, Globalization.DateTimeStyles.None, d) Then calMonth.AddBoldedDate(d)

@@ -48,7 +48,7 @@ Namespace Global.ComPublic
             Dim sql = "SELECT it_auto, it_saup, it_chart, it_yuhyung, it_jinchal, it_ibymd, it_teymd, it_bscode, wj_suname, wj_sex, wj_birthday" &
                       " FROM `" & WSREC.DBDir & "`.it LEFT JOIN `" & WSREC.DBDir & "`.wj ON wj_chart = it_chart" &
                       " WHERE it_ibymd <= @ymd AND (it_teymd = '' OR it_teymd >= @ymd) ORDER BY it_bscode, it_chart"
-            Dim rows = OrderDb.Rows(sql, "@ymd", day)
+            Dim rows = CmdTable(sql, "@ymd", day)
             Dim fromYmd = day
             If tag = "PICKUP" AndAlso PubSetting IsNot Nothing AndAlso PubSetting.SearchDays > 1 Then
                 fromYmd = Format(Date.ParseExact(day, "yyyyMMdd", Nothing).AddDays(1 - PubSetting.SearchDays), "yyyyMMdd")
@@ -104,7 +104,7 @@ Namespace Global.ComPublic
                       " WHERE jr_ymd BETWEEN @from AND @to AND jr_dc <> '1' AND jy_dc <> '1'" & If(emptyCol = "", "", " AND " & emptyCol & " = ''")
             Dim charts As New HashSet(Of String)
             Try
-                For Each r As DataRow In OrderDb.Rows(sql, "@from", fromYmd, "@to", toYmd).Rows
+                For Each r As DataRow In CmdTable(sql, "@from", fromYmd, "@to", toYmd).Rows
                     charts.Add(Trim(r(0) & ""))
                 Next
             Catch ex As MySqlException When ex.Number = 1146 ' no orders that month yet

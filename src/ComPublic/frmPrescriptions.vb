@@ -130,7 +130,7 @@ Namespace Global.ComPublic
 
         Private Function DayOrders(chart As String, ymd As String) As DataTable
             Try
-                Return Rows("SELECT jy_auto, jy_yscode, jy_myung, jy_ilto, jy_haesu, jy_chongto, jy_yongbup, jy_dc, jy_pudate, jy_actdate" &
+                Return CmdTable("SELECT jy_auto, jy_yscode, jy_myung, jy_ilto, jy_haesu, jy_chongto, jy_yongbup, jy_dc, jy_pudate, jy_actdate" &
                             " FROM " & Tbl(JYTABLE, ymd) & " JOIN " & Tbl(JRTABLE, ymd) & " ON jr_auto = jy_jrauto" &
                             " WHERE jr_chart = @chart AND jr_ymd = @ymd AND jr_dc <> '1' ORDER BY jy_dup, jy_auto",
                             "@chart", chart, "@ymd", ymd)
@@ -202,10 +202,10 @@ Namespace Global.ComPublic
 
             Dim jrFind = "SELECT jr_auto FROM " & Tbl(JRTABLE, ymd) & " WHERE jr_saup = @saup AND jr_weibgu = @weibgu AND jr_chart = @chart" &
                          " AND jr_yuhyung = @yuhyung AND jr_jinchal = @jinchal AND jr_ymd = @ymd AND jr_dc <> '1' ORDER BY jr_auto DESC LIMIT 1"
-            Dim found = Rows(jrFind, "@saup", JR.Saup, "@weibgu", JR.Weibgu, "@chart", JR.Chart, "@yuhyung", JR.Yuhyung, "@jinchal", JR.Jinchal, "@ymd", ymd)
+            Dim found = CmdTable(jrFind, "@saup", JR.Saup, "@weibgu", JR.Weibgu, "@chart", JR.Chart, "@yuhyung", JR.Yuhyung, "@jinchal", JR.Jinchal, "@ymd", ymd)
             If found.Rows.Count = 0 Then
                 Global.dradeLor.modDataSeek.jrTableInsert(db, JR, jrTbl, signAuto, docSignAuto)
-                found = Rows(jrFind, "@saup", JR.Saup, "@weibgu", JR.Weibgu, "@chart", JR.Chart, "@yuhyung", JR.Yuhyung, "@jinchal", JR.Jinchal, "@ymd", ymd)
+                found = CmdTable(jrFind, "@saup", JR.Saup, "@weibgu", JR.Weibgu, "@chart", JR.Chart, "@yuhyung", JR.Yuhyung, "@jinchal", JR.Jinchal, "@ymd", ymd)
                 If found.Rows.Count = 0 Then Return False
                 JR.Auto = found.Rows(0)(0)
             Else
@@ -223,10 +223,10 @@ Namespace Global.ComPublic
                 Dim auto = Val(sh.Cells(r, C_CODE).Tag & "")
                 If auto = 0 Then
                     Global.dradeLor.modDataSeek.jyTableInsert(db, JR, jy, jyTbl, pJinchal, signAuto, docSignAuto, user.ID, 0, Hanbang)
-                    auto = Val(Rows("SELECT LAST_INSERT_ID()").Rows(0)(0) & "")
+                    auto = Val(CmdTable("SELECT LAST_INSERT_ID()").Rows(0)(0) & "")
                 Else
                     ' The saved values become the previous ones, so the order's change history is kept.
-                    Dim prev = Rows("SELECT jy_ilto, jy_haesu, jy_chongto, jy_yongbup, jy_etc22 FROM " & Tbl(JYTABLE, ymd) & " WHERE jy_auto = @auto", "@auto", auto)
+                    Dim prev = CmdTable("SELECT jy_ilto, jy_haesu, jy_chongto, jy_yongbup, jy_etc22 FROM " & Tbl(JYTABLE, ymd) & " WHERE jy_auto = @auto", "@auto", auto)
                     If prev.Rows.Count > 0 Then
                         jy.pIlto = Val(prev.Rows(0)(0) & "") : jy.pHaesu = Val(prev.Rows(0)(1) & "") : jy.pChongto = Val(prev.Rows(0)(2) & "")
                         jy.pYongbup = Trim(prev.Rows(0)(3) & "") : jy.OrderListStr = Trim(prev.Rows(0)(4) & "")
@@ -235,7 +235,7 @@ Namespace Global.ComPublic
                     Global.dradeLor.modDataSeek.jyTableUpdate(db, JR, jy, True, jyTbl, "sy" & Strings.Left(ymd, 6), "병동등록", pJinchal, signAuto, docSignAuto, user,
                                               True, True, False, Hanbang, dto.SaveGubun, dto.JdTabTag)
                 End If
-                Exec("UPDATE " & Tbl(JYTABLE, ymd) & " SET jy_dc = @dc WHERE jy_auto = @auto",
+                CmdExecute("UPDATE " & Tbl(JYTABLE, ymd) & " SET jy_dc = @dc WHERE jy_auto = @auto",
                      "@dc", If(IsChecked(sh, r, C_DC), "1", "0"), "@auto", auto)
                 sh.Cells(r, C_CODE).Tag = auto
             Next
@@ -267,7 +267,7 @@ Namespace Global.ComPublic
             End If
             Dim user As pelnodexVarSetup.clsVarSetup.userRecord = Main.GetUsrR()
             For Each a In autos
-                Exec("UPDATE " & Tbl(JYTABLE, curYmd) & " SET " & dateCol & " = DATE_FORMAT(now(),'%Y%m%d%H%i%s'), " & userCol & " = @user" &
+                CmdExecute("UPDATE " & Tbl(JYTABLE, curYmd) & " SET " & dateCol & " = DATE_FORMAT(now(),'%Y%m%d%H%i%s'), " & userCol & " = @user" &
                      " WHERE jy_auto = @auto AND " & dateCol & " = ''", "@user", user.ID, "@auto", a)
             Next
             Return True
@@ -279,10 +279,10 @@ Namespace Global.ComPublic
             curJr = JR
             Dim user As pelnodexVarSetup.clsVarSetup.userRecord = Main.GetUsrR()
             Try
-                Exec("UPDATE " & Tbl(JYTABLE, ymd) & " JOIN " & Tbl(JRTABLE, ymd) & " ON jr_auto = jy_jrauto" &
+                CmdExecute("UPDATE " & Tbl(JYTABLE, ymd) & " JOIN " & Tbl(JRTABLE, ymd) & " ON jr_auto = jy_jrauto" &
                      " SET jy_dc = '1', jy_dcdate = DATE_FORMAT(now(),'%Y%m%d%H%i%s'), jy_dcuser = @user" &
                      " WHERE jr_chart = @chart AND jr_ymd = @ymd AND jr_dc <> '1'", "@user", user.ID, "@chart", JR.Chart, "@ymd", ymd)
-                Exec("UPDATE " & Tbl(JRTABLE, ymd) & " SET jr_dc = '1', jr_dcdate = DATE_FORMAT(now(),'%Y%m%d%H%i%s'), jr_dcuser = @user" &
+                CmdExecute("UPDATE " & Tbl(JRTABLE, ymd) & " SET jr_dc = '1', jr_dcdate = DATE_FORMAT(now(),'%Y%m%d%H%i%s'), jr_dcuser = @user" &
                      " WHERE jr_chart = @chart AND jr_ymd = @ymd AND jr_dc <> '1'", "@user", user.ID, "@chart", JR.Chart, "@ymd", ymd)
             Catch ex As MySqlException When ex.Number = 1146
                 Return False
