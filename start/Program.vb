@@ -31,7 +31,7 @@ Public Module Program
         Dim Chart As String = "", Yuhyung As String = "", Ibymd As String = "", Jinchal As String = "", Teymd As String = ""
         If 인자.Length > 2 Then
             Chart = 인자(2)
-            Dim cmd As New MySqlCommand("SELECT * FROM it WHERE it_chart = @chart ORDER BY it_ibymd DESC LIMIT 1", myCon)
+            Dim cmd As New MySqlCommand("SELECT * FROM " & WSREC.DBDir & ".it WHERE it_chart = @chart ORDER BY it_ibymd DESC LIMIT 1", myCon)
             cmd.Parameters.AddWithValue("@chart", Chart)
             Dim dt As New DataTable
             dt.Load(cmd.ExecuteReader())
@@ -88,7 +88,7 @@ Public Module Program
 
     ''' <summary>The member row of this ID as a userRecord; False when there is none.</summary>
     Public Function ReadUser(id As String, ByRef usr As clsVarSetup.userRecord) As Boolean
-        Dim cmd As New MySqlCommand("SELECT * FROM member WHERE user_id = @id", myCon)
+        Dim cmd As New MySqlCommand("SELECT * FROM " & WSREC.DBDir & ".member WHERE user_id = @id", myCon)
         cmd.Parameters.AddWithValue("@id", id)
         Dim dt As New DataTable
         dt.Load(cmd.ExecuteReader())

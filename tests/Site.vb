@@ -18,8 +18,6 @@ Public Module Site
 
     Public Function User(Optional id As String = "admin") As userRecord
         Open()
-        ' The module's My_SELECT leaves myCon in the last database it read; the start program reads the user on cs2002.
-        myCon.ChangeDatabase(WSREC.DBDir)
         Dim u As New userRecord
         Assert.True(Program.ReadUser(id, u), "member " & id)
         Return u
@@ -27,12 +25,7 @@ Public Module Site
 
     ''' <summary>First column of the first row, or Nothing.</summary>
     Public Function Scalar(sql As String, ParamArray args() As Object) As Object
-        Open()
-        Using cmd As New MySqlCommand(sql, myCon.Clone())
-            cmd.Connection.Open()
-            For i As Integer = 0 To args.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, args(i))
-            Next
+        Using cmd = Command(sql, args)
             Dim v = cmd.ExecuteScalar()
             cmd.Connection.Close()
             Return If(IsDBNull(v), Nothing, v)
@@ -40,16 +33,22 @@ Public Module Site
     End Function
 
     Public Sub Exec(sql As String, ParamArray args() As Object)
-        Open()
-        Using cmd As New MySqlCommand(sql, myCon.Clone())
-            cmd.Connection.Open()
-            For i As Integer = 0 To args.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, args(i))
-            Next
+        Using cmd = Command(sql, args)
             cmd.ExecuteNonQuery()
             cmd.Connection.Close()
         End Using
     End Sub
+
+    ''' <summary>The statement on a connection of its own (opened), with args as @p0, @p1 ...</summary>
+    Private Function Command(sql As String, args() As Object) As MySqlCommand
+        Open()
+        Dim cmd As New MySqlCommand(sql, myCon.Clone())
+        cmd.Connection.Open()
+        For i As Integer = 0 To args.Length - 1
+            cmd.Parameters.AddWithValue("@p" & i, args(i))
+        Next
+        Return cmd
+    End Function
 
     Public Function OpenForm(Of T As Form)() As T
         Return Application.OpenForms.OfType(Of T)().FirstOrDefault()
