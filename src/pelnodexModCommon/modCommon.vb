@@ -52,10 +52,17 @@ Namespace Global.pelnodexModCommon
 
         ''' <summary>Runs the query in database db and returns its rows; an empty table when it fails.</summary>
         Public Function My_SELECT(con As MySqlConnection, sql As String, Optional db As String = "") As DataTable
+            Return FillTable(Function()
+                                 UseDb(con, db)
+                                 Return New MySqlCommand(sql, con)
+                             End Function, sql)
+        End Function
+
+        ''' <summary>The rows of the command that make gives; an empty table (the error logged) when it fails.</summary>
+        Private Function FillTable(make As Func(Of MySqlCommand), sql As String) As DataTable
             Dim dt As New DataTable
             Try
-                UseDb(con, db)
-                Using da As New MySqlDataAdapter(New MySqlCommand(sql, con))
+                Using da As New MySqlDataAdapter(make())
                     da.Fill(dt)
                 End Using
             Catch ex As MySqlException
@@ -108,15 +115,7 @@ Namespace Global.pelnodexModCommon
         End Function
 
         Private Function DpTable(con As MySqlConnection, sql As String, param As Object, db As String) As DataTable
-            Dim dt As New DataTable
-            Try
-                Using da As New MySqlDataAdapter(DpCommand(con, sql, param, db))
-                    da.Fill(dt)
-                End Using
-            Catch ex As MySqlException
-                SqlError(ex, sql)
-            End Try
-            Return dt
+            Return FillTable(Function() DpCommand(con, sql, param, db), sql)
         End Function
 
         ''' <summary>
@@ -190,15 +189,7 @@ Namespace Global.pelnodexModCommon
 
         ''' <summary>The rows of the query; an empty table when it fails.</summary>
         Friend Function CmdTable(sql As String, ParamArray nameValues() As Object) As DataTable
-            Dim dt As New DataTable
-            Try
-                Using da As New MySqlDataAdapter(Cmd(sql, nameValues))
-                    da.Fill(dt)
-                End Using
-            Catch ex As MySqlException
-                SqlError(ex, sql)
-            End Try
-            Return dt
+            Return FillTable(Function() Cmd(sql, nameValues), sql)
         End Function
 
         ''' <summary>Runs the statement: the new AUTO_INCREMENT key (-1 when it fails).</summary>
