@@ -882,12 +882,7 @@ Partial Public Class frmByEntry
     ''' </summary>
     Private Sub btn_Font_Save_Click(sender As Object, e As EventArgs) Handles btn_Font_Save.Click
         If Trim(Claim.Chart) = "" OrElse rtfText IsNot txt_WardMemo Then Exit Sub
-        Dim cmd As New MySqlCommand("UPDATE " & WSREC.DBDir & "." & Tbl("sjc") & " SET sjc_jc = @jc, sjc_rtf = @rtf WHERE sjc_index = '1' AND sjc_chart = @chart", myCon)
-        cmd.Parameters.AddWithValue("@jc", RTrim(txt_WardMemo.Text)) : cmd.Parameters.AddWithValue("@rtf", txt_WardMemo.Rtf) : cmd.Parameters.AddWithValue("@chart", Claim.Chart)
-        If cmd.ExecuteNonQuery() = 0 Then
-            cmd.CommandText = "INSERT INTO " & WSREC.DBDir & "." & Tbl("sjc") & " (sjc_index, sjc_chart, sjc_jc, sjc_rtf, sjc_etc1, sjc_etc2, sjc_etc3) VALUES ('1', @chart, @jc, @rtf, '', '', '')"
-            cmd.ExecuteNonQuery()
-        End If
+        SjcSave(Claim.Chart)
         Msg("병동메모가 저장되었습니다.", MessageBoxButtons.OK, 1, "")
     End Sub
 #End Region

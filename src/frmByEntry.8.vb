@@ -238,36 +238,9 @@ NextProcess:
         End If
         '2010.10.26
         If JinryoSave Then
-            ' The memo is stored twice: as right-trimmed plain text and as RTF. Both pass through
-            ' SqlStr before being put into the SQL text.
-            Dim mMemo As String = modCommon.SqlStr(modCommon.GetStr(RTrim(Me.txt_WardMemo.Text), 0), 0)
-            Dim mRtf As String = modCommon.SqlStr(Me.txt_WardMemo.Rtf, 0)
-
-            Dim tmpTable As String
-            ' HANBANG decides which memo table is used: hsjc or sjc.
-            tmpTable = IIf(HANBANG, "hsjc", "sjc")
+            SjcSave(JR.Chart)
 
             Dim mSql As String
-            mSql = "SELECT sjc_chart FROM " & tmpTable
-            mSql = mSql & " WHERE sjc_index = '1' "
-            mSql = mSql & " AND sjc_chart = '" & modCommon.SqlStr(JR.Chart, 0) & "'   "
-            ' Each chart keeps one memo row, under sjc_index '1'. It is inserted when missing and
-            ' updated otherwise.
-            If My_SELECT(myCon, mSql, WSREC.DBDir).Rows.Count = 0 Then
-                mSql = " REPLACE INTO " & tmpTable
-                mSql = mSql & " ( sjc_index, sjc_chart, sjc_jc, sjc_rtf, sjc_etc1, sjc_etc2, sjc_etc3 ) "
-                mSql = mSql & " VALUES "
-                mSql = mSql & " ( '1', '" & modCommon.SqlStr(JR.Chart, 0) & "' , '" & mMemo & "', '" & mRtf & "', '', '', '' ) "
-                My_EXECUTE(myCon, mSql, WSREC.DBDir)
-            Else
-                mSql = "UPDATE " & tmpTable & " SET "
-                mSql = mSql & " sjc_jc = '" & mMemo & "', "
-                mSql = mSql & " sjc_rtf = '" & mRtf & "' "
-                mSql = mSql & " WHERE sjc_index = '1' "
-                mSql = mSql & " AND sjc_chart = '" & modCommon.SqlStr(JR.Chart, 0) & "' "
-                My_EXECUTE(myCon, mSql, WSREC.DBDir)
-            End If
-
             '2010.10.26
             Dim argList As New List(Of String) From {
                 If(Me.chk_chkList0.Checked, "1", "0"),
@@ -290,6 +263,39 @@ NextProcess:
             '2010.10.26
         End If
     End Function
+
+    ''' <summary>The ward memo of the chart (sjc/hsjc index 1), inserted or updated.</summary>
+    Private Sub SjcSave(ByVal Chart As String)
+        ' The memo is stored twice: as right-trimmed plain text and as RTF. Both pass through
+        ' SqlStr before being put into the SQL text.
+        Dim mMemo As String = modCommon.SqlStr(modCommon.GetStr(RTrim(Me.txt_WardMemo.Text), 0), 0)
+        Dim mRtf As String = modCommon.SqlStr(Me.txt_WardMemo.Rtf, 0)
+
+        Dim tmpTable As String
+        ' HANBANG decides which memo table is used: hsjc or sjc.
+        tmpTable = IIf(HANBANG, "hsjc", "sjc")
+
+        Dim mSql As String
+        mSql = "SELECT sjc_chart FROM " & tmpTable
+        mSql = mSql & " WHERE sjc_index = '1' "
+        mSql = mSql & " AND sjc_chart = '" & modCommon.SqlStr(Chart, 0) & "'   "
+        ' Each chart keeps one memo row, under sjc_index '1'. It is inserted when missing and
+        ' updated otherwise.
+        If My_SELECT(myCon, mSql, WSREC.DBDir).Rows.Count = 0 Then
+            mSql = " REPLACE INTO " & tmpTable
+            mSql = mSql & " ( sjc_index, sjc_chart, sjc_jc, sjc_rtf, sjc_etc1, sjc_etc2, sjc_etc3 ) "
+            mSql = mSql & " VALUES "
+            mSql = mSql & " ( '1', '" & modCommon.SqlStr(Chart, 0) & "' , '" & mMemo & "', '" & mRtf & "', '', '', '' ) "
+            My_EXECUTE(myCon, mSql, WSREC.DBDir)
+        Else
+            mSql = "UPDATE " & tmpTable & " SET "
+            mSql = mSql & " sjc_jc = '" & mMemo & "', "
+            mSql = mSql & " sjc_rtf = '" & mRtf & "' "
+            mSql = mSql & " WHERE sjc_index = '1' "
+            mSql = mSql & " AND sjc_chart = '" & modCommon.SqlStr(Chart, 0) & "' "
+            My_EXECUTE(myCon, mSql, WSREC.DBDir)
+        End If
+    End Sub
 
     Public Function jrRecordSetting(ByRef ojrR As jrRecord, Ymd As String, Jinchal As String, ByRef Gigan As Integer _
             , ByVal saveGubun As Integer, ByVal daegiYn As Boolean) As Boolean
