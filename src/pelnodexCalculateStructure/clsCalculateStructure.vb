@@ -286,12 +286,4 @@ Namespace Global.pelnodexCalculateStructure
 
     End Class
 
-    ''' <summary>Imported by the files; nothing in it is used.</summary>
-    Friend Module strStructure
-    End Module
-
-    ''' <summary>Imported by the files; nothing in it is used.</summary>
-    Friend Module EFreqType
-    End Module
-
 End Namespace

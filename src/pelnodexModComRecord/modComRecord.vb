@@ -36,24 +36,6 @@ Namespace Global.pelnodexModComRecord
             Public hCode, Outage, Joje As String
         End Structure
 
-        ''' <summary>Imported by the files; nothing in it is used.</summary>
-        Friend Class common
-        End Class
-
-    End Module
-
-    ' Imported by the files; nothing in them is used.
-    Friend Module mdlComRecord
-    End Module
-    Friend Module clsWonmuRecord
-    End Module
-    Friend Module clsBuDawRecord
-    End Module
-    Friend Module clsBild
-    End Module
-    Friend Module clsBaByhBase
-    End Module
-    Friend Module clsSPREAD
     End Module
 
 End Namespace

@@ -25,10 +25,6 @@ Namespace Global.pelnodexModCommon
         ''' <summary>The key of the resident-number columns (Encryptsql/Decryptsql); the host sets it from its settings.</summary>
         Public EncKey As String = ""
 
-        ''' <summary>Holds nothing the module uses; imported by name.</summary>
-        Public Class DbConnect
-        End Class
-
         Private Function LocalIp() As String
             Try
                 For Each a In Net.Dns.GetHostAddresses(Net.Dns.GetHostName())

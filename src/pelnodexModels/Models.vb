@@ -1,5 +1,5 @@
 ' Stands in for the maker's shared library pelnodexModels (also named cspModels): the row models that
-' DpQuery fills (a column xx_name goes to the property Name) and the namespaces the files import.
+' DpQuery fills (a column xx_name goes to the property Name).
 ' Only the properties the module's files use.
 Namespace Global.pelnodexModels
 
@@ -7,16 +7,6 @@ Namespace Global.pelnodexModels
     Public Class PojcSjc
         Public Property Jc As String
     End Class
-
-    ' Imported by the files; nothing in them is used.
-    Friend Module modelEMR
-    End Module
-    Friend Module mdlMain
-    End Module
-    Friend Module ModEMRByEntry
-    End Module
-    Friend Module Cs9999
-    End Module
 
 End Namespace
 
@@ -34,9 +24,6 @@ Namespace Global.pelnodexModels.Cs2002
     Public Class Jk
         Public Property GHcheck As String
     End Class
-
-    Friend Module clsTable
-    End Module
 
 End Namespace
 
@@ -72,38 +59,4 @@ Namespace Global.pelnodexModels.Jinryo
         Public Property [Date] As String
     End Class
 
-End Namespace
-
-' The namespaces below are imported by the files; nothing in them is used.
-Namespace Global.pelnodexModels.repositories
-    Friend Module Repositories
-    End Module
-End Namespace
-
-Namespace Global.pelnodexModels.pelnodexClass
-    Friend Module CS
-    End Module
-End Namespace
-
-Namespace Global.pelnodexModels.My
-    Friend Module Resources
-    End Module
-End Namespace
-
-Namespace Global.pelnodexModels.EntryModels
-    Friend Module TreatmentFn
-    End Module
-    Friend Module OrderModels
-    End Module
-    Friend Module OrderFn
-    End Module
-    Friend Module OrderCodeFn
-    End Module
-    Friend Module Jinchal
-    End Module
-End Namespace
-
-Namespace Global.pelnodexModels.CalculateStructures
-    Friend Module MedicalSpecificClass
-    End Module
 End Namespace

@@ -60,12 +60,4 @@ Namespace Global.pelnodexVarSetup
 
     End Class
 
-    ''' <summary>Imported by the files; nothing in it is used.</summary>
-    Friend Module modVarSetup
-    End Module
-
-End Namespace
-
-' Imported by the files; nothing in it is used.
-Namespace Global.pelnodexVarSetup.Dataset
 End Namespace
