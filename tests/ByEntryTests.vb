@@ -16,11 +16,8 @@ Public Class ByEntryTests
     Public Sub New()
         Dim ib = Format(Date.Today.AddDays(-10), "yyyyMMdd")
         Clean()
-        Exec("INSERT INTO wj (wj_chart, wj_suname, wj_jumin, wj_sex, wj_birthday, wj_jinchal, wj_kwamok, wj_fymd, wj_lymd) VALUES (@p0, @p1, '7001011000001', '1', '19700101', '01', '01', @p2, @p2)", Mine, MyName, ib)
-        Exec("INSERT INTO bh (bh_chart, bh_yuhyung, bh_chymd, bh_jongbl, bh_saupkiho, bh_piboname) VALUES (@p0, '04', @p2, '1', '10000001', @p1)", Mine, MyName, ib)
-        Exec("INSERT INTO it (it_chart, it_saup, it_yuhyung, it_jinchal, it_kwamok, it_gubun, it_jongbl, it_ibymd, it_ibtime, it_teymd, it_bscode, it_byungsil) VALUES (@p0, '01', '04', '01', '01', '1', '1', @p1, '0900', '', '501', '501')", Mine, ib)
-        Exec("INSERT INTO ys (ys_code) VALUES (@p0)", Code)
-        Exec("INSERT INTO jk (jk_code, jk_ymd, jk_kormyung) VALUES (@p0, '20200101', '병동시험약')", Code)
+        AddInpatient(Mine, MyName, "7001011000001", "04", ib, "501")
+        TestCode(Code, "병동시험약")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -33,17 +30,11 @@ Public Class ByEntryTests
     End Sub
 
     Private Sub Clean()
-        For Each t In {"wj WHERE wj_chart", "bh WHERE bh_chart", "it WHERE it_chart", "sjc WHERE sjc_chart", "hsjc WHERE sjc_chart", "patientstate WHERE ps_chart"}
-            Exec("DELETE FROM " & t & " = @p0", Mine)
-        Next
-        Exec("DELETE FROM ys WHERE ys_code = @p0", Code)
-        Exec("DELETE FROM jk WHERE jk_code = @p0", Code)
+        RemovePatient(Mine)
+        TestCode(Code)
         For Each db In {"jinryo01", "hjinryo01"}
             For Each m In {Left(Today8, 6), Left(Earlier8, 6)}
-                If Scalar("SELECT COUNT(*) FROM information_schema.tables WHERE table_schema = @p0 AND table_name = @p1", db, "jr" & m) > 0 Then
-                    Exec("DELETE FROM " & db & ".jy" & m & " WHERE jy_chart = @p0", Mine)
-                    Exec("DELETE FROM " & db & ".jr" & m & " WHERE jr_chart = @p0", Mine)
-                End If
+                RemoveOrders(Mine, db, m)
             Next
         Next
     End Sub

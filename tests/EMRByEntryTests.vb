@@ -13,22 +13,13 @@ Public Class EMRByEntryTests
     Private ReadOnly Ib As String = Format(Date.Today.AddDays(-3), "yyyyMMdd")
 
     Public Sub New()
-        Cleanup()
-        Exec("INSERT INTO wj (wj_chart, wj_suname, wj_jumin, wj_sex, wj_birthday, wj_jinchal, wj_kwamok, wj_fymd, wj_lymd) VALUES (@p0, '김시험', '7001012000001', '2', '19700101', '01', '01', @p1, @p1)", MyChart, Ib)
-        Exec("INSERT INTO bh (bh_chart, bh_yuhyung, bh_chymd, bh_jongbl, bh_saupkiho, bh_piboname) VALUES (@p0, '00', @p1, '1', '10000002', '김시험')", MyChart, Ib)
-        Exec("INSERT INTO it (it_chart, it_saup, it_yuhyung, it_jinchal, it_kwamok, it_gubun, it_jongbl, it_ibymd, it_ibtime, it_teymd, it_bscode, it_byungsil) VALUES (@p0, '01', '00', '01', '01', '1', '1', @p1, '0900', '', '501', '501')", MyChart, Ib)
+        RemovePatient(MyChart)
+        AddInpatient(MyChart, "김시험", "7001012000001", "00", Ib, "501")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         dlg.Dispose()
-        Cleanup()
-    End Sub
-
-    Private Shared Sub Cleanup()
-        For Each t In {"wj|wj_chart", "bh|bh_chart", "it|it_chart", "sjc|sjc_chart", "po|po_chart", "patientstate|ps_chart"}
-            Dim p = t.Split("|"c)
-            Exec("DELETE FROM " & p(0) & " WHERE " & p(1) & " = @p0", MyChart)
-        Next
+        RemovePatient(MyChart)
     End Sub
 
     ''' <summary>EMRByEntry_Chart with the chart's latest admission, as the start program calls it.</summary>
@@ -39,13 +30,6 @@ Public Class EMRByEntryTests
         Dim f = OpenForm(Of frmEMRByEntry)()
         Assert.NotNull(f)
         Return f
-    End Function
-
-    ''' <summary>A control or field of a form, Friend ones included.</summary>
-    Private Shared Function Ctl(o As Object, name As String) As Object
-        Const all = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
-        Dim p = o.GetType().GetProperty(name, all)
-        Return If(p IsNot Nothing, p.GetValue(o), o.GetType().GetField(name, all).GetValue(o))
     End Function
 
     ''' <summary>Clicks a button (a control or a bar item) as the user does, raising its Click.</summary>
@@ -74,8 +58,8 @@ Public Class EMRByEntryTests
         Dim f = OpenOn(MyChart)
         f.txt_WardMemo.Text = "Fall risk, guardian stays"
         f.txt_WardMemo.Select(0, 4)
-        Click(Ctl(f, "btn_Font_B"))
-        Click(Ctl(f, "btnSave_stab_etc_Memo"))
+        Click(Member(f, "btn_Font_B"))
+        Click(Member(f, "btnSave_stab_etc_Memo"))
         Assert.Contains("병동메모가 저장되었습니다.", dlg.All)
         Assert.Equal("Fall risk, guardian stays", CStr(Scalar("SELECT sjc_jc FROM sjc WHERE sjc_index = '1' AND sjc_chart = @p0", MyChart)))
         Assert.Contains("\b", CStr(Scalar("SELECT sjc_rtf FROM sjc WHERE sjc_index = '1' AND sjc_chart = @p0", MyChart)))
@@ -95,8 +79,8 @@ Public Class EMRByEntryTests
         Dim opDay = Date.Today.AddDays(-2)
         f.txt_Diagnosis.Text = "대퇴골 골절"
         f.txt_Operation.Text = "관혈적 정복술"
-        CType(Ctl(f, "dt_Opymd"), DateTimePicker).Value = opDay
-        Click(Ctl(f, "btnSave_stab_Etc_Jindan"))
+        CType(Member(f, "dt_Opymd"), DateTimePicker).Value = opDay
+        Click(Member(f, "btnSave_stab_Etc_Jindan"))
         Assert.Contains("저장되었습니다", dlg.All)
         Dim where = " FROM po WHERE po_chart = @p0 AND po_ibymd = @p1"
         Assert.Equal("대퇴골 골절|관혈적 정복술|" & Format(opDay, "yyyyMMdd") & "|admin",
@@ -106,7 +90,7 @@ Public Class EMRByEntryTests
         f.mSearch(MyChart, "00", "01", Format(Date.Now, "yyyyMMdd"), Ib)
         Assert.Equal("대퇴골 골절", f.txt_Diagnosis.Text)
         f.txt_Diagnosis.Text = "대퇴골 경부 골절"
-        Click(Ctl(f, "btnSave_stab_Etc_Jindan"))
+        Click(Member(f, "btnSave_stab_Etc_Jindan"))
         Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*)" & where, MyChart, Ib)))
         Assert.Equal("대퇴골 경부 골절|admin", CStr(Scalar("SELECT CONCAT_WS('|', po_remark, po_upuser)" & where, MyChart, Ib)))
     End Sub
@@ -114,20 +98,20 @@ Public Class EMRByEntryTests
     <Fact>
     Public Sub J13_patient_state_flags_are_saved_and_the_list_refreshed()
         Dim f = OpenOn(MyChart)
-        Dim spr = CType(Ctl(f, "sprPState"), FarPoint.Win.Spread.FpSpread)
+        Dim spr = CType(Member(f, "sprPState"), FarPoint.Win.Spread.FpSpread)
         Dim sheet = spr.Sheets(0)
         sheet.GetCellFromTag(Nothing, "pState1").Value = True
         sheet.GetCellFromTag(Nothing, "pState3").Value = True
         Exec("UPDATE wj SET wj_suname = '김변경' WHERE wj_chart = @p0", MyChart)
 
         ' The user clicks the cell tagged Save (row 0): the spread raises CellClick.
-        Dim raise = CType(Ctl(spr, "CellClickEvent"), FarPoint.Win.Spread.CellClickEventHandler)
+        Dim raise = CType(Member(spr, "CellClickEvent"), FarPoint.Win.Spread.CellClickEventHandler)
         raise(spr, New FarPoint.Win.Spread.CellClickEventArgs(0, 0, 1, 1, MouseButtons.Left, False, False))
         Dialogs.Pump()
 
         Assert.Contains("환자의 상태가 저장되었습니다.", dlg.All)
         Assert.Equal("1010000000", CStr(Scalar("SELECT ps_value FROM patientstate WHERE ps_chart = @p0 AND ps_ibymd = @p1 AND ps_ymd = @p2", MyChart, Ib, f.Patient.Ymd)))
-        Dim list = CType(Ctl(f.frmJd_ib, "lvList"), ListView)
+        Dim list = CType(Member(f.frmJd_ib, "lvList"), ListView)
         Assert.Contains(list.Items.Cast(Of ListViewItem), Function(i) i.SubItems(1).Text = MyChart AndAlso i.SubItems(2).Text = "김변경")
     End Sub
 
@@ -139,10 +123,10 @@ Public Class EMRByEntryTests
             Call New clsEMRByEntry().EMRByEnty(User())
             Dialogs.Pump()
             Dim first = OpenForm(Of frmEMRByEntry)()
-            Dim sc = Ctl(first, "SettingControl1")
-            CType(Ctl(sc, "chk처방내역기본"), CheckBox).Checked = True
-            CType(Ctl(sc, "iiSelectDays"), DevComponents.Editors.IntegerInput).Value = 13
-            CType(Ctl(sc, "chk추가처방당일표시"), CheckBox).Checked = Not today
+            Dim sc = Member(first, "SettingControl1")
+            CType(Member(sc, "chk처방내역기본"), CheckBox).Checked = True
+            CType(Member(sc, "iiSelectDays"), DevComponents.Editors.IntegerInput).Value = 13
+            CType(Member(sc, "chk추가처방당일표시"), CheckBox).Checked = Not today
             Assert.Equal(1, CInt(Settings()("EMRByEntry_BaseTab")))
             Assert.Equal(13, SettingsInt.신병동_조회일수)
             Assert.Equal(Not today, SettingsBool.병동_추가처방당일만표시)
@@ -151,8 +135,8 @@ Public Class EMRByEntryTests
             Call New clsEMRByEntry().EMRByEnty(User())
             Dialogs.Pump()
             Dim f = OpenForm(Of frmEMRByEntry)()
-            Assert.True(CType(Ctl(Ctl(f, "SettingControl1"), "chk처방내역기본"), CheckBox).Checked)
-            Assert.Equal(CObj(Ctl(f, "stabi_Main_Order")), CObj(CType(Ctl(f, "stab_Main"), Object).SelectedTab))
+            Assert.True(CType(Member(Member(f, "SettingControl1"), "chk처방내역기본"), CheckBox).Checked)
+            Assert.Equal(CObj(Member(f, "stabi_Main_Order")), CObj(CType(Member(f, "stab_Main"), Object).SelectedTab))
             Assert.Equal(13, f.frmJd_ib.PubSetting.SearchDays)
             Assert.Equal(Not today, f.frmPrescription.PubSetting.ViewOnTheDayAddPres)
         Finally
@@ -170,13 +154,13 @@ Public Class EMRByEntryTests
             Call New clsEMRByEntry().EMRByEnty(User())
             Dialogs.Pump()
             Dim f = OpenForm(Of frmEMRByEntry)()
-            Dim sizes = String.Join("|", {"pnlSpecial", "pnlFirstCC", "pnlWardMemo"}.Select(Function(n) CType(Ctl(f, n), Control).Size).Select(Function(z) z.Width & "," & z.Height))
-            Click(Ctl(Ctl(f, "SettingControl1"), "btnLayoutSave"))
+            Dim sizes = String.Join("|", {"pnlSpecial", "pnlFirstCC", "pnlWardMemo"}.Select(Function(n) CType(Member(f, n), Control).Size).Select(Function(z) z.Width & "," & z.Height))
+            Click(Member(Member(f, "SettingControl1"), "btnLayoutSave"))
             Assert.Contains("현재 화면구성이 저장되었습니다.", dlg.All)
             Assert.Equal(sizes, CStr(Settings()("pnlMemosSize")))
             Assert.True(CType(Settings()("EMRByEntry_ControlsSize"), Specialized.StringCollection)?.Count > 0)
 
-            Click(Ctl(Ctl(f, "SettingControl1"), "btnLayoutClear"))
+            Click(Member(Member(f, "SettingControl1"), "btnLayoutClear"))
             Assert.Contains("화면구성의 설정이 초기화되었습니다.", dlg.All)
             Assert.True(String.IsNullOrEmpty(CStr(Settings()("pnlMemosSize"))))
             Assert.Null(Settings()("EMRByEntry_ControlsSize"))
@@ -192,7 +176,7 @@ Public Class EMRByEntryTests
     Public Sub J14_acting_time_button_opens_the_acting_time_settings()
         Call New clsEMRByEntry().EMRByEnty(User())
         Dialogs.Pump()
-        Click(Ctl(Ctl(OpenForm(Of frmEMRByEntry)(), "SettingControl1"), "btn액팅시간설정"))
+        Click(Member(Member(OpenForm(Of frmEMRByEntry)(), "SettingControl1"), "btn액팅시간설정"))
         Assert.NotNull(OpenForm(Of frmActingTime)())
     End Sub
 
@@ -206,7 +190,7 @@ Public Class EMRByEntryTests
             BaseListDataRead()
             WSREC.UseCommonForm = True
             Dim f = OpenOn(MyChart)
-            Dim button = CType(Ctl(f, "btnCommonForm"), DevComponents.DotNetBar.ButtonItem).SubItems.Cast(Of Object).
+            Dim button = CType(Member(f, "btnCommonForm"), DevComponents.DotNetBar.ButtonItem).SubItems.Cast(Of Object).
                 OfType(Of DevComponents.DotNetBar.ButtonItem).Single(Function(b) b.Name = "T2F1")
             Assert.Equal("시험서식", button.Text)
             Click(button)
@@ -268,13 +252,13 @@ Public Class EMRByEntryTests
                         dlg.Drive = Function(w)
                                         If Not TypeOf w Is frmLtCareGrade Then Return False
                                         dlg.Drive = Nothing
-                                        Dim cmb = CType(Ctl(w, "cmbLtGrade"), ComboBox)
+                                        Dim cmb = CType(Member(w, "cmbLtGrade"), ComboBox)
                                         shown = CStr(cmb.SelectedItem)
                                         If choice IsNot Nothing Then cmb.SelectedItem = choice
-                                        Click(Ctl(w, buttonName))
+                                        Click(Member(w, buttonName))
                                         Return True
                                     End Function
-                        Click(Ctl(f, "btn장기요양등급"))
+                        Click(Member(f, "btn장기요양등급"))
                     End Sub
 
         drive("2등급", "btnSave")

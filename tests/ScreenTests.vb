@@ -19,11 +19,8 @@ Public Class ScreenTests
         Site = WSREC : TClick = BaseListR.SocketDaemon.UseTClick
         Dim ib = Format(Date.Today.AddDays(-5), "yyyyMMdd")
         Clean()
-        Exec("INSERT INTO wj (wj_chart, wj_suname, wj_jumin, wj_sex, wj_birthday, wj_jinchal, wj_kwamok, wj_fymd, wj_lymd) VALUES (@p0, '박화면', '6002021000001', '1', '19600202', '01', '01', @p1, @p1)", Mine, ib)
-        Exec("INSERT INTO bh (bh_chart, bh_yuhyung, bh_chymd, bh_jongbl, bh_saupkiho, bh_piboname) VALUES (@p0, '04', @p1, '1', '10000001', '박화면')", Mine, ib)
-        Exec("INSERT INTO it (it_chart, it_saup, it_yuhyung, it_jinchal, it_kwamok, it_gubun, it_jongbl, it_ibymd, it_ibtime, it_teymd, it_bscode, it_byungsil) VALUES (@p0, '01', '04', '01', '01', '1', '1', @p1, '0900', '', '502', '502')", Mine, ib)
-        Exec("INSERT INTO ys (ys_code) VALUES (@p0)", Code)
-        Exec("INSERT INTO jk (jk_code, jk_ymd, jk_kormyung) VALUES (@p0, '20200101', '화면시험약')", Code)
+        AddInpatient(Mine, "박화면", "6002021000001", "04", ib, "502")
+        TestCode(Code, "화면시험약")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -33,16 +30,9 @@ Public Class ScreenTests
     End Sub
 
     Private Sub Clean()
-        For Each t In {"wj WHERE wj_chart", "bh WHERE bh_chart", "it WHERE it_chart", "ingchart WHERE ing_chart", "sjc WHERE sjc_chart", "patientstate WHERE ps_chart"}
-            Exec("DELETE FROM " & t & " = @p0", Mine)
-        Next
-        Exec("DELETE FROM ys WHERE ys_code = @p0", Code)
-        Exec("DELETE FROM jk WHERE jk_code = @p0", Code)
-        Dim m = Left(Today8, 6)
-        If Scalar("SELECT COUNT(*) FROM information_schema.tables WHERE table_schema = 'jinryo01' AND table_name = @p0", "jr" & m) > 0 Then
-            Exec("DELETE FROM jinryo01.jy" & m & " WHERE jy_chart = @p0", Mine)
-            Exec("DELETE FROM jinryo01.jr" & m & " WHERE jr_chart = @p0", Mine)
-        End If
+        RemovePatient(Mine)
+        TestCode(Code)
+        RemoveOrders(Mine, "jinryo01", Left(Today8, 6))
     End Sub
 
     ''' <summary>The screen on Mine, as start.exe byungsil / emrchart admin CHART opens it.</summary>
@@ -56,13 +46,6 @@ Public Class ScreenTests
         Call New clsEMRByEntry().Byungsil(myCon, WSREC, WKSREC, BasePath, u, Mine, "04", "", "01", "")
         Dialogs.Pump()
         Return OpenForm(Of frmByEntry)()
-    End Function
-
-    ''' <summary>A designer member (Friend WithEvents) of a screen or control.</summary>
-    Private Shared Function Member(o As Object, name As String) As Object
-        Const flags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
-        Dim p = o.GetType().GetProperty(name, flags)
-        Return If(p IsNot Nothing, p.GetValue(o), o.GetType().GetField(name, flags).GetValue(o))
     End Function
 
     ''' <summary>Clicks a button, a DotNetBar item or a menu item (by member name of owner).</summary>

@@ -20,9 +20,7 @@ Public Class WindowTests
 
     ' ---- the controls of a window (the designer's Friend members) ----
     Private Shared Function Ctl(Of T)(owner As Object, name As String) As T
-        Const bf = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
-        Dim p = owner.GetType().GetProperty(name, bf)
-        Return CType(If(p IsNot Nothing, p.GetValue(owner), owner.GetType().GetField(name, bf).GetValue(owner)), T)
+        Return CType(Member(owner, name), T)
     End Function
 
     Private Shared Sub Raise(target As Object, method As String, arg As Object)
