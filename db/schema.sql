@@ -949,5 +949,5 @@ INSERT INTO wj (wj_chart, wj_suname, wj_jumin, wj_sex, wj_birthday, wj_jinchal, 
   ('00000001', '홍길동', '6001011000001', '1', '19600101', '01', '01', @ib, @ib);
 INSERT INTO bh (bh_chart, bh_yuhyung, bh_chymd, bh_jongbl, bh_saupkiho, bh_piboname) VALUES ('00000001', '04', @ib, '1', '10000001', '홍길동');
 INSERT INTO it (it_chart, it_saup, it_yuhyung, it_jinchal, it_kwamok, it_gubun, it_jongbl, it_ibymd, it_ibtime, it_teymd, it_bscode, it_byungsil) VALUES
-  ('00000001', '01', '04', '01', '01', '1', '1', @ib, '0900', '', '501', '501');
+  ('00000001', '01', '04', '01', '01', '1', '1', @ib, '0900', '', '005050101', '005050101');
 INSERT INTO userauth (ua_id, ua_program, ua_select, ua_insert, ua_delete, ua_print) VALUES ('admin', '병동등록', '1', '1', '1', '1');

@@ -73,7 +73,7 @@ Partial Public Class frmByBlood
 
                 w_Ymd = w_Ipwon
                 w_Bigo = ""
-                w_Jumin = wjBirthSeek(w_Chart, w_Bigo)
+                w_Jumin = wjBirthSeek(w_Ymd, w_Bigo)
 
                 w_Chamgo = "" : JinchalMyung(myCon, w_Jinchal, w_Chamgo, wDt.Rows(ix)("bw_ymd"))
 

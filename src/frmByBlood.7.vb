@@ -237,7 +237,7 @@ Partial Public Class frmByBlood
     ''' Returns True only when a kgs row exists for the code and its gs_midcode equals midCode after
     ''' trimming. Only the first row is looked at.
     ''' </summary>
-    Private Function GsSeek(ysCode As String, Myung As String, Optional ByVal midCode As String = "") As Boolean
+    Private Function GsSeek(ysCode As String, ByRef Myung As String, Optional ByVal midCode As String = "") As Boolean
 
         Dim Dr As DataTable = New DataTable
         Dim mSql As String

@@ -64,8 +64,9 @@ Public Module Program
         myCon.Close()
     End Sub
 
-    ''' <summary>Reads the settings file, opens myCon and fills WSREC, WKSREC and BaseListR.</summary>
+    ''' <summary>Runs the module under ko-KR, as on the site's PCs; reads the settings file, opens myCon and fills WSREC, WKSREC and BaseListR.</summary>
     Public Sub OpenSite(iniFile As String)
+        Globalization.CultureInfo.DefaultThreadCurrentCulture = New Globalization.CultureInfo("ko-KR")
         BasePath = Path.GetDirectoryName(iniFile)
         APPPATH = BasePath
 

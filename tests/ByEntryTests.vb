@@ -38,6 +38,7 @@ Public Class ByEntryTests
         Next
         Exec("DELETE FROM ys WHERE ys_code = @p0", Code)
         Exec("DELETE FROM jk WHERE jk_code = @p0", Code)
+        Exec("DELETE FROM po WHERE po_chart = @p0", Chart)
         For Each db In {"jinryo01", "hjinryo01"}
             For Each m In {Left(Today8, 6), Left(Earlier8, 6)}
                 If Scalar("SELECT COUNT(*) FROM information_schema.tables WHERE table_schema = @p0 AND table_name = @p1", db, "jr" & m) > 0 Then
@@ -94,9 +95,11 @@ Public Class ByEntryTests
     <Fact>
     Public Sub J2_Byungsil_loads_the_header_and_the_days_orders()
         J2Autos.Add(PutOrder(Chart, Today8))
+        Exec("INSERT INTO po (po_chart, po_ibymd, po_ymd, po_susulymd) SELECT it_chart, it_ibymd, @p1, @p1 FROM it WHERE it_chart = @p0", Chart, Earlier8)
         Dim f = OpenOn(Chart)
         Assert.Equal(Chart, f.txt_Chart.Text)
         Assert.Equal("홍길동", f.txt_Suname.Text)
+        Assert.Equal("3", CType(GetType(frmByEntry).GetProperty("txt_Pod", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Control).Text)
         Assert.Contains(Code, Codes(f))
         Assert.DoesNotContain(dlg.Texts, Function(t) t.Contains("사업장기호") OrElse t.Contains("주민번호"))
     End Sub

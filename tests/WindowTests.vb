@@ -71,6 +71,7 @@ Public Class WindowTests
                             Exec("DELETE FROM " & tc(0) & " WHERE " & tc(1) & "_gdauto IN (SELECT gd_auto FROM gd03 WHERE gd_chart = @p0)", BChart)
                         Next
                         Exec("DELETE FROM gd03 WHERE gd_chart = @p0", BChart)
+                        Exec("DELETE FROM wj WHERE wj_chart = @p0", BChart)
                         Exec("DELETE FROM " & jin & ".jy" & YM & " WHERE jy_chart = @p0", BChart)
                         Exec("DELETE FROM " & jin & ".ji" & YM & " WHERE jy_chart = @p0", BChart)
                         Exec("DELETE FROM kgs WHERE gs_code = 'T4CBC'")
@@ -78,6 +79,7 @@ Public Class WindowTests
                     End Sub
         clean()
         undo.Add(clean)
+        Exec("INSERT INTO wj (wj_chart, wj_suname, wj_birthday) VALUES (@p0, '채혈시험', '19600101')", BChart)
         Exec("INSERT INTO kgs (gs_code, gs_dup, gs_subcode, gs_submyung, gs_myung, gs_bartype, gs_sampletype, gs_midcode, gs_labs, gs_equipno) " &
              "VALUES ('T4CBC', 1, 'T4CBC', 'CBC', 'CBC', 'T4B', 'T4S', 'T4M', 'T4L', 94)")
         Exec("INSERT INTO labbase (lb_index, lb_code, lb_myung, lb_enable) VALUES ('F', 'T4B', '자동완료', '1'), ('B', 'T4S', 'EDTA', ''), ('A', 'T4M', '혈액', '')")
@@ -155,7 +157,9 @@ Public Class WindowTests
         Dim waiting = Ctl(Of SuperGridControl)(f, "sgc_BloodEnd")
         Dim r = RowOf(waiting, gd)
         Assert.True(r >= 0, "the collected order is in the waiting list")
+        Assert.Equal("19600101", CStr(waiting.PrimaryGrid.Rows(r).Cells("생년월일").Value))
         ClickCell(waiting, r)
+        Assert.Equal("CBC", CStr(Ctl(Of SuperGridControl)(f, "sgc_BloodList").PrimaryGrid.Rows(0).Cells("명칭").Value))
         Ctl(Of Button)(f, "btn_mBarCode").PerformClick()
         Assert.Equal(2, LabelPrinter.Printed.Count)
         Ctl(Of Button)(f, "btn_mCancel").PerformClick()

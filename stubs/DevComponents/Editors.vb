@@ -77,6 +77,11 @@ Namespace DevComponents.Editors.DateTimeAdv
         Implements ISupportInitialize
 
         Private _format As eDateTimePickerFormat
+        Private _customFormat As String
+
+        Public Sub New()
+            SetEmpty(False)
+        End Sub
 
         Public Property AllowEmptyState As Boolean = True
         Public Property BackgroundStyle As New DotNetBar.ElementStyle
@@ -93,7 +98,18 @@ Namespace DevComponents.Editors.DateTimeAdv
             End Get
             Set(value As eDateTimePickerFormat)
                 _format = value
-                MyBase.Format = DateTimePickerFormat.Long
+                SetEmpty(_empty)
+            End Set
+        End Property
+
+        ''' <summary>The pattern drawn when Format is Custom.</summary>
+        Public Shadows Property CustomFormat As String
+            Get
+                Return _customFormat
+            End Get
+            Set(value As String)
+                _customFormat = value
+                SetEmpty(_empty)
             End Set
         End Property
 
@@ -115,13 +131,14 @@ Namespace DevComponents.Editors.DateTimeAdv
             End Set
         End Property
 
-        ' The empty state (AllowEmptyState): no date, shown blank, until a date is set or picked.
+        ' The empty state (AllowEmptyState): no date, shown blank, until a date is set or picked;
+        ' otherwise the date is drawn as Format (and CustomFormat) say.
         Private _empty As Boolean
 
         Private Sub SetEmpty(empty As Boolean)
             _empty = empty
-            MyBase.CustomFormat = " "
-            MyBase.Format = If(empty, DateTimePickerFormat.Custom, DateTimePickerFormat.Long)
+            MyBase.CustomFormat = If(empty, " ", _customFormat)
+            MyBase.Format = If(empty, DateTimePickerFormat.Custom, CType([Enum].Parse(GetType(DateTimePickerFormat), _format.ToString()), DateTimePickerFormat))
         End Sub
 
         Protected Overrides Sub OnValueChanged(e As EventArgs)

@@ -167,6 +167,7 @@ Namespace DevComponents.Editors
     Public Enum eDateTimePickerFormat
         [Short]
         [Long]
+        Custom
     End Enum
 
     Public Enum eHorizontalAlignment
