@@ -78,6 +78,10 @@ Namespace DevComponents.Editors.DateTimeAdv
 
         Private _format As eDateTimePickerFormat
 
+        Public Sub New()
+            SetEmpty(False)
+        End Sub
+
         Public Property AllowEmptyState As Boolean = True
         Public Property BackgroundStyle As New DotNetBar.ElementStyle
         Public ReadOnly Property ButtonDropDown As New InputButtonSettings
@@ -93,7 +97,7 @@ Namespace DevComponents.Editors.DateTimeAdv
             End Get
             Set(value As eDateTimePickerFormat)
                 _format = value
-                MyBase.Format = DateTimePickerFormat.Long
+                SetEmpty(_empty)
             End Set
         End Property
 
@@ -115,13 +119,14 @@ Namespace DevComponents.Editors.DateTimeAdv
             End Set
         End Property
 
-        ' The empty state (AllowEmptyState): no date, shown blank, until a date is set or picked.
+        ' The empty state (AllowEmptyState): no date, shown blank, until a date is set or picked;
+        ' otherwise the date is drawn as Format says.
         Private _empty As Boolean
 
         Private Sub SetEmpty(empty As Boolean)
             _empty = empty
             MyBase.CustomFormat = " "
-            MyBase.Format = If(empty, DateTimePickerFormat.Custom, DateTimePickerFormat.Long)
+            MyBase.Format = If(empty, DateTimePickerFormat.Custom, If(_format = eDateTimePickerFormat.Short, DateTimePickerFormat.Short, DateTimePickerFormat.Long))
         End Sub
 
         Protected Overrides Sub OnValueChanged(e As EventArgs)
