@@ -108,7 +108,7 @@ Namespace Global.ComPublic
             curYmd = ymd
             lblPatient.Text = Trim(jr.Chart & " " & jr.Suname & " " & ymd)
             If Trim(jr.Chart) = "" OrElse Len(ymd) <> 8 Then Exit Sub
-            For Each r As DataRow In DayOrders(jr.Chart, ymd).Rows
+            For Each r As DataRow In DayOrders(jr, ymd).Rows
                 For Each sh As SheetView In sprCb.Sheets
                     Dim row = AddRow(sh)
                     sh.Cells(row, C_CODE).Tag = r("jy_auto")
@@ -128,12 +128,14 @@ Namespace Global.ComPublic
             ActiveSheetName(SelectSheetName)
         End Sub
 
-        Private Function DayOrders(chart As String, ymd As String) As DataTable
+        ''' <summary>The orders of the visit (saup, weibgu, yuhyung, jinchal) as JrSave finds it; allVisits: of every visit of the day.</summary>
+        Private Function DayOrders(jr As jrRecord, ymd As String, Optional allVisits As Boolean = False) As DataTable
             Try
                 Return CmdTable("SELECT jy_auto, jy_yscode, jy_myung, jy_ilto, jy_haesu, jy_chongto, jy_yongbup, jy_dc, jy_pudate, jy_actdate" &
                             " FROM " & Tbl(JYTABLE, ymd) & " JOIN " & Tbl(JRTABLE, ymd) & " ON jr_auto = jy_jrauto" &
-                            " WHERE jr_chart = @chart AND jr_ymd = @ymd AND jr_dc <> '1' ORDER BY jy_dup, jy_auto",
-                            "@chart", chart, "@ymd", ymd)
+                            " WHERE jr_chart = @chart AND jr_ymd = @ymd AND jr_dc <> '1'" &
+                            If(allVisits, "", " AND jr_saup = @saup AND jr_weibgu = @weibgu AND jr_yuhyung = @yuhyung AND jr_jinchal = @jinchal") & " ORDER BY jy_dup, jy_auto",
+                            "@chart", jr.Chart, "@ymd", ymd, "@saup", jr.Saup, "@weibgu", jr.Weibgu, "@yuhyung", jr.Yuhyung, "@jinchal", jr.Jinchal)
             Catch ex As MySqlException When ex.Number = 1146 ' the month's tables are made on the first save
                 Return New DataTable
             End Try
@@ -148,15 +150,15 @@ Namespace Global.ComPublic
         Private Sub sprCb_Change(sender As Object, e As ChangeEventArgs) Handles sprCb.Change
             Dim sh = sprCb.ActiveSheet
             If sh IsNot EntrySheet OrElse e.Column <> C_CODE Then Exit Sub
-            FillRow(sh, e.Row)
+            FillRow(sh, e.Row, True)
             If e.Row = sh.RowCount - 1 AndAlso Trim(sh.Cells(e.Row, C_CODE).Text) <> "" Then AddRow(sh)
         End Sub
 
-        Private Sub FillRow(sh As SheetView, row As Integer)
+        Private Sub FillRow(sh As SheetView, row As Integer, Optional newCode As Boolean = False)
             Dim code = UCase(Trim(sh.Cells(row, C_CODE).Text))
             If code = "" Then Exit Sub
             sh.Cells(row, C_CODE).Text = code
-            If Trim(sh.Cells(row, C_NAME).Text) = "" Then sh.Cells(row, C_NAME).Text = Global.dradeLor.modDataSeek.ysNameSeek(code, Hanbang)
+            If newCode OrElse Trim(sh.Cells(row, C_NAME).Text) = "" Then sh.Cells(row, C_NAME).Text = Global.dradeLor.modDataSeek.ysNameSeek(code, Hanbang)
             If Val(sh.Cells(row, C_ILTO).Text) = 0 Then sh.Cells(row, C_ILTO).Value = 1
             If Val(sh.Cells(row, C_HAESU).Text) = 0 Then sh.Cells(row, C_HAESU).Value = 1
             If Val(sh.Cells(row, C_CHONGTO).Text) = 0 Then sh.Cells(row, C_CHONGTO).Value = 1
@@ -237,8 +239,11 @@ Namespace Global.ComPublic
                 End If
                 CmdExecute("UPDATE " & Tbl(JYTABLE, ymd) & " SET jy_dc = @dc WHERE jy_auto = @auto",
                      "@dc", If(IsChecked(sh, r, C_DC), "1", "0"), "@auto", auto)
+                If IsChecked(sh, r, C_DC) Then CmdExecute("UPDATE " & Tbl(JYTABLE, ymd) & " SET jy_dcdate = DATE_FORMAT(now(),'%Y%m%d%H%i%s'), jy_dcuser = @user" &
+                     " WHERE jy_auto = @auto AND jy_dcdate = ''", "@user", user.ID, "@auto", auto)
                 sh.Cells(r, C_CODE).Tag = auto
             Next
+            If UCase(Trim(dto.JdTabTag)) = "PICKUP" Then PickUpSave("")
             Return True
         End Function
 
@@ -343,7 +348,7 @@ Namespace Global.ComPublic
                 If row < 0 OrElse Trim(sh.Cells(row, C_CODE).Text) <> "" Then row = AddRow(sh)
             End If
             sh.Cells(row, C_CODE).Text = dto.ysCode
-            FillRow(sh, row)
+            FillRow(sh, row, True)
             If row = sh.RowCount - 1 Then AddRow(sh)
         End Sub
 
@@ -364,7 +369,7 @@ Namespace Global.ComPublic
             If Trim(curJr.Chart) = "" OrElse Len(ddR.Ymd) <> 8 Then Exit Sub
             Dim saup = curJr.Saup
             curJr.Saup = ddR.Saup
-            Dim past = DayOrders(curJr.Chart, ddR.Ymd)
+            Dim past = DayOrders(curJr, ddR.Ymd, True)
             curJr.Saup = saup
             Dim sh = EntrySheet
             For Each r As DataRow In past.Rows
