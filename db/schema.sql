@@ -103,7 +103,7 @@ CREATE TABLE po (
   po_itgubun VARCHAR(64) NOT NULL DEFAULT '', po_operation TEXT NOT NULL DEFAULT '', po_remark TEXT NOT NULL DEFAULT '',
   po_susulymd CHAR(8) NOT NULL DEFAULT '', po_update VARCHAR(14) NOT NULL DEFAULT '', po_upuser VARCHAR(64) NOT NULL DEFAULT '',
   po_username VARCHAR(100) NOT NULL DEFAULT '', po_ymd CHAR(8) NOT NULL DEFAULT '',
-  UNIQUE KEY uk1 (po_chart, po_ibymd, po_ymd, po_susulymd)
+  UNIQUE KEY uk1 (po_chart, po_ibymd, po_ymd)
 );
 
 CREATE TABLE sjc (

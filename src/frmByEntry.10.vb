@@ -892,9 +892,10 @@ Partial Public Class frmByEntry
     ''' </summary>
     Private Sub btn_sJindanSave_Click(sender As Object, e As EventArgs) Handles btn_sJindanSave.Click
         If Trim(Claim.Chart) = "" Then Exit Sub
+        If Trim(OpenDateInput.Text) = "" And Trim(txt_Diagnosis.Text) = "" And Trim(txt_Operation.Text) = "" Then Exit Sub
         Dim cmd As New MySqlCommand("UPDATE " & WSREC.DBDir & ".po SET po_susulymd = @susul, po_remark = @remark, po_operation = @operation, po_upuser = @user, " &
                                     "po_update = DATE_FORMAT(now(),'%Y%m%d%H%i%s') WHERE po_chart = @chart AND po_ibymd = @ibymd AND po_ymd = @ymd", myCon)
-        cmd.Parameters.AddWithValue("@susul", Mtrim(OpenDateInput.Text)) : cmd.Parameters.AddWithValue("@remark", Trim(txt_Diagnosis.Text))
+        cmd.Parameters.AddWithValue("@susul", Mtrim(OpenDateInput.Text) & "") : cmd.Parameters.AddWithValue("@remark", Trim(txt_Diagnosis.Text))
         cmd.Parameters.AddWithValue("@operation", Trim(txt_Operation.Text)) : cmd.Parameters.AddWithValue("@user", CurrentUser.ID)
         cmd.Parameters.AddWithValue("@chart", Claim.Chart) : cmd.Parameters.AddWithValue("@ibymd", AdmissionRecord.Ibymd)
         cmd.Parameters.AddWithValue("@ymd", Claim.Ymd) : cmd.Parameters.AddWithValue("@gubun", AdmissionRecord.Gubun)

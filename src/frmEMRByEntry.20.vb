@@ -327,6 +327,11 @@ Partial Public Class frmEMRByEntry
             End If
         End If
 
+        If jrRecordSetting(Patient, tmpYmd, tJinchal, Patient.Gigan, saveGubun, StatusChk) = False Then
+            Saving = False
+            Return False
+        End If
+
         If JinryoSave(Patient, tJinchal, saveGubun, StatusChk) = False Then
             Saving = False
             Return False

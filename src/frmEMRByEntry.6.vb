@@ -350,6 +350,10 @@ Partial Public Class frmEMRByEntry
         Call Gan_Load()
         Call ReadJc(Ymd)
         Call InjukInformation()
+        If UCase(WSREC.Setup107) = "Y" Then
+            Dim usingMsg As String = ChartUsing(Patient.Saup, Patient.Weibgu, Patient.Chart, Patient.Suname, Patient.Yuhyung, Patient.Jinchal, Ymd, CurrentUser.ID)
+            If usingMsg <> "" Then Msg(usingMsg, MessageBoxButtons.OK, 1, "")
+        End If
         Call SheetSearch(Ymd, False, ddTextReset)
     End Sub
 

@@ -8,7 +8,7 @@ Imports System.Reflection
 Public Class ByEntryTests
     Implements IDisposable
     Private ReadOnly dlg As New Dialogs
-    Private Const Mine As String = "00007101", MyName As String = "김병동", Code As String = "TBE7101"
+    Private Const Mine As String = "00007101", MyName As String = "김병동", Code As String = "TBE7101", Code2 As String = "TBE7102"
     Private ReadOnly Today8 As String = Format(Date.Today, "yyyyMMdd")
     Private ReadOnly Earlier8 As String = Format(Date.Today.AddDays(-3), "yyyyMMdd")
     Private ReadOnly J2Autos As New List(Of Object)
@@ -19,8 +19,8 @@ Public Class ByEntryTests
         Exec("INSERT INTO wj (wj_chart, wj_suname, wj_jumin, wj_sex, wj_birthday, wj_jinchal, wj_kwamok, wj_fymd, wj_lymd) VALUES (@p0, @p1, '7001011000001', '1', '19700101', '01', '01', @p2, @p2)", Mine, MyName, ib)
         Exec("INSERT INTO bh (bh_chart, bh_yuhyung, bh_chymd, bh_jongbl, bh_saupkiho, bh_piboname) VALUES (@p0, '04', @p2, '1', '10000001', @p1)", Mine, MyName, ib)
         Exec("INSERT INTO it (it_chart, it_saup, it_yuhyung, it_jinchal, it_kwamok, it_gubun, it_jongbl, it_ibymd, it_ibtime, it_teymd, it_bscode, it_byungsil) VALUES (@p0, '01', '04', '01', '01', '1', '1', @p1, '0900', '', '501', '501')", Mine, ib)
-        Exec("INSERT INTO ys (ys_code) VALUES (@p0)", Code)
-        Exec("INSERT INTO jk (jk_code, jk_ymd, jk_kormyung) VALUES (@p0, '20200101', '병동시험약')", Code)
+        Exec("INSERT INTO ys (ys_code) VALUES (@p0), (@p1)", Code, Code2)
+        Exec("INSERT INTO jk (jk_code, jk_ymd, jk_kormyung) VALUES (@p0, '20200101', '병동시험약'), (@p1, '20200101', '병동시험약2')", Code, Code2)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -33,11 +33,11 @@ Public Class ByEntryTests
     End Sub
 
     Private Sub Clean()
-        For Each t In {"wj WHERE wj_chart", "bh WHERE bh_chart", "it WHERE it_chart", "sjc WHERE sjc_chart", "hsjc WHERE sjc_chart", "patientstate WHERE ps_chart"}
+        For Each t In {"wj WHERE wj_chart", "bh WHERE bh_chart", "it WHERE it_chart", "sjc WHERE sjc_chart", "hsjc WHERE sjc_chart", "patientstate WHERE ps_chart", "po WHERE po_chart"}
             Exec("DELETE FROM " & t & " = @p0", Mine)
         Next
-        Exec("DELETE FROM ys WHERE ys_code = @p0", Code)
-        Exec("DELETE FROM jk WHERE jk_code = @p0", Code)
+        Exec("DELETE FROM ys WHERE ys_code IN (@p0, @p1)", Code, Code2)
+        Exec("DELETE FROM jk WHERE jk_code IN (@p0, @p1)", Code, Code2)
         For Each db In {"jinryo01", "hjinryo01"}
             For Each m In {Left(Today8, 6), Left(Earlier8, 6)}
                 If Scalar("SELECT COUNT(*) FROM information_schema.tables WHERE table_schema = @p0 AND table_name = @p1", db, "jr" & m) > 0 Then
@@ -158,6 +158,36 @@ Public Class ByEntryTests
         Assert.Contains(Code, Codes(f))
     End Sub
 
+    ''' <summary>The sheet shows the orders of the visit of the doctor the patient is opened under.</summary>
+    <Fact>
+    Public Sub J6_the_sheet_leaves_out_another_doctors_visit()
+        Exec("UPDATE jinryo01.jr" & Left(Today8, 6) & " SET jr_jinchal = '02' WHERE jr_auto = @p0", PutOrder(Mine, Today8))
+        Assert.DoesNotContain(Code, Codes(OpenOn(Mine)))
+    End Sub
+
+    <Fact>
+    Public Sub J7_a_code_typed_over_another_takes_its_own_name()
+        PutOrder(Mine, Today8)
+        Dim f = OpenOn(Mine)
+        Dim row = Codes(f).IndexOf(Code)
+        f.frmPrescription.sprCb.Controls.OfType(Of DataGridView)().Single()(0, row).Value = Code2 ' as the user types it
+        Assert.Equal("병동시험약2", Sheet(f).Cells(row, 1).Text)
+    End Sub
+
+    ''' <summary>A ticked DC, or a ticked Pick-up with the ward list on its Pick-up tab, is saved with its date and user.</summary>
+    <Theory>
+    <InlineData(6, "dc")>
+    <InlineData(7, "pu")>
+    Public Sub J7_a_ticked_DC_or_pick_up_is_saved_with_its_date_and_user(col As Integer, mark As String)
+        PutOrder(Mine, Today8)
+        Dim f = OpenOn(Mine)
+        Dim tabs = f.JinryoMainForm.Tab_Main
+        If mark = "pu" Then tabs.SelectedTab = tabs.Tabs.Cast(Of DevComponents.DotNetBar.SuperTabItem)().Single(Function(t) t.Tag = "PICKUP")
+        Sheet(f).Cells(Codes(f).IndexOf(Code), col).Value = True
+        Assert.True(f.SaveRtn(1), dlg.All)
+        Assert.Equal("admin", Scalar("SELECT jy_" & mark & "user FROM jinryo01.jy" & Left(Today8, 6) & " WHERE jy_chart = @p0 AND jy_" & mark & "date <> ''", Mine))
+    End Sub
+
     <Fact>
     Public Sub J7_saving_the_day_writes_jr_and_jy_rows_and_the_ward_memo()
         Dim f = OpenOn(Mine)
@@ -240,6 +270,18 @@ Public Class ByEntryTests
         Assert.Contains(dlg.Texts, Function(t) t.Contains(message))
         Assert.Equal(1L, Live("jinryo01", "jr", Today8))
         Assert.Equal(1L, Live("jinryo01", "jy", Today8))
+    End Sub
+
+    ''' <summary>The diagnosis box saves an empty operation day as ''; with every box empty nothing is written.</summary>
+    <Fact>
+    Public Sub Diagnosis_save_takes_an_empty_operation_day_and_skips_empty_boxes()
+        Dim f = OpenOn(Mine)
+        Dim save = Sub() GetType(frmByEntry).GetMethod("btn_sJindanSave_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
+        save()
+        Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM po WHERE po_chart = @p0", Mine)))
+        f.txt_Diagnosis.Text = "폐렴"
+        save()
+        Assert.Equal("|폐렴", Scalar("SELECT CONCAT(po_susulymd, '|', po_remark) FROM po WHERE po_chart = @p0", Mine))
     End Sub
 
     <Fact>

@@ -9,7 +9,7 @@ Imports pelnodexModCommon
 Public Class EMRByEntryTests
     Implements IDisposable
     Private ReadOnly dlg As New Dialogs
-    Private Const MyChart As String = "T2000001"
+    Private Const MyChart As String = "T2000001", MyCode As String = "T2Y0001"
     Private ReadOnly Ib As String = Format(Date.Today.AddDays(-3), "yyyyMMdd")
 
     Public Sub New()
@@ -17,6 +17,8 @@ Public Class EMRByEntryTests
         Exec("INSERT INTO wj (wj_chart, wj_suname, wj_jumin, wj_sex, wj_birthday, wj_jinchal, wj_kwamok, wj_fymd, wj_lymd) VALUES (@p0, '김시험', '7001012000001', '2', '19700101', '01', '01', @p1, @p1)", MyChart, Ib)
         Exec("INSERT INTO bh (bh_chart, bh_yuhyung, bh_chymd, bh_jongbl, bh_saupkiho, bh_piboname) VALUES (@p0, '00', @p1, '1', '10000002', '김시험')", MyChart, Ib)
         Exec("INSERT INTO it (it_chart, it_saup, it_yuhyung, it_jinchal, it_kwamok, it_gubun, it_jongbl, it_ibymd, it_ibtime, it_teymd, it_bscode, it_byungsil) VALUES (@p0, '01', '00', '01', '01', '1', '1', @p1, '0900', '', '501', '501')", MyChart, Ib)
+        Exec("INSERT INTO ys (ys_code) VALUES (@p0)", MyCode)
+        Exec("INSERT INTO jk (jk_code, jk_ymd, jk_kormyung) VALUES (@p0, '20200101', '시험약')", MyCode)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -29,6 +31,13 @@ Public Class EMRByEntryTests
             Dim p = t.Split("|"c)
             Exec("DELETE FROM " & p(0) & " WHERE " & p(1) & " = @p0", MyChart)
         Next
+        Exec("DELETE FROM ys WHERE ys_code = @p0", MyCode)
+        Exec("DELETE FROM jk WHERE jk_code = @p0", MyCode)
+        Dim m = Format(Date.Today, "yyyyMM")
+        If Scalar("SELECT COUNT(*) FROM information_schema.tables WHERE table_schema = 'jinryo01' AND table_name = @p0", "jr" & m) > 0 Then
+            Exec("DELETE FROM jinryo01.jy" & m & " WHERE jy_chart = @p0", MyChart)
+            Exec("DELETE FROM jinryo01.jr" & m & " WHERE jr_chart = @p0", MyChart)
+        End If
     End Sub
 
     ''' <summary>EMRByEntry_Chart with the chart's latest admission, as the start program calls it.</summary>
@@ -109,6 +118,27 @@ Public Class EMRByEntryTests
         Click(Ctl(f, "btnSave_stab_Etc_Jindan"))
         Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*)" & where, MyChart, Ib)))
         Assert.Equal("대퇴골 경부 골절|admin", CStr(Scalar("SELECT CONCAT_WS('|', po_remark, po_upuser)" & where, MyChart, Ib)))
+
+        ' A changed operation day stays on that row too.
+        CType(Ctl(f, "dt_Opymd"), DateTimePicker).Value = opDay.AddDays(1)
+        Click(Ctl(f, "btnSave_stab_Etc_Jindan"))
+        Assert.Equal(Format(opDay.AddDays(1), "yyyyMMdd"), CStr(Scalar("SELECT GROUP_CONCAT(po_susulymd)" & where, MyChart, Ib)))
+    End Sub
+
+    ''' <summary>The day's save writes the header's time, user, check time and birthday into jr; reloaded, the time box shows the saved time.</summary>
+    <Fact>
+    Public Sub J7_saving_the_day_writes_the_headers_time_and_user_into_jr()
+        Dim f = OpenOn(MyChart)
+        f.stab_Main.SelectedTab = Ctl(f, "stabi_Main_Order")
+        f.frmPrescription.LastFocus()
+        Dim sh = f.frmPrescription.sprCb.Sheets("진료내역")
+        sh.Cells(sh.RowCount - 1, 0).Text = MyCode
+        f.com_Yuhyung.SelectedValue = "04" ' the test patient's type 00 is not on the list
+        f.txt_tdbTime.Text = "0930"
+        Assert.True(f.SaveRtn(1), dlg.All)
+        Assert.Equal("0930|admin|1|19700101", CStr(Scalar("SELECT CONCAT_WS('|', jr_time, jr_username, jr_chktime, jr_birthday) FROM jinryo01.jr" & Format(Date.Today, "yyyyMM") & " WHERE jr_chart = @p0", MyChart)))
+        f.mSearch(MyChart, "00", "01", Format(Date.Now, "yyyyMMdd"), Ib)
+        Assert.Equal("0930", Replace(f.txt_tdbTime.Text, ":", ""))
     End Sub
 
     <Fact>

@@ -206,9 +206,7 @@ Public Class ScreenTests
     Public Sub J17_exit_logs_out_closes_the_consultation_and_releases_the_chart_lock(emr As Boolean)
         WSREC.Setup107 = "Y"
         Dim f = OpenScreen(emr)
-        Dim jr As jrRecord = f.GetJr()
-        ' frmByEntry takes the lock when it loads the patient; the EMR screen releases one this computer holds.
-        If emr Then Exec("INSERT INTO ingchart (ing_saup, ing_weibgu, ing_chart, ing_yuhyung, ing_jinchal, ing_ymd, ing_comname) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6)", jr.Saup, jr.Weibgu, Mine, jr.Yuhyung, jr.Jinchal, jr.Ymd, COMNAME)
+        ' Both screens take the lock when they load the patient.
         Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM ingchart WHERE ing_chart = @p0 AND ing_ymd = @p1 AND ing_comname = @p2", Mine, Today8, COMNAME)))
         Click(f, If(emr, "btnTop_참고", "btn_Consultation"))
         Dim chamgo As Form = f.frmChamgo
