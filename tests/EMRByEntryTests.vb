@@ -9,17 +9,21 @@ Imports pelnodexModCommon
 Public Class EMRByEntryTests
     Implements IDisposable
     Private ReadOnly dlg As New Dialogs
-    Private Const MyChart As String = "T2000001"
+    Private Const MyChart As String = "T2000001", MyCode As String = "T2Y0001"
     Private ReadOnly Ib As String = Format(Date.Today.AddDays(-3), "yyyyMMdd")
 
     Public Sub New()
         RemovePatient(MyChart)
+        RemoveOrders(MyChart, "jinryo01", Format(Date.Today, "yyyyMM"))
         AddInpatient(MyChart, "김시험", "7001012000001", "00", Ib, "501")
+        TestCode(MyCode, "시험약")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         dlg.Dispose()
         RemovePatient(MyChart)
+        RemoveOrders(MyChart, "jinryo01", Format(Date.Today, "yyyyMM"))
+        TestCode(MyCode)
     End Sub
 
     ''' <summary>EMRByEntry_Chart with the chart's latest admission, as the start program calls it.</summary>
@@ -93,6 +97,27 @@ Public Class EMRByEntryTests
         Click(Member(f, "btnSave_stab_Etc_Jindan"))
         Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*)" & where, MyChart, Ib)))
         Assert.Equal("대퇴골 경부 골절|admin", CStr(Scalar("SELECT CONCAT_WS('|', po_remark, po_upuser)" & where, MyChart, Ib)))
+
+        ' A changed operation day stays on that row too.
+        CType(Member(f, "dt_Opymd"), DateTimePicker).Value = opDay.AddDays(1)
+        Click(Member(f, "btnSave_stab_Etc_Jindan"))
+        Assert.Equal(Format(opDay.AddDays(1), "yyyyMMdd"), CStr(Scalar("SELECT GROUP_CONCAT(po_susulymd)" & where, MyChart, Ib)))
+    End Sub
+
+    ''' <summary>The day's save writes the header's time, user, check time and birthday into jr; reloaded, the time box shows the saved time.</summary>
+    <Fact>
+    Public Sub J7_saving_the_day_writes_the_headers_time_and_user_into_jr()
+        Dim f = OpenOn(MyChart)
+        f.stab_Main.SelectedTab = Member(f, "stabi_Main_Order")
+        f.frmPrescription.LastFocus()
+        Dim sh = f.frmPrescription.sprCb.Sheets("진료내역")
+        sh.Cells(sh.RowCount - 1, 0).Text = MyCode
+        f.com_Yuhyung.SelectedValue = "04" ' the test patient's type 00 is not on the list
+        f.txt_tdbTime.Text = "0930"
+        Assert.True(f.SaveRtn(1), dlg.All)
+        Assert.Equal("0930|admin|1|19700101", CStr(Scalar("SELECT CONCAT_WS('|', jr_time, jr_username, jr_chktime, jr_birthday) FROM jinryo01.jr" & Format(Date.Today, "yyyyMM") & " WHERE jr_chart = @p0", MyChart)))
+        f.mSearch(MyChart, "00", "01", Format(Date.Now, "yyyyMMdd"), Ib)
+        Assert.Equal("0930", Replace(f.txt_tdbTime.Text, ":", ""))
     End Sub
 
     <Fact>
