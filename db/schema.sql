@@ -935,6 +935,13 @@ CREATE TABLE mrform (
   mrf_code VARCHAR(64) NOT NULL DEFAULT '', mrf_name VARCHAR(100) NOT NULL DEFAULT ''
 );
 
+-- emrcert: template of the yearly e-sign table (Setup30=Y: cs2002.emrcert2026 is created LIKE emrcert.emrcert)
+DROP DATABASE IF EXISTS emrcert;   CREATE DATABASE emrcert   CHARACTER SET utf8mb4;
+
+CREATE TABLE emrcert.emrcert (
+  ec_auto INT NOT NULL AUTO_INCREMENT PRIMARY KEY
+);
+
 -- ---------------- the rows the start needs (demo: one user, two doctors, one ward, one inpatient) ----------------
 USE cs2002;
 -- the patient came in a week before the day the schema is loaded

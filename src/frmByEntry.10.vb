@@ -733,7 +733,7 @@ Partial Public Class frmByEntry
 
     End Sub
 
-    Private Sub btn_mExit_Click(sender As Object, e As EventArgs) Handles btn_mExit.Click
+    Private Sub btn_mExit_Click(sender As Object, e As EventArgs) Handles btn_mExit.Click, btnEnd.Click
         Close()
         Dispose()
     End Sub

@@ -498,12 +498,15 @@ Partial Public Class frmByEntry
     End Sub
 
     Private Sub EMRFormTabletShow(ByVal PrtDisp As String, ByVal TabletFileName As String)
+        Call New pelnodexControls.EMRFormContextMenuStrip().ShowFormList(CurrentUser, Claim.Chart, Claim.Ymd, Claim.Weibgu)
     End Sub
 
     Private Sub EMRFormChartShow()
+        DllReflection("cspEMRNewViewer.dll", "clsEMRNewViewer").EMRViewer(CurrentUser, Claim.Chart, Format(Schedule, "yyyyMMdd"))
     End Sub
 
     Private Sub EMRChartTabletShow(ByVal ctAuto As Double, ByVal PrtDisp As String, ByVal TabletFileName As String)
+        EMRFormTabletShow(PrtDisp, TabletFileName)
     End Sub
 
 End Class

@@ -102,6 +102,18 @@ Public Class ByEntryTests
     End Sub
 
     <Fact>
+    Public Sub J2_with_certificates_on_the_years_emrcert_table_is_made_from_its_template()
+        Dim site = WSREC
+        WSREC.Setup30 = "Y"
+        Try
+            OpenOn(Mine)
+        Finally
+            WSREC = site
+        End Try
+        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM information_schema.tables WHERE table_schema = @p0 AND table_name = @p1", WSREC.DBDir, "emrcert" & Left(Today8, 4))))
+    End Sub
+
+    <Fact>
     Public Sub J5_choosing_a_row_of_the_ward_list_loads_the_patient()
         PutOrder(Mine, Today8)
         Call New clsEMRByEntry().ByEnty(myCon, WSREC, WKSREC, BasePath, User())
@@ -167,6 +179,16 @@ Public Class ByEntryTests
         Assert.Equal(1L, Live("jinryo01", "jr", Today8))
         Assert.Equal("병동시험약", Scalar("SELECT jy_myung FROM jinryo01.jy" & Left(Today8, 6) & " JOIN jinryo01.jr" & Left(Today8, 6) & " ON jr_auto = jy_jrauto WHERE jy_chart = @p0 AND jy_ymd = @p1 AND jy_yscode = @p2", Mine, Today8, Code))
         Assert.Equal("병동메모7101", Scalar("SELECT sjc_jc FROM sjc WHERE sjc_chart = @p0 AND sjc_index = '1'", Mine))
+    End Sub
+
+    <Fact>
+    Public Sub J7_Alt_S_in_the_order_sheet_saves_the_day_through_HotKey()
+        Dim f = OpenOn(Mine)
+        TypeOrder(f)
+        Dim key = GetType(ComPublic.frmPrescriptions).GetMethod("ProcessCmdKey", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Assert.True(key.Invoke(f.frmPrescription, {New Message(), Keys.Alt Or Keys.S}))
+        Assert.Equal(1L, Live("jinryo01", "jr", Today8))
+        Assert.Equal("", f.txt_Chart.Text)
     End Sub
 
     <Theory>

@@ -113,11 +113,17 @@ Public Class EMRByEntryTests
 
     <Fact>
     Public Sub J13_patient_state_flags_are_saved_and_the_list_refreshed()
+        Exec("INSERT INTO baselist (bl_gubun, bl_code, bl_name) VALUES ('환자상태', '9', '욕창')")
+        BaseListDataRead()
         Dim f = OpenOn(MyChart)
+        Exec("DELETE FROM baselist WHERE bl_gubun = '환자상태' AND bl_code = '9'")
+        BaseListDataRead()
         Dim spr = CType(Ctl(f, "sprPState"), FarPoint.Win.Spread.FpSpread)
         Dim sheet = spr.Sheets(0)
+        Assert.Equal("욕창", CType(sheet.GetCellFromTag(Nothing, "pState9").CellType, FarPoint.Win.Spread.CellType.CheckBoxCellType).Caption)
         sheet.GetCellFromTag(Nothing, "pState1").Value = True
         sheet.GetCellFromTag(Nothing, "pState3").Value = True
+        sheet.GetCellFromTag(Nothing, "pState9").Value = True
         Exec("UPDATE wj SET wj_suname = '김변경' WHERE wj_chart = @p0", MyChart)
 
         ' The user clicks the cell tagged Save (row 0): the spread raises CellClick.
@@ -126,7 +132,7 @@ Public Class EMRByEntryTests
         Dialogs.Pump()
 
         Assert.Contains("환자의 상태가 저장되었습니다.", dlg.All)
-        Assert.Equal("1010000000", CStr(Scalar("SELECT ps_value FROM patientstate WHERE ps_chart = @p0 AND ps_ibymd = @p1 AND ps_ymd = @p2", MyChart, Ib, f.Patient.Ymd)))
+        Assert.Equal("1010000010", CStr(Scalar("SELECT ps_value FROM patientstate WHERE ps_chart = @p0 AND ps_ibymd = @p1 AND ps_ymd = @p2", MyChart, Ib, f.Patient.Ymd)))
         Dim list = CType(Ctl(f.frmJd_ib, "lvList"), ListView)
         Assert.Contains(list.Items.Cast(Of ListViewItem), Function(i) i.SubItems(1).Text = MyChart AndAlso i.SubItems(2).Text = "김변경")
     End Sub

@@ -184,6 +184,20 @@ Public Class ScreenTests
     End Sub
 
     <Theory>
+    <InlineData("T", "서식 목록")>
+    <InlineData("F", "EMR 뷰어")>
+    <InlineData("C", "서식 목록")>
+    Public Sub J11_ByEntry_image_tab_shows_the_EMR_form_list_or_viewer_by_client_setting_120(mode As String, title As String)
+        clientSetupSave("0002", "120", mode)
+        Try
+            SelectTab(OpenScreen(False), "진료이미지")
+            Assert.Contains(", " & Mine & ", ", StandIn(title))
+        Finally
+            clientSetupSave("0002", "120", "")
+        End Try
+    End Sub
+
+    <Theory>
     <InlineData(False)>
     <InlineData(True)>
     Public Sub J11_declining_the_unsaved_edit_prompt_drops_the_edits_unsaved(emr As Boolean)
@@ -214,7 +228,7 @@ Public Class ScreenTests
         Dim chamgo As Form = f.frmChamgo
         Assert.True(chamgo.Visible)
         Dim logAuto = f.logAuto
-        Click(f, "btn_mExit")
+        Click(f, If(emr, "btn_mExit", "btnEnd"))
         Assert.Equal("2", Scalar("SELECT lal_kind FROM loginacclog WHERE lal_llauto = @p0 AND lal_user = 'admin'", logAuto))
         Assert.DoesNotContain(chamgo, Application.OpenForms.Cast(Of Form))
         Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM ingchart WHERE ing_chart = @p0", Mine)))

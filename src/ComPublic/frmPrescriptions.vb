@@ -383,6 +383,13 @@ Namespace Global.ComPublic
             TryCast(Public_Main, IPublicMainBy)?.SaveRtn(1)
         End Sub
 
+        ''' <summary>Alt+key presses go to the entry screen's HotKey (Shift 4 = Alt), where it has one (frmByEntry).</summary>
+        Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
+            If (keyData And Keys.Modifiers) <> Keys.Alt OrElse Main Is Nothing OrElse Main.GetType.GetMethod("HotKey") Is Nothing Then Return MyBase.ProcessCmdKey(msg, keyData)
+            Main.HotKey(keyData And Keys.KeyCode, 4)
+            Return True
+        End Function
+
     End Class
 
 End Namespace

@@ -33,9 +33,9 @@ Namespace Global.pelnodexModCommon
             Public cfAddUse As New List(Of String)
         End Class
 
-        ''' <summary>The patient-state names, 1 to 6 (entry 0 unused), and their colours.</summary>
-        Public PStateArr As New List(Of String)({"", "", "", "", "", "", ""})
-        Public PStateColors As New List(Of Color)({Color.Black, Color.Black, Color.Black, Color.Black, Color.Black, Color.Black, Color.Black})
+        ''' <summary>The patient-state names, 1 to 10 (entry 0 unused), and their colours.</summary>
+        Public PStateArr As New List(Of String)({"", "", "", "", "", "", "", "", "", "", ""})
+        Public PStateColors As New List(Of Color)({Color.Black, Color.Black, Color.Black, Color.Black, Color.Black, Color.Black, Color.Black, Color.Black, Color.Black, Color.Black, Color.Black})
         Public MediTong As New UseFlag
         Public 수납마감 As New UseFlag
         Public 검안실 As New 검안실Setting
@@ -58,7 +58,7 @@ Namespace Global.pelnodexModCommon
 
             For Each x In rows.Where(Function(y) Trim(y("bl_gubun") & "") = "환자상태")
                 Dim i As Integer = Val(x("bl_code") & "")
-                If i < 1 OrElse i > 6 Then Continue For
+                If i < 1 OrElse i > 10 Then Continue For
                 r.PStateArr(i) = Trim(x("bl_name") & "")
                 Dim c As String = Trim(x("bl_value") & "")
                 If c <> "" Then r.PStateColors(i) = ColorTranslator.FromHtml(c)
