@@ -78,6 +78,7 @@ Public Module Program
         Dim o As ValueType = WSREC
         SetFields(o, iniFile, "WSREC")
         WSREC = o
+        WSREC.ChartImgDir = Path.Combine(BasePath, WSREC.ChartImgDir & "") ' a relative folder is the start program's
         ReDim WKSREC(99)
         For i As Integer = 0 To WKSREC.Length - 1
             o = WKSREC(i)
