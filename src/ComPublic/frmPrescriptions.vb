@@ -239,8 +239,7 @@ Namespace Global.ComPublic
                 End If
                 CmdExecute("UPDATE " & Tbl(JYTABLE, ymd) & " SET jy_dc = @dc WHERE jy_auto = @auto",
                      "@dc", If(IsChecked(sh, r, C_DC), "1", "0"), "@auto", auto)
-                If IsChecked(sh, r, C_DC) Then CmdExecute("UPDATE " & Tbl(JYTABLE, ymd) & " SET jy_dcdate = DATE_FORMAT(now(),'%Y%m%d%H%i%s'), jy_dcuser = @user" &
-                     " WHERE jy_auto = @auto AND jy_dcdate = ''", "@user", user.ID, "@auto", auto)
+                If IsChecked(sh, r, C_DC) Then Stamp(ymd, auto, "jy_dcdate", "jy_dcuser", user.ID)
                 sh.Cells(r, C_CODE).Tag = auto
             Next
             If UCase(Trim(dto.JdTabTag)) = "PICKUP" Then PickUpSave("")
@@ -272,11 +271,16 @@ Namespace Global.ComPublic
             End If
             Dim user As pelnodexVarSetup.clsVarSetup.userRecord = Main.GetUsrR()
             For Each a In autos
-                CmdExecute("UPDATE " & Tbl(JYTABLE, curYmd) & " SET " & dateCol & " = DATE_FORMAT(now(),'%Y%m%d%H%i%s'), " & userCol & " = @user" &
-                     " WHERE jy_auto = @auto AND " & dateCol & " = ''", "@user", user.ID, "@auto", a)
+                Stamp(curYmd, a, dateCol, userCol, user.ID)
             Next
             Return True
         End Function
+
+        ''' <summary>Sets the jy row's date and user columns, where the date is still empty.</summary>
+        Private Sub Stamp(ymd As String, auto As Object, dateCol As String, userCol As String, userId As String)
+            CmdExecute("UPDATE " & Tbl(JYTABLE, ymd) & " SET " & dateCol & " = DATE_FORMAT(now(),'%Y%m%d%H%i%s'), " & userCol & " = @user" &
+                 " WHERE jy_auto = @auto AND " & dateCol & " = ''", "@user", userId, "@auto", auto)
+        End Sub
 
         ''' <summary>Deletes the day's orders: the day's jr and its jy rows are marked DC.</summary>
         Public Function IlDelete(JR As jrRecord, weibgu As String, ymd As String, b1 As Boolean, s As String, bohunGubun As String, b2 As Boolean) As Boolean

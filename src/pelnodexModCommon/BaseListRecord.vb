@@ -34,8 +34,8 @@ Namespace Global.pelnodexModCommon
         End Class
 
         ''' <summary>The patient-state names, 1 to 10 (entry 0 unused), and their colours.</summary>
-        Public PStateArr As New List(Of String)({"", "", "", "", "", "", "", "", "", "", ""})
-        Public PStateColors As New List(Of Color)({Color.Black, Color.Black, Color.Black, Color.Black, Color.Black, Color.Black, Color.Black, Color.Black, Color.Black, Color.Black, Color.Black})
+        Public PStateArr As New List(Of String)(Enumerable.Repeat("", 11))
+        Public PStateColors As New List(Of Color)(Enumerable.Repeat(Color.Black, 11))
         Public MediTong As New UseFlag
         Public 수납마감 As New UseFlag
         Public 검안실 As New 검안실Setting
@@ -58,7 +58,7 @@ Namespace Global.pelnodexModCommon
 
             For Each x In rows.Where(Function(y) Trim(y("bl_gubun") & "") = "환자상태")
                 Dim i As Integer = Val(x("bl_code") & "")
-                If i < 1 OrElse i > 10 Then Continue For
+                If i < 1 OrElse i >= r.PStateArr.Count Then Continue For
                 r.PStateArr(i) = Trim(x("bl_name") & "")
                 Dim c As String = Trim(x("bl_value") & "")
                 If c <> "" Then r.PStateColors(i) = ColorTranslator.FromHtml(c)
