@@ -174,6 +174,12 @@ Partial Public Class frmByEntry
         Dim tmpMukum As Boolean
         frmPrescription.LeaveRow(Claim, False, tmpMukum)
 
+        If jrRecordSetting(Claim, Ymd, tmpJinchal, Claim.Gigan, saveGubun, ChojaeTrueFalse) = False Then
+            Saving = False
+            SaveRtn = False
+            GoTo NextProcess
+        End If
+
         ' ChojaeTrueFalse is never changed above, so daegiYn is always False from this caller.
         If JinryoSave(Claim, tmpJinchal, saveGubun, ChojaeTrueFalse) = False Then
             Saving = False

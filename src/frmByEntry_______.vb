@@ -469,6 +469,17 @@ Partial Public Class frmByEntry
             End If
             jinryoTableCheck(FromEntry, .Saup, Ymd, HANBANG, Chart)
             .Auto = jrAutoSeek(DBNAME, JRTABLE & Strings.Left(Ymd, 6), .Saup, .Weibgu, .Chart, .Yuhyung, .Jinchal, Ymd, .Time, .Jr3, .Jr4, .Jr12, .Chojae, .Jy, bohunGubun, , , .Jr1, .notInfectSupervision)
+            If .Auto > 0 Then
+                ' The day's saved row gives the header values that jrAutoSeek does not read.
+                cmd = New MySql.Data.MySqlClient.MySqlCommand("SELECT * FROM " & DBNAME & .Saup & "." & JRTABLE & Strings.Left(Ymd, 6) & " WHERE jr_auto = @auto", myCon)
+                cmd.Parameters.AddWithValue("@auto", .Auto)
+                dt = New DataTable
+                dt.Load(cmd.ExecuteReader())
+                Dim r As DataRow = dt.Rows(0)
+                If Trim(Yewe) = "" Then .Yewe = Trim(r("jr_yewe") & "")
+                If Trim(Gongje) = "" Then .Gongje = Trim(r("jr_gongje") & "")
+                .Toyak = Val(r("jr_toyak") & "") : .ChkTime = Trim(r("jr_chktime") & "") : .Username = Trim(r("jr_username") & "")
+            End If
             If Trim(Chojae) <> "" Then .Chojae = Chojae
             If Trim(tTime) <> "" Then .Time = tTime
         End With

@@ -373,7 +373,7 @@ Partial Public Class frmEMRByEntry
         txt_Operation.Text = ""
         Txt_Special.Text = ""
         txt_POD.Text = ""
-        dt_Opymd.Text = ""
+        dt_Opymd.Text = "" : dt_Opymd.Tag = ""
         com_Gyobu.Items.Clear()
         com_Gyobu.Text = ""
 

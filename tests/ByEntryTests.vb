@@ -201,10 +201,15 @@ Public Class ByEntryTests
         Dim f = OpenOn(Mine)
         TypeOrder(f)
         f.txt_WardMemo.Text = "병동메모7101"
+        f.txt_tdbTime.Text = "09:30"
+        f.txt_Yewe.Text = "Y1"
         f.saveClicked()
         Assert.Equal(1L, Live("jinryo01", "jr", Today8))
         Assert.Equal("병동시험약", Scalar("SELECT jy_myung FROM jinryo01.jy" & Left(Today8, 6) & " JOIN jinryo01.jr" & Left(Today8, 6) & " ON jr_auto = jy_jrauto WHERE jy_chart = @p0 AND jy_ymd = @p1 AND jy_yscode = @p2", Mine, Today8, Code))
         Assert.Equal("병동메모7101", Scalar("SELECT sjc_jc FROM sjc WHERE sjc_chart = @p0 AND sjc_index = '1'", Mine))
+        f.Close()
+        OpenOn(Mine).saveClicked()
+        Assert.Equal("0930 Y1", Scalar("SELECT CONCAT(jr_time, ' ', jr_yewe) FROM jinryo01.jr" & Left(Today8, 6) & " WHERE jr_chart = @p0 AND jr_ymd = @p1", Mine, Today8))
     End Sub
 
     <Fact>
