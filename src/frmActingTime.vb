@@ -107,7 +107,7 @@ Public Class frmActingTime
             Dim dt As DataTable = My_SELECT(myCon, SQL, WSREC.DBDir)
 
             If dt.Rows.Count > 0 Then
-                Dim Myung As String = Trim(dt.Rows(0)("kt_myung") & "")
+                Dim Myung As String = RTrim(dt.Rows(0)("kt_myung") & "")
                 If Myung = "" Then
                     If Strings.Left(Gubun, 1) = "Z" Then
                         Myung = ""
