@@ -37,7 +37,7 @@ Partial Public Class frmByBlood
 
         Dim Sql As String = ""
         Sql = ""
-        Sql &= vbLf & "SELECT DISTINCT bw_ymd, bw_key, bw_gdauto, bw_suname, bw_sex, bw_nai, bw_etc1, bw_username, bw_etc3"
+        Sql &= vbLf & "SELECT bw_ymd, bw_key, bw_gdauto, bw_suname, bw_sex, bw_nai, bw_etc1, bw_username, bw_etc3"
         Sql &= vbLf & "FROM blwait "
         Sql &= vbLf & "WHERE bw_key <> ''"
         ' Backslashes are doubled because MySQL treats them as escapes inside quoted literals;
@@ -49,7 +49,8 @@ Partial Public Class frmByBlood
         ' sSebu goes into the IN list as it stands, so it must already be a comma-separated list
         ' of quoted values. SUBSTRING(bw_etc1, 3) compares from the third character to the end.
         If Trim(sSebu) <> "" Then Sql &= vbLf & "AND SUBSTRING(bw_etc1, 3) IN ( " & sSebu & " ) "
-        Sql &= vbLf & "ORDER BY bw_ymd DESC, bw_barno ASC "
+        Sql &= vbLf & "GROUP BY bw_ymd, bw_key, bw_gdauto, bw_suname, bw_sex, bw_nai, bw_etc1, bw_username, bw_etc3 "
+        Sql &= vbLf & "ORDER BY bw_ymd DESC, MIN(bw_barno) ASC "
         wDt = My_SELECT(myCon, Sql, WSREC.DBDir)
 
         If wDt.Rows.Count > 0 Then
