@@ -332,6 +332,7 @@ Partial Public Class frmByBlood
                 '체크된 바코드 번호
 
                 ChartSex = Trim(mItem.Cells("SampleNO").Value)
+                TheAutoEnd = False
 
                 BarCodePrint(ChartSex, LKey, False)
 
@@ -401,7 +402,7 @@ Partial Public Class frmByBlood
 
                         End If
 
-                        Dr = Nothing
+                        Dr1 = Nothing
                     Next
                 End If
                 Dr = Nothing
