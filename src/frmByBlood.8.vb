@@ -67,7 +67,7 @@ Partial Public Class frmByBlood
         Next
     End Sub
 
-    Private Function SetupChecking(ByVal pMethod As Integer, ByRef Maesu As Integer, ByRef barPrinter As String, ByVal Weibgu As String, Optional ByVal prtTrue As Boolean = False) As Boolean
+    Private Function SetupChecking(ByRef pMethod As Integer, ByRef Maesu As Integer, ByRef barPrinter As String, ByVal Weibgu As String, Optional ByVal prtTrue As Boolean = False) As Boolean
         Dim Lret As Boolean
 
         Dim Odat As String = ""
