@@ -157,8 +157,9 @@ Partial Public Class frmByEntry
             com_Jinchal.DisplayMember = "Value"
             com_Jinchal.ValueMember = "Key"
 
-            ' Set default value if needed
+            ' Set default value if needed, then keep the previous doctor when still listed
             com_Jinchal.SelectedIndex = 0
+            If uniqueDoctors.ContainsKey(cUTurn) Then com_Jinchal.SelectedValue = cUTurn
         End If
 
         rs = Nothing
