@@ -541,7 +541,7 @@ Partial Public Class frmByEntry
         If WSREC.EntryFix = "Y" Then
             com_gubun.Text = "00"
             com_bydong.Text = "00"
-            com_bydong.Text = "00"
+            com_bydong2.Text = "00"
         End If
 
         Dim VBmy As New My.MySettings
