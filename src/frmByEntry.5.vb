@@ -208,7 +208,7 @@ Partial Public Class frmByEntry
 
                     frmNHistory.HistoryYmdAdd("00", False, 0)
                     Dim cmbIndex As Integer = cmbHistorySet.SelectedIndex
-                    frmHistory.mSearch(New ComPublicMSearchArgs With {.Ymd = trYmd, .FormClear = True, .HistoryAfterNow = cmbIndex})
+                    frmNHistory.mSearch(New ComPublicMSearchArgs With {.Ymd = trYmd, .FormClear = True, .HistoryAfterNow = cmbIndex})
 
                     frmNuresCode.nurseSoLoad(False, "", "") '전체기준으로 로드
                     sPnl_NurseCode.OpenBounds = New Rectangle(Pnl_NurseRecord.Width - 375, 0, 375, Pnl_NurseRecord.Height)
