@@ -100,7 +100,7 @@ Partial Public Class frmByEntry
 
         Select Case Trim(Claim.Yuhyung)
             Case "07"
-                If Trim(AccidentRecord.Sagoymd) <> "" Then
+                If Trim(AccidentRecord.Upchemyung) <> "" Then
                     Tmp9 = "차량번호:" & Trim(AccidentRecord.Upchemyung) & " "
                 Else
                     Tmp9 = " "
