@@ -167,6 +167,9 @@ Partial Public Class frmByEntry
             Claim.Jr13 = dpCodeShow("04")
             If Trim(Claim.Jr13) = "" Then
                 Msg("진료의뢰시 의뢰한 요양기관을 선택하셔야 합니다.!!", MessageBoxButtons.OK, 1, "")
+                Saving = False
+                SaveRtn = False
+                GoTo NextProcess
             End If
         End If
 
