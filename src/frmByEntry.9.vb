@@ -272,7 +272,7 @@ Partial Public Class frmByEntry
     Sub wereGdCheck(ByVal gdTbl As String,
                     ByVal Saup As String, ByVal Weibgu As String, ByVal Chart As String, ByVal Yuhyung As String, ByVal Jinchal As String, ByVal Ymd As String,
                     ByVal Gubun As String, ByVal SebuGubun As String,
-                    ByVal chJupchk As String, PChk As String, pokChk As String, pjupChk As String)
+                    ByVal chJupchk As String, ByRef PChk As String, ByRef pokChk As String, ByRef pjupChk As String)
 
         Dim Query As String = ""
         Dim chkDT As New DataTable
