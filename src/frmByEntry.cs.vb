@@ -250,7 +250,7 @@ Partial Public Class frmByEntry
 
         dt = Nothing
 
-        Return True
+        Return False
 
     End Function
 
