@@ -73,7 +73,7 @@ Partial Public Class frmByEntry
         With frmChamgo
 
             .DBNAME = DBNAME
-            .JITEM = JITABLE
+            .JITEM = JITEM
             .JCTABLE = JCTABLE
             .JRTABLE = JRTABLE
 
