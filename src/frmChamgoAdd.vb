@@ -29,8 +29,8 @@ Public Class frmChamgoAdd
     Private Sub ChamgoDisplay(Chamgo As String)
         Dim Chams() As String
         Chams = Split(Chamgo, "/")
-        If UBound(Chams) < 8 Then ReDim Preserve Chams(8)
         If UBound(Chams) > 0 Then
+            If UBound(Chams) < 8 Then ReDim Preserve Chams(8)
             If UCase(Chams(0)) = "A" Then
                 chk_A.Checked = True
             End If
