@@ -133,13 +133,14 @@ Partial Public Class frmEMRByEntry
     End Sub
 
     Private Sub btn장기요양등급_Click(sender As Object, e As EventArgs) Handles btn장기요양등급.Click
-        Dim frm As New frmLtCareGrade
         If Patient.Chart = "" Then
             Msg("환자를 선택하세요.!!", MessageBoxButtons.OK, 1, "")
             Exit Sub
         End If
-        frm.Chart = Patient.Chart
-        frm.ShowDialog()
+        Using frm As New frmLtCareGrade
+            frm.Chart = Patient.Chart
+            frm.ShowDialog()
+        End Using
         ' ShowDialog is modal, so the list refresh runs only after the grade screen closes.
         frmJd_ib.mSearch()
     End Sub
