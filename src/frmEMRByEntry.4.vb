@@ -285,13 +285,6 @@ Partial Public Class frmEMRByEntry
         LoginLogInsert_Out(logAuto, CurrentUser, PGNAME)
         If UCase(WSREC.Setup107) = "Y" AndAlso Trim(Patient.Chart) <> "" Then ChartUsingDelete(Patient.Saup, Patient.Weibgu, Patient.Chart, Patient.Yuhyung, Patient.Jinchal, Patient.Ymd) ' exit releases the patient's chart lock
 
-        If clsCert.certExistSeek(CurrentUser, "02", CurrentUser.Jinchal) Then
-            ' When a certificate exists, batch certification runs and the rest of the cleanup
-            ' below is skipped.
-            batchCertList(CurrentUser, PGNAME, Hanbang, False)
-            Return
-        End If
-
         '수진자정보 조회용인 frmFirstChart 창이 남아있는 경우 닫기
         Dim firstChartWindown = Application.OpenForms("frmFirstChart")
 
@@ -302,6 +295,11 @@ Partial Public Class frmEMRByEntry
         tipInfo.Dispose()
 
         frmTsProgressNote.Dispose() ' Dispose가 되어야 "OnLoad 함수 실행"
+
+        If clsCert.certExistSeek(CurrentUser, "02", CurrentUser.Jinchal) Then
+            ' When a certificate exists, batch certification runs after the cleanup above.
+            batchCertList(CurrentUser, PGNAME, Hanbang, False)
+        End If
 
     End Sub
 
@@ -532,7 +530,7 @@ Partial Public Class frmEMRByEntry
     Public Sub Kicho_DbSetting() Implements IPublicMain.Kicho_DbSetting
         '//상담기록지
         frmChamgo.DBNAME = DBNAME
-        frmChamgo.JITEM = JITABLE
+        frmChamgo.JITEM = JITEM
         frmChamgo.JCTABLE = JCTABLE
         ' These sub-screens always get the plain jr/jy/js names. Only DBNAME and JITEM follow
         ' the mode chosen in Table_Name.
