@@ -277,12 +277,12 @@ Partial Public Class frmEMRByEntry
         End If
 
         txt_tdbTime.Text = If(
-            Patient.Time = "", Format(Date.Now, "HHmm"), Patient.Time
+            Trim(Patient.Time) = "", Format(Date.Now, "HHmm"), Patient.Time
         )
 
         txt_Yewe.Text = Patient.Yewe
 
-        com_Jinchal.SelectedValue = Patient.Jinchal
+        If com_Jinchal.SelectedValue Is Nothing Then com_Jinchal.SelectedValue = Patient.Jinchal
 
         com_Yuhyung.SelectedValue = Patient.Yuhyung
 
@@ -305,9 +305,9 @@ Partial Public Class frmEMRByEntry
 
         txt_juso.Text = wj15
 
-        ' Only the first 7 digits are shown and the rest is masked. CInt drops a leading zero, and
+        ' Only the first 7 digits are shown and the rest is masked. Val drops a leading zero, and
         ' the format puts it back: "0123456" gives "012345-6******".
-        txt_Jumin.Text = Format(CInt(Mid(Accident.Jumin, 1, 7)), "000000-0") & "******"
+        txt_Jumin.Text = Format(Val(Mid(Accident.Jumin, 1, 7)), "000000-0") & "******"
         txt_Saupkiho.Text = Accident.SaupKiho
         txt_SaupMyung.Text = Accident.Saupmyung
         txt_Piboname.Text = Accident.Piboname
