@@ -54,7 +54,7 @@ Partial Public Class frmEMRByEntry
 
         SAUPMYUNG = IIf(Trim(Accident.Saupmyung) <> "", "사업명칭:" & Trim(Accident.Saupmyung) & " ", "")
 
-        JUNGNO = IIf(Trim(Accident.Jungno) <> "", "증번호:" & Trim(Patient.Jungno) & " ", "")
+        JUNGNO = IIf(Trim(Patient.Jungno) <> "", "증번호:" & Trim(Patient.Jungno) & " ", "")
 
         PIBONAME = IIf(Trim(Accident.Piboname) <> "", "피보성명:" & Trim(Accident.Piboname) & " ", "")
 
@@ -82,7 +82,7 @@ Partial Public Class frmEMRByEntry
         ' so they add nothing to the title.
         Select Case Trim(Patient.Yuhyung)
             Case "07"
-                UPCHEMYUNG = IIf(Trim(Accident.Sagoymd) <> "", "차량번호:" & Trim(Accident.Upchemyung) & " ", " ")
+                UPCHEMYUNG = IIf(Trim(Accident.Upchemyung) <> "", "차량번호:" & Trim(Accident.Upchemyung) & " ", " ")
                 TAGAKNAME = IIf(Trim(Accident.Sungkiho) <> "", "가해자명:" & Trim(Accident.Sungkiho) & " ", " ")
                 SAGOYMD = IIf(Trim(Accident.Sagoymd) <> "", "사고일자:" & Trim(Accident.Sagoymd) & " ", " ")
                 OKYMD = IIf(Trim(Accident.Okymd) <> "", "사고시각: " & Trim(Accident.Okymd) & " ", " ")
@@ -158,8 +158,8 @@ Partial Public Class frmEMRByEntry
         ' Rows are sorted newest first, so row 0 is the latest record for this admission. With no
         ' rows, the cleared fields and today's date stay.
         If myDt.Rows.Count > 0 Then
-            Me.txt_Operation.Text = myDt.Rows(0).Item("po_operation")
-            Me.txt_Diagnosis.Text = myDt.Rows(0).Item("po_remark")
+            Me.txt_Operation.Text = myDt.Rows(0).Item("po_operation") & ""
+            Me.txt_Diagnosis.Text = myDt.Rows(0).Item("po_remark") & ""
             Me.dt_Opymd.Text = Dtrim(myDt.Rows(0).Item("po_susulymd"))
             Me.dt_Opymd.Tag = Trim(myDt.Rows(0).Item("po_ymd") & "")
             If IsDate(Dtrim(myDt.Rows(0).Item("po_susulymd"))) Then
