@@ -11,7 +11,7 @@ Module modByEntry
     '** 금사명 Class
     Public Gum As GumsaMyung
 
-    Public Declare Function timeGetTime Lib "winmm.dll" () As Long
+    Public Declare Function timeGetTime Lib "winmm.dll" () As UInteger
 
     ''' <summary>
     ''' Declare binds each entry point when it is first called, so a missing bxllib.dll shows up
@@ -629,7 +629,7 @@ Module modByEntry
     ' spcAgeUnit  - 연령 단위
     '----------------------------------------------------------------------' 
     Public Function DurAgeCheck(Ymd As String, Jumin As String, spcAge As Double, spcAgeUnit As String, yCode As String,
-                                ysMyung As String, durMessage As String, Optional jyMessage As String = "") As Boolean
+                                ysMyung As String, ByRef durMessage As String, Optional jyMessage As String = "") As Boolean
         ' Returns True when the drug is contraindicated at the patient's age on Ymd. The first six
         ' digits of Jumin are read as YYMMDD and the seventh as the century. An unreadable birth
         ' date or an unknown unit returns False.
@@ -661,7 +661,8 @@ Module modByEntry
             If IsDate(Dtrim(birthYmd)) = False Then
                 rtn = False
             Else
-                ' The limit date is the birth date plus spcAge weeks, months or years. With unit 3
+                ' The limit date is the birth date plus spcAge weeks, months or years (spcAge + 1
+                ' years for unit 6, so the whole year of age N counts). With unit 3
                 ' and spcAge 6 the limit is the sixth birthday, so a Ymd one day before it is
                 ' flagged and the birthday itself is not.
                 Select Case Trim(spcAgeUnit)
@@ -674,7 +675,7 @@ Module modByEntry
                     Case "4"        '//세 이상
                         limitYmd = Format(DateAdd("yyyy", spcAge, Dtrim(birthYmd)), "yyyyMMdd")
                     Case "6"        '//세 이하
-                        limitYmd = Format(DateAdd("yyyy", spcAge, Dtrim(birthYmd)), "yyyyMMdd")
+                        limitYmd = Format(DateAdd("yyyy", spcAge + 1, Dtrim(birthYmd)), "yyyyMMdd")
                 End Select
 
                 ' Ymd and the limit are compared as yyyyMMdd strings, so Ymd must use that form.
@@ -866,7 +867,7 @@ GoSub1:
     ''' Takes the doctor row active on Ymd with the latest doctor_ymd. It then reads the kt name
     ''' under prefix 16 for that doctor_kwamok.
     ''' </summary>
-    Public Sub KwamokQuery(KwamokMyung As String, Jinchal As String, Ymd As String)
+    Public Sub KwamokQuery(ByRef KwamokMyung As String, Jinchal As String, Ymd As String)
         Dim DRDOCTOR As DataTable = New DataTable()
         Dim DRKT As DataTable
         Dim SQL As String = ""
@@ -893,7 +894,7 @@ GoSub1:
         DRDOCTOR = Nothing
     End Sub
 
-    Public Sub TextWeibgu(Gubun As String, Text As String)
+    Public Sub TextWeibgu(Gubun As String, ByRef Text As String)
         If Trim(Gubun) = "1" Then
             Text = "(입   원)"
         Else
@@ -901,7 +902,7 @@ GoSub1:
         End If
     End Sub
 
-    Public Sub TextYuhyung(Gubun As String, Text As String)
+    Public Sub TextYuhyung(Gubun As String, ByRef Text As String)
         Select Case Trim(Gubun)
             Case "04"
                 Text = "(보   험)"
@@ -918,7 +919,7 @@ GoSub1:
         End Select
     End Sub
 
-    Public Sub TextTitle(Gubun As String, Title As String)
+    Public Sub TextTitle(Gubun As String, ByRef Title As String)
         Select Case Trim(Gubun)
             Case "01"
                 Title = "약        국 처방내역"
@@ -1108,7 +1109,7 @@ GoSub1:
     ' CHONGTO : 총투약일수
     '----------------------------------------------------------------------' 
     Public Function medDuplicateCheck(wJr As jrRecord, Ymd As String, yCode As String, ysMyung As String,
-                                       sungIlyun As String, sungToyeo As String, Optional durMessage As String = "") As Boolean
+                                       sungIlyun As String, sungToyeo As String, Optional ByRef durMessage As String = "") As Boolean
         ' Returns True when an earlier prescription matches this one and is still running a week
         ' after Ymd. A match has the same chart, saup and weibgu with the same ingredient serial
         ' and route.
@@ -1197,7 +1198,7 @@ GoSub1:
         If Ibymd <> "" Then
             SQL = SQL & " AND bsh_ibymd = '" & SqlText(Ibymd) & "' "
         Else
-            SQL = SQL & " AND bsh_ibymd <= '" & SqlText(Ibymd) & "' "
+            SQL = SQL & " AND bsh_ibymd <= '" & SqlText(Ymd) & "' "
         End If
 
         SQL = SQL & " ORDER BY bsh_ymd DESC "
