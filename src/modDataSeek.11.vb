@@ -39,6 +39,12 @@ Partial Module modDataSeek
                                 eCheck = True
                                 Exit For
                         End Select
+                    Case "H"
+                        Select Case UCase(vCodes(e))
+                            Case "F016"
+                                eCheck = True
+                                Exit For
+                        End Select
                     Case Else
                         eCheck = True
                         Exit For
@@ -95,15 +101,15 @@ Partial Module modDataSeek
             EMRDocSignAuto = 0
         End If
         Dim SQL As String = String.Format(vbCrLf & "IF NOT EXISTS(" & vbCrLf & "  SELECT 1 FROM {0}" & vbCrLf & "  WHERE jr_saup = '{1}'" & vbCrLf & "  AND jr_weibgu = '{2}'" & vbCrLf & "  AND jr_chart = '{3}'" & vbCrLf & "  AND jr_yuhyung = '{4}'" & vbCrLf & "  AND jr_jinchal = '{5}'" & vbCrLf & "  AND jr_ymd = '{6}'" & vbCrLf & "  AND jr_dc <> '1'" & vbCrLf & ") THEN " & vbCrLf & "  REPLACE INTO {7}( " & vbCrLf & "  jr_auto, jr_saup, jr_weibgu, jr_chart, jr_yuhyung, jr_jinchal," & vbCrLf & "  jr_dd, jr_ymd, jr_chojae, jr_yewe, jr_time, jr_jy," & vbCrLf & "  jr_gongje, jr_gongsang, jr_toyak, jr_chong, jr_bon, jr_chung," & vbCrLf & "  jr_bigupyeo, jr_gyobu, jr_chongto, jr_gigan, jr_chktime, jr_username," & vbCrLf & "  jr_suname, jr_jumin, jr_sex, jr_age, jr_saupkiho, jr_jungno, " & vbCrLf & "  jr_piboname, jr_jongbl, jr_kwamok, jr_sisulkiho, jr_sjhuhyu, jr_sjgubun," & vbCrLf & "  jr_stat, jr_simsa, jr_gongdong, jr_caltext, jr_etc1, jr_etc2, jr_etc3," & vbCrLf & "  jr_etc4, jr_etc5, jr_dc, jr_vcode, jr_np, jr_disnumber," & vbCrLf & "  jr_techongto, jr_indate, jr_docdate, jr_update, jr_dcdate, jr_docuser," & vbCrLf & "  jr_upuser, jr_dcuser, jr_insign, jr_docsign, jr_upsign, jr_dcsign," & vbCrLf & "  jr_incert, jr_doccert, jr_upcert, jr_dccert, jr_etc6, jr_etc7, " & vbCrLf & "  jr_etc8, jr_etc9, jr_etc10, jr_etc11, jr_etc12, jr_etc13, " & vbCrLf & "  jr_etc14, jr_etc15, jr_enctype, jr_birthday, jr_skcode, jr_skkwamok," & vbCrLf & "  jr_bohungubun, jr_etc16, jr_etc17, jr_etc18, jr_etc19, jr_etc20," & vbCrLf & "  jr_pulv, jr_herbs, jr_etc21, jr_etc22, jr_etc23, jr_etc24, jr_etc25, " & vbCrLf & "  jr_etc26, jr_rein, jr_etc27 " & vbCrLf & "  ) VALUES ( " & vbCrLf & "  NULL, '{8}', '{9}', '{10}', '{11}', '{12}'," & vbCrLf & "  '{13}', '{14}', '{15}', '{16}', '{17}', '{18}'," & vbCrLf & "  '{19}', '{20}', {21}, {22}, {23}, {24}," & vbCrLf & "  {25}, {26}, {27}, {28}, '{29}', '{30}'," & vbCrLf & "  '{31}', {32}, '{33}', {34}, '{35}', '{36}'," & vbCrLf & "  '{37}', '{38}', '{39}', '{40}', '{41}', '{42}'," & vbCrLf & "  '{43}', '{44}', '{45}', '{46}', '{47}', '{48}', '{49}'," & vbCrLf & "  '{50}', '{51}{52}{53}', '0', '{54}', '{55}','{56}', " & vbCrLf & "  {57}, DATE_FORMAT(now(),'%Y%m%d%H%i%s'), '{58}', '', '', '{59}'," & vbCrLf & "  '', '', {60}, {61}, NULL, NULL," & vbCrLf & "  '{62}', '{63}', '', '', '{64}', '{65}'," & vbCrLf & "  '{66}', '{67}', '{68}', '{69}', '{70}', '{71}'," & vbCrLf & "  '{72}', '{73}{74}', '{75}', '{76}', '{77}', '{78}'," & vbCrLf & "  '{79}', '0', '{80}', '{81}', '{82}', '{83}', " & vbCrLf & "  '{84}', '{85}', '{86}', '{87}', '{88}', '{89}', '{90}'," & vbCrLf & "  '{91}', '{92}', '{93}'" & vbCrLf & "  );" & vbCrLf & "END IF" & vbCrLf, jrTbl, ojrR.Saup, ojrR.Weibgu, ojrR.Chart, ojrR.Yuhyung, ojrR.Jinchal, ojrR.Ymd, jrTbl,
-                        ojrR.Saup, ojrR.Weibgu, ojrR.Chart, ojrR.Yuhyung, ojrR.Jinchal, ojrR.Dd, ojrR.Ymd, ojrR.Chojae, ojrR.Yewe, ojrR.Time, ojrR.Jy, ojrR.Gongje, ojrR.Gongsang, ojrR.Toyak, ojrR.Chong,
-                        ojrR.Bon, ojrR.Chung, ojrR.Bigub, ojrR.Gyobu, ojrR.Chongto, ojrR.Gigan, ojrR.ChkTime, ojrR.Username, ojrR.Suname, Encryptsql(ojrR.Jumin),
-                        ojrR.Sex, ojrR.Age, ojrR.SaupKiho, ojrR.Jungno, ojrR.Piboname, ojrR.Jongbl, ojrR.Kwamok, ojrR.SisulKiho, ojrR.sjHuhyu, ojrR.sjGubun, ojrR.Stat,
-                        ojrR.Simsa, ojrR.Gongdong, ojrR.Caltext, ojrR.Jr1, ojrR.Jr2, ojrR.Jr3, ojrR.Jr4, ojrR.jrEtc1, vbTab, ojrR.jrEtc2, ojrR.Vcode, ojrR.Np, ojrR.disNumber,
-                        ojrR.teChongto, ojrR.docDate, ojrR.docUser, EMRSignAuto, EMRDocSignAuto, ojrR.inCert, ojrR.docCert, ojrR.Etc6, ojrR.Etc7,
-                        ojrR.Etc8, ojrR.Jinchal, ojrR.Jr5, ojrR.Jr6, ojrR.Jr12, ojrR.Etc13, ojrR.Etc14, ojrR.Etc15, ojrR.Jr13, WSREC.Setup237, ojrR.birthDay, ojrR.skCode, ojrR.skKwamok, ojrR.bohunGubun,
-                        ojrR.jrEtc7, ojrR.jrEtc8, ojrR.jrEtc9, ojrR.Etc20, ojrR.Pulv, ojrR.herbs,
-                        ojrR.Etc21, ojrR.Etc22, ojrR.Etc23, ojrR.jojeNotCalculate, ojrR.notInfectSupervision, ojrR.NonConfront,
-                        ojrR.ReIn, ojrR.patientIndex)
+                        SqlEsc(ojrR.Saup), SqlEsc(ojrR.Weibgu), SqlEsc(ojrR.Chart), SqlEsc(ojrR.Yuhyung), SqlEsc(ojrR.Jinchal), SqlEsc(ojrR.Dd), SqlEsc(ojrR.Ymd), SqlEsc(ojrR.Chojae), SqlEsc(ojrR.Yewe), SqlEsc(ojrR.Time), SqlEsc(ojrR.Jy), SqlEsc(ojrR.Gongje), SqlEsc(ojrR.Gongsang), ojrR.Toyak, ojrR.Chong,
+                        ojrR.Bon, ojrR.Chung, ojrR.Bigub, ojrR.Gyobu, ojrR.Chongto, ojrR.Gigan, SqlEsc(ojrR.ChkTime), SqlEsc(ojrR.Username), SqlEsc(ojrR.Suname), Encryptsql(ojrR.Jumin),
+                        SqlEsc(ojrR.Sex), ojrR.Age, SqlEsc(ojrR.SaupKiho), SqlEsc(ojrR.Jungno), SqlEsc(ojrR.Piboname), SqlEsc(ojrR.Jongbl), SqlEsc(ojrR.Kwamok), SqlEsc(ojrR.SisulKiho), SqlEsc(ojrR.sjHuhyu), SqlEsc(ojrR.sjGubun), SqlEsc(ojrR.Stat),
+                        SqlEsc(ojrR.Simsa), SqlEsc(ojrR.Gongdong), SqlEsc(ojrR.Caltext), SqlEsc(ojrR.Jr1), SqlEsc(ojrR.Jr2), SqlEsc(ojrR.Jr3), SqlEsc(ojrR.Jr4), SqlEsc(ojrR.jrEtc1), vbTab, SqlEsc(ojrR.jrEtc2), SqlEsc(ojrR.Vcode), SqlEsc(ojrR.Np), SqlEsc(ojrR.disNumber),
+                        ojrR.teChongto, SqlEsc(ojrR.docDate), SqlEsc(ojrR.docUser), EMRSignAuto, EMRDocSignAuto, SqlEsc(ojrR.inCert), SqlEsc(ojrR.docCert), SqlEsc(ojrR.Etc6), SqlEsc(ojrR.Etc7),
+                        SqlEsc(ojrR.Etc8), SqlEsc(ojrR.Jinchal), SqlEsc(ojrR.Jr5), SqlEsc(ojrR.Jr6), SqlEsc(ojrR.Jr12), SqlEsc(ojrR.Etc13), SqlEsc(ojrR.Etc14), SqlEsc(ojrR.Etc15), SqlEsc(ojrR.Jr13), SqlEsc(WSREC.Setup237), SqlEsc(ojrR.birthDay), SqlEsc(ojrR.skCode), SqlEsc(ojrR.skKwamok), SqlEsc(ojrR.bohunGubun),
+                        SqlEsc(ojrR.jrEtc7), SqlEsc(ojrR.jrEtc8), SqlEsc(ojrR.jrEtc9), SqlEsc(ojrR.Etc20), SqlEsc(ojrR.Pulv), SqlEsc(ojrR.herbs),
+                        SqlEsc(ojrR.Etc21), SqlEsc(ojrR.Etc22), SqlEsc(ojrR.Etc23), SqlEsc(ojrR.jojeNotCalculate), SqlEsc(ojrR.notInfectSupervision), SqlEsc(ojrR.NonConfront),
+                        SqlEsc(ojrR.ReIn), SqlEsc(ojrR.patientIndex))
         My_EXECUTE(myCon, SQL, DBNAME & ojrR.Saup)
     End Sub
 
@@ -216,16 +222,16 @@ Partial Module modDataSeek
   jr_vcode = '{56}', 
   jr_np = '{57}', 
   jr_disnumber = '{58}', ",
-                ojrR.jrEtc7, ojrR.jrEtc8, ojrR.jrEtc9,
-                ojrR.jojeNotCalculate, ojrR.notInfectSupervision, ojrR.NonConfront,
-                ojrR.patientIndex, ojrR.skCode, ojrR.skKwamok, ojrR.bohunGubun,
-                        WSREC.Setup237, Encryptsql(ojrR.Jumin),
-                        ojrR.birthDay, ojrR.Saup, ojrR.Weibgu, ojrR.Jinchal, ojrR.Chojae, ojrR.Yewe, ojrR.Time, ojrR.Jy, ojrR.Gongje,
-                        ojrR.Gongsang, ojrR.Toyak, ojrR.Chong, ojrR.Bon, ojrR.Chung, ojrR.Bigub, ojrR.Gyobu, ojrR.Chongto, ojrR.Gigan,
-                        ojrR.ChkTime, ojrR.Suname, ojrR.Sex, ojrR.Age, ojrR.SaupKiho, ojrR.Jungno, ojrR.Piboname, ojrR.Jongbl,
-                        ojrR.Kwamok, ojrR.SisulKiho, ojrR.sjHuhyu, ojrR.sjGubun, ojrR.Stat, ojrR.Simsa, ojrR.Gongdong, ojrR.Caltext,
-                        ojrR.Jr1, ojrR.Jr2, ojrR.Jr3, ojrR.Jr4, ojrR.Jr12, ojrR.Etc13, ojrR.Etc15 + ojrR.Jr13,
-                        ojrR.ReIn, ojrR.Pulv, ojrR.herbs, ojrR.Vcode, ojrR.Np, ojrR.disNumber)
+                SqlEsc(ojrR.jrEtc7), SqlEsc(ojrR.jrEtc8), SqlEsc(ojrR.jrEtc9),
+                SqlEsc(ojrR.jojeNotCalculate), SqlEsc(ojrR.notInfectSupervision), SqlEsc(ojrR.NonConfront),
+                SqlEsc(ojrR.patientIndex), SqlEsc(ojrR.skCode), SqlEsc(ojrR.skKwamok), SqlEsc(ojrR.bohunGubun),
+                        SqlEsc(WSREC.Setup237), Encryptsql(ojrR.Jumin),
+                        SqlEsc(ojrR.birthDay), SqlEsc(ojrR.Saup), SqlEsc(ojrR.Weibgu), SqlEsc(ojrR.Jinchal), SqlEsc(ojrR.Chojae), SqlEsc(ojrR.Yewe), SqlEsc(ojrR.Time), SqlEsc(ojrR.Jy), SqlEsc(ojrR.Gongje),
+                        SqlEsc(ojrR.Gongsang), ojrR.Toyak, ojrR.Chong, ojrR.Bon, ojrR.Chung, ojrR.Bigub, ojrR.Gyobu, ojrR.Chongto, ojrR.Gigan,
+                        SqlEsc(ojrR.ChkTime), SqlEsc(ojrR.Suname), SqlEsc(ojrR.Sex), ojrR.Age, SqlEsc(ojrR.SaupKiho), SqlEsc(ojrR.Jungno), SqlEsc(ojrR.Piboname), SqlEsc(ojrR.Jongbl),
+                        SqlEsc(ojrR.Kwamok), SqlEsc(ojrR.SisulKiho), SqlEsc(ojrR.sjHuhyu), SqlEsc(ojrR.sjGubun), SqlEsc(ojrR.Stat), SqlEsc(ojrR.Simsa), SqlEsc(ojrR.Gongdong), SqlEsc(ojrR.Caltext),
+                        SqlEsc(ojrR.Jr1), SqlEsc(ojrR.Jr2), SqlEsc(ojrR.Jr3), SqlEsc(ojrR.Jr4), SqlEsc(ojrR.Jr12), SqlEsc(ojrR.Etc13), SqlEsc(ojrR.Etc15 + ojrR.Jr13),
+                        SqlEsc(ojrR.ReIn), SqlEsc(ojrR.Pulv), SqlEsc(ojrR.herbs), SqlEsc(ojrR.Vcode), SqlEsc(ojrR.Np), SqlEsc(ojrR.disNumber))
             If isSameDay Then
                 SQL &= String.Format("
   jr_techongto = {0}, ", ojrR.teChongto)
@@ -322,16 +328,16 @@ Partial Module modDataSeek
   jr_vcode = '{56}', 
   jr_np = '{57}', 
   jr_disnumber = '{58}', ",
-  ojrR.jrEtc7, ojrR.jrEtc8, ojrR.jrEtc9,
-  ojrR.notInfectSupervision, ojrR.NonConfront, ojrR.patientIndex,
-  ojrR.skCode, ojrR.skKwamok, ojrR.bohunGubun,
-  WSREC.Setup237, Encryptsql(ojrR.Jumin),
-  ojrR.birthDay, ojrR.Saup, ojrR.Weibgu, ojrR.Jinchal, ojrR.Chojae, ojrR.Yewe, ojrR.Time, ojrR.Jy, ojrR.Gongje,
-  ojrR.Gongsang, ojrR.Toyak, ojrR.Chong, ojrR.Bon, ojrR.Chung, ojrR.Bigub, ojrR.Gyobu, ojrR.Chongto, ojrR.Gigan,
-  ojrR.ChkTime, ojrR.Suname, ojrR.Sex, ojrR.Age, ojrR.SaupKiho, ojrR.Jungno, ojrR.Piboname, ojrR.Jongbl, ojrR.Kwamok,
-  ojrR.SisulKiho, ojrR.sjHuhyu, ojrR.sjGubun, ojrR.Stat, ojrR.Simsa, ojrR.Gongdong, ojrR.Caltext, ojrR.Jr1, ojrR.Jr2,
-  ojrR.Jr3, ojrR.Jr4, ojrR.Etc8, ojrR.Jr12, ojrR.Etc13, ojrR.Etc15 + ojrR.Jr13, ojrR.ReIn,
-  ojrR.Pulv, ojrR.herbs, ojrR.Vcode, ojrR.Np, ojrR.disNumber)
+  SqlEsc(ojrR.jrEtc7), SqlEsc(ojrR.jrEtc8), SqlEsc(ojrR.jrEtc9),
+  SqlEsc(ojrR.notInfectSupervision), SqlEsc(ojrR.NonConfront), SqlEsc(ojrR.patientIndex),
+  SqlEsc(ojrR.skCode), SqlEsc(ojrR.skKwamok), SqlEsc(ojrR.bohunGubun),
+  SqlEsc(WSREC.Setup237), Encryptsql(ojrR.Jumin),
+  SqlEsc(ojrR.birthDay), SqlEsc(ojrR.Saup), SqlEsc(ojrR.Weibgu), SqlEsc(ojrR.Jinchal), SqlEsc(ojrR.Chojae), SqlEsc(ojrR.Yewe), SqlEsc(ojrR.Time), SqlEsc(ojrR.Jy), SqlEsc(ojrR.Gongje),
+  SqlEsc(ojrR.Gongsang), ojrR.Toyak, ojrR.Chong, ojrR.Bon, ojrR.Chung, ojrR.Bigub, ojrR.Gyobu, ojrR.Chongto, ojrR.Gigan,
+  SqlEsc(ojrR.ChkTime), SqlEsc(ojrR.Suname), SqlEsc(ojrR.Sex), ojrR.Age, SqlEsc(ojrR.SaupKiho), SqlEsc(ojrR.Jungno), SqlEsc(ojrR.Piboname), SqlEsc(ojrR.Jongbl), SqlEsc(ojrR.Kwamok),
+  SqlEsc(ojrR.SisulKiho), SqlEsc(ojrR.sjHuhyu), SqlEsc(ojrR.sjGubun), SqlEsc(ojrR.Stat), SqlEsc(ojrR.Simsa), SqlEsc(ojrR.Gongdong), SqlEsc(ojrR.Caltext), SqlEsc(ojrR.Jr1), SqlEsc(ojrR.Jr2),
+  SqlEsc(ojrR.Jr3), SqlEsc(ojrR.Jr4), SqlEsc(ojrR.Etc8), SqlEsc(ojrR.Jr12), SqlEsc(ojrR.Etc13), SqlEsc(ojrR.Etc15 + ojrR.Jr13), SqlEsc(ojrR.ReIn),
+  SqlEsc(ojrR.Pulv), SqlEsc(ojrR.herbs), SqlEsc(ojrR.Vcode), SqlEsc(ojrR.Np), SqlEsc(ojrR.disNumber))
             If isSameDay Then
                 SQL &= String.Format("
   jr_techongto = {0}, ", ojrR.teChongto)
