@@ -100,7 +100,7 @@ Partial Module modDataSeek
                     tmp = tmp & " jy_ohaesu = " & .pHaesu & ", "
                     tmp = tmp & " jy_ochongto = " & .pChongto & ", "
 
-                    tmp = tmp & " jy_oyongbup = '" & .pYongbup & "', "
+                    tmp = tmp & " jy_oyongbup = '" & SqlEsc(.pYongbup) & "', "
                     tmp = tmp & " jy_osimya = '" & .pSimya & "', "
 
                     tmp = tmp & " jy_ogonghyu = '" & .pGonghyu & "', "
@@ -137,7 +137,7 @@ Partial Module modDataSeek
                             End If
 
                             If Trim(.docUser) = "" Then
-                                tmp = tmp & " jy_docuser = '" & .docUser & "', "
+                                tmp = tmp & " jy_docuser = '" & mUsrR.ID & "', "
                                 tmp = tmp & " jy_docsign = " & EMRDocSignAuto & ", "
                             End If
                         End If
@@ -162,7 +162,7 @@ Partial Module modDataSeek
 
                     tmp = tmp & " jy_mcauto = " & .mcAuto & ", "
                     tmp = tmp & " jy_yscode = '" & .ysCode & "', "
-                    tmp = tmp & " jy_myung = '" & .Myung & "', "
+                    tmp = tmp & " jy_myung = '" & SqlEsc(.Myung) & "', "
                     tmp = tmp & " jy_gu = '" & .Gu & "', "
                     tmp = tmp & " jy_wecode = '" & .Wecode & "', "
                     tmp = tmp & " jy_hcode = '" & .hCode & "', "
@@ -175,7 +175,7 @@ Partial Module modDataSeek
                     tmp = tmp & " jy_chongto = " & .Chongto & ", "
                     tmp = tmp & " jy_htoyak = " & .Htoyak & ", "
 
-                    tmp = tmp & " jy_yongbup = '" & .Yongbup & "', "
+                    tmp = tmp & " jy_yongbup = '" & SqlEsc(.Yongbup) & "', "
                     tmp = tmp & " jy_simya = '" & .Simya & "', "
                     tmp = tmp & " jy_extendcode = '" & .Extendcode & "', "
                     tmp = tmp & " jy_gyobu = " & .Gyobu & ", "
@@ -205,7 +205,7 @@ Partial Module modDataSeek
 
                     tmp = tmp & " jy_notpulv = '" & .NotPulv & "', "
                     tmp = tmp & " jy_onotpulv = '" & .pNotPulv & "', "
-                    tmp = tmp & " jy_etc22 = '" & .OrderListStr & "', "
+                    tmp = tmp & " jy_etc22 = '" & SqlEsc(.OrderListStr) & "', "
                     tmp = tmp & " jy_etc24 = '" & .ActingTime & "', "
                     tmp = tmp & " jy_etc25 = '" & .gubun & "', "
 
@@ -264,7 +264,7 @@ Partial Module modDataSeek
                     tmp = tmp & " jy_weibgu = '" & ojrR.Weibgu & "', "
                     tmp = tmp & " jy_jinchal = '" & ojrR.Jinchal & "', "
                     tmp = tmp & " jy_dup = " & .Dup & ", "
-                    tmp = tmp & " jy_myung = '" & .Myung & "', "
+                    tmp = tmp & " jy_myung = '" & SqlEsc(.Myung) & "', "
 
                     tmp = tmp & " jy_changeorder = '" & .ChangeOrder & "', "
                     tmp = tmp & " jy_changeymd = '" & .Changeymd & "', "
@@ -296,7 +296,7 @@ Partial Module modDataSeek
                     tmp = tmp & " jy_ohaesu = " & .pHaesu & ", "
                     tmp = tmp & " jy_ochongto = " & .pChongto & ", "
 
-                    tmp = tmp & " jy_oyongbup = '" & .pYongbup & "', "
+                    tmp = tmp & " jy_oyongbup = '" & SqlEsc(.pYongbup) & "', "
                     tmp = tmp & " jy_ochim = '" & .pChim & "', "
                     tmp = tmp & " jy_ohyul1 = '" & .pHyul1 & "', "
                     tmp = tmp & " jy_ohyul2 = '" & .pHyul2 & "', "
@@ -348,7 +348,7 @@ Partial Module modDataSeek
 
                     tmp = tmp & " jy_mcauto = " & .mcAuto & ", "
                     tmp = tmp & " jy_yscode = '" & .ysCode & "', "
-                    tmp = tmp & " jy_myung = '" & .Myung & "', "
+                    tmp = tmp & " jy_myung = '" & SqlEsc(.Myung) & "', "
                     tmp = tmp & " jy_basis = '" & .Basis & "', "
                     tmp = tmp & " jy_secode = '" & .seCode & "', "
                     tmp = tmp & " jy_gu = '" & .Gu & "', "
@@ -363,7 +363,7 @@ Partial Module modDataSeek
                     tmp = tmp & " jy_chongto = " & .Chongto & ", "
                     tmp = tmp & " jy_htoyak = " & .Htoyak & ", "
 
-                    tmp = tmp & " jy_yongbup = '" & .Yongbup & "', "
+                    tmp = tmp & " jy_yongbup = '" & SqlEsc(.Yongbup) & "', "
                     tmp = tmp & " jy_chim = '" & .Chim & "', "
                     tmp = tmp & " jy_hyul1 = '" & .Hyul1 & "', "
                     tmp = tmp & " jy_hyul2 = '" & .Hyul2 & "', "
@@ -404,7 +404,7 @@ Partial Module modDataSeek
                     tmp = tmp & " jy_changeorder = '" & .ChangeOrder & "', "
                     tmp = tmp & " jy_notpulv = '" & .NotPulv & "', "
                     tmp = tmp & " jy_onotpulv = '" & .pNotPulv & "', "
-                    tmp = tmp & " jy_etc22 = '" & .OrderListStr & "', "
+                    tmp = tmp & " jy_etc22 = '" & SqlEsc(.OrderListStr) & "', "
 
                     tmp = tmp & " jy_etc23 = '" & .JunyongMyung & "', "  '향후 주처방이 유닛코드일 경우 실제약품명(현재 OEP 입력시만 있음)
 
@@ -447,7 +447,7 @@ Partial Module modDataSeek
                     tmp = tmp & " jy_weibgu = '" & ojrR.Weibgu & "', "
                     tmp = tmp & " jy_jinchal = '" & ojrR.Jinchal & "', "
                     tmp = tmp & " jy_dup = " & ojyR.Dup & ", "
-                    tmp = tmp & " jy_myung = '" & ojyR.Myung & "', "
+                    tmp = tmp & " jy_myung = '" & SqlEsc(ojyR.Myung) & "', "
 
                     tmp = tmp & " jy_changeorder = '" & ojyR.ChangeOrder & "', "
                     tmp = tmp & " jy_notpulv = '" & .NotPulv & "' "
@@ -463,7 +463,7 @@ Partial Module modDataSeek
                 Dim chTbl As String = Replace(jyTbl, "jy", IIf(Hanbang = True, "h", "") & "ch")
                 If TableManagement.Instance.Exists(modCommon.WSREC.DBDir, chTbl) Then
                     tmp = " UPDATE " & chTbl & " SET "
-                    tmp = tmp & " ch_etc3 = '" & ojyR.Bs & " '"
+                    tmp = tmp & " ch_etc3 = '" & ojyR.Bs & "' "
                     tmp = tmp & String.Format(" WHERE ch_jyauto = {0}", ojyR.OldJyAuto)
                     tmp = tmp & " AND ch_chart = '" & ojrR.Chart & "' "
                     tmp = tmp & " AND ch_yscode = '" & ojyR.ysCode & "' "
