@@ -178,19 +178,19 @@ Partial Module modDataSeek
                 '', '{81}', '{82}', '{83}', '{84}',
                 '{85}'
                 ) ", jiTbl, ojyR.oAuto, ojrR.Auto, ojrR.Saup, ojrR.Weibgu, ojrR.Chart, ojrR.Yuhyung,
-                ojrR.Jinchal, Mid(ojrR.Ymd, 7, 2), ojrR.Ymd, jiDup, ojyR.mcAuto, ojyR.ysCode, ojyR.Myung, ojyR.Gu,
+                SqlEsc(ojrR.Jinchal), Mid(ojrR.Ymd, 7, 2), ojrR.Ymd, jiDup, ojyR.mcAuto, ojyR.ysCode, SqlEsc(ojyR.Myung), ojyR.Gu,
                 ojyR.Wecode, ojyR.hCode, ojyR.mCode, ojyR.Danga, ojyR.Jumsu,
                 ojyR.Ilto, ojyR.Haesu, ojyR.Chongto, ojyR.Htoyak, ojyR.Yongbup,
                 ojyR.Simya, ojyR.Extendcode, ojyR.Gyobu, ojyR.Kumak, ojyR.Gumsaymd,
-                ojyR.Changeymd, ojyR.gsChk, ojyR.Username, ojyR.Giwang, ojyR.dpGubun,
+                ojyR.Changeymd, ojyR.gsChk, SqlEsc(ojyR.Username), ojyR.Giwang, ojyR.dpGubun,
                 ojyR.dpCode, ojyR.SutakKiho, ojyR.Send, ojyR.bCode, ojyR.jCode,
-                ojyR.buBCode, ojyR.Chamgo, ojyR.Bs, ojyR.rIlto, ojyR.mIlto,
+                ojyR.buBCode, SqlEsc(ojyR.Chamgo), ojyR.Bs, ojyR.rIlto, ojyR.mIlto,
                 ojyR.lIlto, ojyR.dIlto, ojyR.bIlto, ojyR.ybChasu, ojyR.Jy6 & ojyR.Jy7 & ojyR.Jy8,
                 ojyR.Jy14 & vbTab & ojyR.Jy15, ojyR.Gu, ojyR.Wecode, ojyR.Ilto, ojyR.Haesu,
                 ojyR.Chongto, ojyR.Yongbup, ojyR.Simya, ojyR.Jy7, ojyR.Jy6,
-                ojyR.gsChk, ojyR.Extendcode, ojyR.Chamgo, ojyR.Giwang, ojyR.dpGubun,
-                ojyR.dpCode, ojyR.Send, ojyR.Etc6, ojyR.Etc7, ojyR.Etc8, ojyR.Etc9,
-                ojyR.Etc10, ojyR.OrderDay, ojyR.OrderChongto, ojyR.TewonYak, bgDate,
+                ojyR.gsChk, ojyR.Extendcode, SqlEsc(ojyR.Chamgo), ojyR.Giwang, ojyR.dpGubun,
+                ojyR.dpCode, ojyR.Send, ojyR.Etc6, ojyR.Etc7, SqlEsc(ojyR.Etc8), SqlEsc(ojyR.Etc9),
+                SqlEsc(ojyR.Etc10), ojyR.OrderDay, ojyR.OrderChongto, ojyR.TewonYak, bgDate,
                 ojyR.docUser, EMRSignAuto, EMRDocSignAuto, ojyR.inCert, ojyR.docCert,
                 ojyR.orderNumber, ojyR.ChangeOrder, ojyR.NotPulv, ojyR.JGubun, ojyR.ReIn)
         My_EXECUTE(myCon, strSQL, DBNAME & ojrR.Saup)
@@ -221,9 +221,9 @@ Partial Module modDataSeek
             strSQL = strSQL & vbLf & "     , jy_orderday = '" & ojyR.OrderDay & "'"
             strSQL = strSQL & vbLf & "     , jy_orderchongto = " & ojyR.OrderChongto & ""
             strSQL = strSQL & vbLf & "     , jy_milto = " & ojyR.mIlto & ""
-            strSQL = strSQL & vbLf & "     , jy_etc8 = '" & ojyR.Etc8 & "'"
-            strSQL = strSQL & vbLf & "     , jy_etc9 = '" & ojyR.Etc9 & "'"
-            strSQL = strSQL & vbLf & "     , jy_etc10 = '" & ojyR.Etc10 & "'"
+            strSQL = strSQL & vbLf & "     , jy_etc8 = '" & SqlEsc(ojyR.Etc8) & "'"
+            strSQL = strSQL & vbLf & "     , jy_etc9 = '" & SqlEsc(ojyR.Etc9) & "'"
+            strSQL = strSQL & vbLf & "     , jy_etc10 = '" & SqlEsc(ojyR.Etc10) & "'"
             strSQL = strSQL & vbLf & "     , jy_tewonyak = '" & ojyR.TewonYak & "'"
             strSQL = strSQL & vbLf & "     , jy_upuser = '" & mUsrR.ID & "'"
             strSQL = strSQL & vbLf & "     , jy_upsign = '" & EMRSignAuto & "'"
@@ -235,7 +235,7 @@ Partial Module modDataSeek
                     strSQL = strSQL & vbLf & "     , jy_docdate = DATE_FORMAT(now(),'%Y%m%d%H%i%s')"
                 End If
                 If Trim(ojyR.docUser) = "" Then
-                    strSQL = strSQL & vbLf & "     , jy_docuser = '" & ojyR.docUser & "'"
+                    strSQL = strSQL & vbLf & "     , jy_docuser = '" & mUsrR.ID & "'"
                     strSQL = strSQL & vbLf & "     , jy_docsign = '" & EMRDocSignAuto & "'"
                 End If
             End If
@@ -254,7 +254,7 @@ Partial Module modDataSeek
                     strSQL = strSQL & vbLf & "       , jy_ogschk = '" & ojyR.gsChk & "'"
                 End If
                 strSQL = strSQL & vbLf & "     , jy_oextendcode = '" & ojyR.Extendcode & "'"
-                strSQL = strSQL & vbLf & "     , jy_ochamgo = '" & ojyR.Chamgo & "'"
+                strSQL = strSQL & vbLf & "     , jy_ochamgo = '" & SqlEsc(ojyR.Chamgo) & "'"
                 strSQL = strSQL & vbLf & "     , jy_ogiwang = '" & ojyR.Giwang & "'"
                 strSQL = strSQL & vbLf & "     , jy_odpgubun = '" & ojyR.dpGubun & "'"
                 strSQL = strSQL & vbLf & "     , jy_odpcode = '" & ojyR.dpCode & "'"
@@ -266,10 +266,10 @@ Partial Module modDataSeek
 
             strSQL = strSQL & vbLf & "     , jy_jrauto = " & ojrR.Auto & ""
             strSQL = strSQL & vbLf & "     , jy_weibgu = '" & ojrR.Weibgu & "'"
-            strSQL = strSQL & vbLf & "     , jy_jinchal = '" & ojrR.Jinchal & "'"
+            strSQL = strSQL & vbLf & "     , jy_jinchal = '" & SqlEsc(ojrR.Jinchal) & "'"
             strSQL = strSQL & vbLf & "     , jy_mcauto = " & ojyR.mcAuto & ""
             strSQL = strSQL & vbLf & "     , jy_yscode = '" & ojyR.ysCode & "'"
-            strSQL = strSQL & vbLf & "     , jy_myung = '" & ojyR.Myung & "'"
+            strSQL = strSQL & vbLf & "     , jy_myung = '" & SqlEsc(ojyR.Myung) & "'"
             strSQL = strSQL & vbLf & "     , jy_gu = '" & ojyR.Gu & "'"
             strSQL = strSQL & vbLf & "     , jy_wecode = '" & ojyR.Wecode & "'"
             strSQL = strSQL & vbLf & "     , jy_hcode = '" & ojyR.hCode & "'"
@@ -287,7 +287,7 @@ Partial Module modDataSeek
             strSQL = strSQL & vbLf & "     , jy_kumak = " & ojyR.Kumak & ""
             strSQL = strSQL & vbLf & "     , jy_gumymd = '" & ojyR.Gumsaymd & "'"
 
-            strSQL = strSQL & vbLf & "     , jy_username = '" & ojyR.Username & "'"
+            strSQL = strSQL & vbLf & "     , jy_username = '" & SqlEsc(ojyR.Username) & "'"
             strSQL = strSQL & vbLf & "     , jy_giwang = '" & ojyR.Giwang & "'"
             strSQL = strSQL & vbLf & "     , jy_dpgubun = '" & ojyR.dpGubun & "'"
             strSQL = strSQL & vbLf & "     , jy_dpcode = '" & ojyR.dpCode & "'"
@@ -297,7 +297,7 @@ Partial Module modDataSeek
             strSQL = strSQL & vbLf & "     , jy_bcode = '" & ojyR.bCode & "'"
             strSQL = strSQL & vbLf & "     , jy_jcode = '" & ojyR.jCode & "'"
             strSQL = strSQL & vbLf & "     , jy_bubcode = '" & ojyR.buBCode & "'"
-            strSQL = strSQL & vbLf & "     , jy_chamgo = '" & ojyR.Chamgo & "'"
+            strSQL = strSQL & vbLf & "     , jy_chamgo = '" & SqlEsc(ojyR.Chamgo) & "'"
             strSQL = strSQL & vbLf & "     , jy_dilto = " & ojyR.dIlto & ""
             strSQL = strSQL & vbLf & "     , jy_ybchasu = '" & ojyR.ybChasu & "'"
             strSQL = strSQL & vbLf & "     , jy_etc2 = '" & ojyR.Jy5 & "'"
@@ -325,14 +325,14 @@ Partial Module modDataSeek
             strSQL = strSQL & vbLf & "    , jy_orderday = '" & ojyR.OrderDay & "'"
             strSQL = strSQL & vbLf & "    , jy_orderchongto = " & ojyR.OrderChongto & ""
             strSQL = strSQL & vbLf & "    , jy_milto = " & ojyR.mIlto & ""
-            strSQL = strSQL & vbLf & "    , jy_etc8 = '" & ojyR.Etc8 & "'"
-            strSQL = strSQL & vbLf & "    , jy_etc9 = '" & ojyR.Etc9 & "'"
-            strSQL = strSQL & vbLf & "    , jy_etc10 = '" & ojyR.Etc10 & "'"
+            strSQL = strSQL & vbLf & "    , jy_etc8 = '" & SqlEsc(ojyR.Etc8) & "'"
+            strSQL = strSQL & vbLf & "    , jy_etc9 = '" & SqlEsc(ojyR.Etc9) & "'"
+            strSQL = strSQL & vbLf & "    , jy_etc10 = '" & SqlEsc(ojyR.Etc10) & "'"
 
             strSQL = strSQL & vbLf & "    , jy_jrauto = " & ojrR.Auto & ""
             strSQL = strSQL & vbLf & "    , jy_weibgu = '" & ojrR.Weibgu & "'"
-            strSQL = strSQL & vbLf & "    , jy_jinchal = '" & ojrR.Jinchal & "'"
-            strSQL = strSQL & vbLf & "    , jy_myung = '" & ojyR.Myung & "'"
+            strSQL = strSQL & vbLf & "    , jy_jinchal = '" & SqlEsc(ojrR.Jinchal) & "'"
+            strSQL = strSQL & vbLf & "    , jy_myung = '" & SqlEsc(ojyR.Myung) & "'"
             strSQL = strSQL & vbLf & "    , jy_changeorder = '" & ojyR.ChangeOrder & "' "
             strSQL = strSQL & vbLf & "    , jy_notpulv = '" & ojyR.NotPulv & "' "
             strSQL = strSQL & vbLf & "    , jy_jgubun = '" & ojyR.JGubun & "' "
