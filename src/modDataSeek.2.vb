@@ -119,7 +119,7 @@ Partial Module modDataSeek
         Dim dt As New DataTable
 
         sql = ""
-        sql += vbLf & "SELECT LAST_INSERT_ID() AS jyauto"
+        sql += vbLf & "SELECT jy_auto AS jyauto"
         sql = sql & vbLf & "FROM " & JyTbl & " "
         sql = sql & vbLf & "WHERE jy_jrauto = " & jrAuto & " "
         sql = sql & vbLf & "  AND jy_ymd = '" & EscapeSqlText(Ymd) & "' "
