@@ -140,9 +140,9 @@ Partial Module modDataSeek
                            ByVal Gubun As String,
                            ByVal SebuGubun As String,
                            ByVal chJupchk As String,
-                           ByVal PChk As String,
-                           ByVal pokChk As String,
-                           ByVal pjupChk As String)
+                           ByRef PChk As String,
+                           ByRef pokChk As String,
+                           ByRef pjupChk As String)
 
         Dim gdT As New DataTable
         Dim strSql As String
