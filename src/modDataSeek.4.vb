@@ -89,7 +89,7 @@ Partial Module modDataSeek
     ''' Returns a surcharge rate read from two-character fields of dp_chamgo. It returns 0 when
     ''' there is no dp row or dpGubun is not 01, 04, 05 or 06.
     ''' </summary>
-    Public Function dpGasanyulSeek(ByVal dpGubun As String, ByVal dpCode As String, ByVal Yuhyung As String, Optional ByVal DpYoyangKiho As String = "") As Integer
+    Public Function dpGasanyulSeek(ByVal dpGubun As String, ByVal dpCode As String, ByVal Yuhyung As String, Optional ByRef DpYoyangKiho As String = "") As Integer
         Dim dptRs As New DataTable
         Dim dtSql As String
         Dim d_gasan As String = ""
