@@ -362,7 +362,7 @@ Partial Module modDataSeek
     Public Function progAutoSeek(progGubun As String, Saup As String, Weibgu As String,
                                  Chart As String, Yuhyung As String, Jinchal As String,
                                  Ymd As String,
-                                 Optional oProgress As String = "", Optional oprogTime As String = "") As String
+                                 Optional ByRef oProgress As String = "", Optional ByRef oprogTime As String = "") As String
         Dim dr As New DataTable
         Dim mQuery As String
         mQuery = ""
@@ -652,6 +652,8 @@ Partial Module modDataSeek
             ' The image is stored after the row exists, by re-selecting that row through its
             ' es_auto.
             o2.SignUpdate(myCon, Query, "es_sign", picBox.Image)
+            picBox.Image.Dispose()
+            picBox.Dispose()
         End If
     End Function
 
