@@ -223,12 +223,12 @@ Partial Module modDataSeek
     End Function
 
     Public Function InCheck(DBNAME As String, jrTbl As String, Saup As String, Weibgu As String, Chart As String, Yuhyung As String, Ymd As String,
-                    Optional Boryu As String = "",
-                    Optional pickUped As String = "",
-                    Optional jrAuto As Double = 0,
-                    Optional puUser As String = "",
-                    Optional puDate As String = "",
-                    Optional oActing As String = "") As Boolean
+                    Optional ByRef Boryu As String = "",
+                    Optional ByRef pickUped As String = "",
+                    Optional ByRef jrAuto As Double = 0,
+                    Optional ByRef puUser As String = "",
+                    Optional ByRef puDate As String = "",
+                    Optional ByRef oActing As String = "") As Boolean
         InCheck = False
         Dim dTable As New DataTable
         Dim SQL As String = ""
