@@ -125,7 +125,7 @@ Module modEMRDurModule
             nRtn = True
             ProcStart(regName + "\IHIRADUR.exe", "/register", ProcessWindowStyle.Normal)
             ProcStart("regsvr32.exe", "/u /s " + rPath + "\NMPCertX.dll", ProcessWindowStyle.Normal)
-            ProcStart("regsvr32.exe", "/s" + regName + "\NMPCertX.dll", ProcessWindowStyle.Normal)
+            ProcStart("regsvr32.exe", "/s " + regName + "\NMPCertX.dll", ProcessWindowStyle.Normal)
         End If
 
         Return nRtn
@@ -266,7 +266,7 @@ Module modEMRDurModule
                 liquidToMed = False
             End If
             ' 성분코드 2323 -> JT017 적용제외
-            If Mid(wJy.Sungbun, 1, 4) = "2323" And Mid(wJy.Sungbun, 7) = "A" Then
+            If Mid(wJy.Sungbun, 1, 4) = "2323" And Mid(wJy.Sungbun, 7, 1) = "A" Then
                 liquidToMed = False
             End If
 
@@ -589,7 +589,7 @@ NextPrn:
 
         For Each prnRow In prnTable.Rows
             prn = prnReadFromRs(prnRow)
-            If Trim(prn.Ymd) > Trim(Ymd) Or Trim(prn.Eymd) < Trim(Ymd) Then GoTo NextPrnRow
+            If Trim(prn.Ymd) > Trim(Ymd) Or (Trim(prn.Eymd) <> "" And Trim(prn.Eymd) < Trim(Ymd)) Then GoTo NextPrnRow
             If Trim(prn.ysCode) = "" And Trim(prn.ysMyung) = "" Then GoTo NextPrnRow
             If Trim(prn.Ymd) = Trim(Ymd) Then prnChanged = True
             prnRecordAdd(wprnR, prn)
@@ -1048,7 +1048,7 @@ NextPrnRow:
                     FROM jk WHERE jk_code IN ('{0}') AND jk_ymd <= '{1}' 
                     ORDER BY NULL ", Join(jyKeys.Select(Function(key) SqlText(key)).ToArray(), "','"), SqlText(jkKeys.Max()))
         errJkTable = My_SELECT(myCon, sSql, WSREC.DBDir)
-        errJkTable.PrimaryKey = New DataColumn() {jyTable.Columns("jk_code"), jyTable.Columns("jk_ymd")}
+        errJkTable.PrimaryKey = New DataColumn() {errJkTable.Columns("jk_code"), errJkTable.Columns("jk_ymd")}
 
         Uoj = UBound(ojyR)
         For Each jyRow As DataRow In jyTable.Rows
