@@ -320,9 +320,10 @@ Partial Public Class frmEMRByEntry
         If WhanWha Or JinryoRequest2020 Then
             If chk_Request.Checked = True Then  '2023.01.13 - 체크박스에 체크가 되었을 때 전달
                 Patient.Jr13 = dpCodeShow("04")
-                ' An empty institution only warns. The save still goes ahead with Jr13 empty.
                 If Trim(Patient.Jr13) = "" Then
                     Msg("진료의뢰시 의뢰한 요양기관을 선택하셔야 합니다.!!", MessageBoxButtons.OK, 1, "")
+                    Saving = False
+                    Return False
                 End If
             End If
         End If
