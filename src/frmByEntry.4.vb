@@ -332,8 +332,8 @@ Partial Public Class frmByEntry
     End Sub
 
     ''' <summary>
-    ''' If the ward user has a signature certificate, only the batch signature list runs here. The
-    ''' logout log, closing frmChamgo and disposing the tooltip happen only in the other branch.
+    ''' If the ward user has a signature certificate, the batch signature list runs instead of the
+    ''' logout log. frmChamgo is closed and the tooltip disposed either way.
     ''' </summary>
     Private Sub frmEMRByEntry_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         If UCase(WSREC.Setup107) = "Y" AndAlso Trim(Claim.Chart) <> "" Then ChartUsingDelete(Claim.Saup, Claim.Weibgu, Claim.Chart, Claim.Yuhyung, Claim.Jinchal, Claim.Ymd) ' exit releases the chart lock JrSet took
@@ -341,12 +341,12 @@ Partial Public Class frmByEntry
             batchCertList(CurrentUser, PGNAME, HANBANG, False)
         Else
             Call LoginLogInsert_Out(logAuto, CurrentUser, PGNAME)
-            If frmChamgo IsNot Nothing Then
-                frmChamgo.Close()
-            End If
-
-            tipInfo.Dispose()
         End If
+        If frmChamgo IsNot Nothing Then
+            frmChamgo.Close()
+        End If
+
+        tipInfo.Dispose()
     End Sub
 #End Region
 
