@@ -7,7 +7,7 @@ Imports pelnodexControls.DCodeControl
 
 Partial Module modDataSeek
 
-    Private Declare Function timeGetTime Lib "winmm.dll" () As Long
+    Private Declare Function timeGetTime Lib "winmm.dll" () As UInteger
     ' 바로가기 실행
     Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hWnd As Long, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Long) As Long
     Public Const SW_SHOWNORMAL As Long = 1
