@@ -213,6 +213,21 @@ Public Class ByEntryTests
     End Sub
 
     <Fact>
+    Public Sub J7_an_apostrophe_in_the_name_or_the_usage_is_saved_and_resaved()
+        Exec("UPDATE wj SET wj_suname = @p1 WHERE wj_chart = @p0", Mine, "D'Arcy")
+        Dim f = OpenOn(Mine)
+        TypeOrder(f)
+        Sheet(f).Cells(Codes(f).IndexOf(Code), 5).Text = "8 o'clock"
+        f.saveClicked()
+        Assert.Equal("D'Arcy", Scalar("SELECT jr_suname FROM jinryo01.jr" & Left(Today8, 6) & " WHERE jr_chart = @p0 AND jr_ymd = @p1", Mine, Today8))
+        f.Close()
+        f = OpenOn(Mine)
+        Sheet(f).Cells(Codes(f).IndexOf(Code), 2).Value = 3
+        f.reSaveButtonClicked()
+        Assert.Equal("3 8 o'clock", Scalar("SELECT CONCAT(jy_ilto, ' ', jy_yongbup) FROM jinryo01.jy" & Left(Today8, 6) & " WHERE jy_chart = @p0", Mine))
+    End Sub
+
+    <Fact>
     Public Sub J7_Alt_S_in_the_order_sheet_saves_the_day_through_HotKey()
         Dim f = OpenOn(Mine)
         TypeOrder(f)
