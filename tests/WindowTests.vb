@@ -285,9 +285,10 @@ Public Class WindowTests
     <Fact>
     Public Sub J20_acting_times_load_and_save()
         KeepActingTimes("kt")
-        Exec("REPLACE INTO kt (kt_code, kt_myung) VALUES ('2541', '070012001700210000000000')")
+        Exec("REPLACE INTO kt (kt_code, kt_myung) VALUES ('2541', '070012001700210000000000'), ('25Z1', '    0800')")
         Dim f = OpenActingTime(False)
         Assert.Equal("0700,1200,1700,2100,,", Slots(f, "41"))
+        Assert.Equal(",0800,,,,", Slots(f, "Z1"))
         Slot(f, "mtxt41_T5").Text = "2330"
         Ctl(Of Button)(f, "btnSave").PerformClick()
         Dialogs.Pump()
