@@ -243,9 +243,11 @@ Public Class ByEntryTests
     <InlineData("doctor", "진료실을 확인하세요")>
     <InlineData("chojae", "초재진을 확인하세요")>
     <InlineData("chojae Z", "초재진을 확인하세요")>
+    <InlineData("referral", "의뢰한 요양기관을 선택하셔야 합니다")>
     Public Sub J7_SaveRtn_refuses_with_its_message_and_saves_nothing(fault As String, message As String)
         Dim f = OpenOn(Mine)
         TypeOrder(f)
+        Dim setup4 = WKSREC(1).kSetup4
         Select Case fault
             Case "insert" : f.CurrentUser.aInsert = "0"
             Case "chart" : f.txt_Chart.Text = ""
@@ -254,8 +256,11 @@ Public Class ByEntryTests
             Case "chojae Z"
                 f.com_Chojae.DataSource = New BindingSource(New Dictionary(Of String, String) From {{"Z", "Z"}}, Nothing)
                 f.com_Chojae.ValueMember = "Key"
+            Case "referral" : WKSREC(1).kSetup4 = "Y" : f.chk_Request.Checked = True ' the code help picks no institution
         End Select
-        Assert.False(f.SaveRtn(1))
+        Dim saved = f.SaveRtn(1)
+        WKSREC(1).kSetup4 = setup4
+        Assert.False(saved)
         Assert.Contains(dlg.Texts, Function(t) t.Contains(message))
         Assert.Equal(0L, Live("jinryo01", "jr", Today8))
     End Sub
