@@ -7,7 +7,7 @@ Imports pelnodexControls.DCodeControl
 
 Partial Module modDataSeek
 
-    Private Declare Function timeGetTime Lib "winmm.dll" () As Long
+    Private Declare Function timeGetTime Lib "winmm.dll" () As UInteger
     ' 바로가기 실행
     Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hWnd As Long, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Long) As Long
     Public Const SW_SHOWNORMAL As Long = 1
@@ -223,12 +223,12 @@ Partial Module modDataSeek
     End Function
 
     Public Function InCheck(DBNAME As String, jrTbl As String, Saup As String, Weibgu As String, Chart As String, Yuhyung As String, Ymd As String,
-                    Optional Boryu As String = "",
-                    Optional pickUped As String = "",
-                    Optional jrAuto As Double = 0,
-                    Optional puUser As String = "",
-                    Optional puDate As String = "",
-                    Optional oActing As String = "") As Boolean
+                    Optional ByRef Boryu As String = "",
+                    Optional ByRef pickUped As String = "",
+                    Optional ByRef jrAuto As Double = 0,
+                    Optional ByRef puUser As String = "",
+                    Optional ByRef puDate As String = "",
+                    Optional ByRef oActing As String = "") As Boolean
         InCheck = False
         Dim dTable As New DataTable
         Dim SQL As String = ""

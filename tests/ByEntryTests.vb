@@ -213,6 +213,21 @@ Public Class ByEntryTests
     End Sub
 
     <Fact>
+    Public Sub J7_an_apostrophe_in_the_name_or_the_usage_is_saved_and_resaved()
+        Exec("UPDATE wj SET wj_suname = @p1 WHERE wj_chart = @p0", Mine, "D'Arcy")
+        Dim f = OpenOn(Mine)
+        TypeOrder(f)
+        Sheet(f).Cells(Codes(f).IndexOf(Code), 5).Text = "8 o'clock"
+        f.saveClicked()
+        Assert.Equal("D'Arcy", Scalar("SELECT jr_suname FROM jinryo01.jr" & Left(Today8, 6) & " WHERE jr_chart = @p0 AND jr_ymd = @p1", Mine, Today8))
+        f.Close()
+        f = OpenOn(Mine)
+        Sheet(f).Cells(Codes(f).IndexOf(Code), 2).Value = 3
+        f.reSaveButtonClicked()
+        Assert.Equal("3 8 o'clock", Scalar("SELECT CONCAT(jy_ilto, ' ', jy_yongbup) FROM jinryo01.jy" & Left(Today8, 6) & " WHERE jy_chart = @p0", Mine))
+    End Sub
+
+    <Fact>
     Public Sub J7_Alt_S_in_the_order_sheet_saves_the_day_through_HotKey()
         Dim f = OpenOn(Mine)
         TypeOrder(f)
@@ -228,9 +243,11 @@ Public Class ByEntryTests
     <InlineData("doctor", "진료실을 확인하세요")>
     <InlineData("chojae", "초재진을 확인하세요")>
     <InlineData("chojae Z", "초재진을 확인하세요")>
+    <InlineData("referral", "의뢰한 요양기관을 선택하셔야 합니다")>
     Public Sub J7_SaveRtn_refuses_with_its_message_and_saves_nothing(fault As String, message As String)
         Dim f = OpenOn(Mine)
         TypeOrder(f)
+        Dim setup4 = WKSREC(1).kSetup4
         Select Case fault
             Case "insert" : f.CurrentUser.aInsert = "0"
             Case "chart" : f.txt_Chart.Text = ""
@@ -239,8 +256,11 @@ Public Class ByEntryTests
             Case "chojae Z"
                 f.com_Chojae.DataSource = New BindingSource(New Dictionary(Of String, String) From {{"Z", "Z"}}, Nothing)
                 f.com_Chojae.ValueMember = "Key"
+            Case "referral" : WKSREC(1).kSetup4 = "Y" : f.chk_Request.Checked = True ' the code help picks no institution
         End Select
-        Assert.False(f.SaveRtn(1))
+        Dim saved = f.SaveRtn(1)
+        WKSREC(1).kSetup4 = setup4
+        Assert.False(saved)
         Assert.Contains(dlg.Texts, Function(t) t.Contains(message))
         Assert.Equal(0L, Live("jinryo01", "jr", Today8))
     End Sub
