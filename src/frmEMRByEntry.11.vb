@@ -1,7 +1,0 @@
-Imports System.Windows.Forms
-Imports System.Windows
-Imports DevComponents.DotNetBar
-Imports pelnodexModCommon.modCommon
-Partial Public Class frmEMRByEntry
-
-End Class

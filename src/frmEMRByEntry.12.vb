@@ -1,6 +1,0 @@
-Imports pelnodexCalculateStructure.clsCalculateStructure
-Imports ComPublic
-
-Partial Public Class frmEMRByEntry
-
-End Class

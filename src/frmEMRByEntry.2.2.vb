@@ -1,5 +1,0 @@
-Imports ComPublic
-
-Partial Public Class frmEMRByEntry
-
-End Class

@@ -1,5 +1,0 @@
-Imports DevComponents.DotNetBar.Controls
-
-Partial Public Class frmEMRByEntry
-
-End Class

@@ -1,4 +1,0 @@
-Partial Class frmEMRByEntry
-    Inherits DevComponents.DotNetBar.OfficeForm
-
-End Class
