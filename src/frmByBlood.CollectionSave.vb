@@ -295,7 +295,7 @@ Partial Public Class frmByBlood
 
         Dim mDate As String = ""
 
-        Dim ChartSex As String = ""
+        Dim SampleNo As String = ""
 
         Dim BarTtype As String = ""
         Dim BarSampleName As String = ""
@@ -331,17 +331,17 @@ Partial Public Class frmByBlood
 
                 '체크된 바코드 번호
 
-                ChartSex = Trim(mItem.Cells("SampleNO").Value)
+                SampleNo = Trim(mItem.Cells("SampleNO").Value)
                 TheAutoEnd = False
 
-                BarCodePrint(ChartSex, LKey, False)
+                BarCodePrint(SampleNo, LKey, False)
 
 
                 mSql = ""
                 mSql = mSql & vbLf & "SELECT * "
                 mSql = mSql & vbLf & "FROM barlist "
                 mSql = mSql & vbLf & "WHERE bar_ymd = '" & SqlText(LKey.Ymd) & "' "
-                mSql = mSql & vbLf & "  AND bar_barno = '" & SqlText(ChartSex) & "' "
+                mSql = mSql & vbLf & "  AND bar_barno = '" & SqlText(SampleNo) & "' "
                 Dr = My_SELECT(myCon, mSql, WSREC.DBDir)
                 If Dr.Rows.Count = 0 Then
                     mSql = ""
@@ -349,7 +349,7 @@ Partial Public Class frmByBlood
                     mSql = mSql & vbLf & "        ( bw_ymd, bw_barno, bw_gdauto, bw_chk, bw_end, bw_bartype, bw_sampletype, bw_midcode, bw_labs, bw_suname, bw_sex, bw_nai, bw_jumin"
                     mSql = mSql & vbLf & "       , bw_key, bw_beginymd, bw_begintime, bw_finishymd, bw_finishtime, bw_username, bw_etc1, bw_etc2, bw_etc3 ) "
                     mSql = mSql & vbLf & "VALUES "
-                    mSql = mSql & vbLf & "        ( '" & SqlText(LKey.Ymd) & "', '" & SqlText(ChartSex) & "', " & LKey.gdAuto & ", '0', '0', '" &
+                    mSql = mSql & vbLf & "        ( '" & SqlText(LKey.Ymd) & "', '" & SqlText(SampleNo) & "', " & LKey.gdAuto & ", '0', '0', '" &
                          SqlText(BarTtype) & "', '" & SqlText(BarSampleName) & "', '" & SqlText(iMidCode) & "'"
                     mSql = mSql & vbLf & "        , '" & SqlText(BarSampleSlip) & "', '" & SqlText(LKey.Suname) & "', '" & SqlText(LKey.Sex) & "', '" & SqlText(LKey.Nai) & "', '', '" & SqlText(ChartKey) & "', '" & mJupsuDate &
                          "', '" & mDate & "'"
@@ -379,7 +379,7 @@ Partial Public Class frmByBlood
                         mSql = mSql & vbLf & "SELECT bw_barno"
                         mSql = mSql & vbLf & "FROM blwait "
                         mSql = mSql & vbLf & "WHERE bw_ymd = '" & SqlText(LKey.Ymd) & "' "
-                        mSql = mSql & vbLf & "  AND bw_barno = '" & SqlText(ChartSex) & "' "
+                        mSql = mSql & vbLf & "  AND bw_barno = '" & SqlText(SampleNo) & "' "
                         Dr1 = My_SELECT(myCon, mSql, WSREC.DBDir)
                         ' An entry is written only if none exists yet for this day and number, so
                         ' an existing waiting entry keeps its flags.
@@ -391,7 +391,7 @@ Partial Public Class frmByBlood
                             mSql = mSql &
                                    vbLf & "        , bw_jumin, bw_key, bw_beginymd, bw_begintime, bw_finishymd, bw_finishtime, bw_username, bw_etc1, bw_etc2, bw_etc3 ) "
                             mSql = mSql & vbLf & "VALUES "
-                            mSql = mSql & vbLf & "       ( '" & SqlText(LKey.Ymd) & "', '" & SqlText(ChartSex) & "', " & LKey.gdAuto & ", '" & mChka & "', '" &
+                            mSql = mSql & vbLf & "       ( '" & SqlText(LKey.Ymd) & "', '" & SqlText(SampleNo) & "', " & LKey.gdAuto & ", '" & mChka & "', '" &
                                  mJya & "', '" & SqlText(BarTtype) & "'"
                             mSql = mSql & vbLf & "       , '" & SqlText(BarSampleName) & "', '" & SqlText(iMidCode) & "', '" & SqlText(BarSampleSlip) & "', '" & SqlText(LKey.Suname) &
                                  "', '" & SqlText(LKey.Sex) & "', '" & SqlText(LKey.Nai) & "'"
@@ -421,7 +421,7 @@ Partial Public Class frmByBlood
                     ' status check below counts on it.
                     mSql = mSql & vbLf & "    , la_etc4 = '1'"
                     mSql = mSql & vbLf & "WHERE la_gdauto = " & LKey.gdAuto & ""
-                    mSql = mSql & vbLf & "AND la_barno = '" & SqlText(ChartSex) & "'"
+                    mSql = mSql & vbLf & "AND la_barno = '" & SqlText(SampleNo) & "'"
                     mSql = mSql & vbLf & "AND la_dc <> '1' "
                     My_EXECUTE(myCon, mSql, WSREC.DBDir)
 
@@ -431,7 +431,7 @@ Partial Public Class frmByBlood
                     ' la_key is compared on its first 34 characters only, so this matches only
                     ' when ChartKey has the same form and length as the stored key prefix.
                     mSql = mSql & vbLf & "WHERE LEFT(la_key, 34) = '" & SqlText(ChartKey) & "' "
-                    mSql = mSql & vbLf & "  AND la_barno = '" & SqlText(ChartSex) & "' "
+                    mSql = mSql & vbLf & "  AND la_barno = '" & SqlText(SampleNo) & "' "
                     mSql = mSql & vbLf & "  AND la_dc <> '1' "
 
                     Dr = My_SELECT(myCon, mSql, WSREC.DBDir)
@@ -480,7 +480,7 @@ Partial Public Class frmByBlood
                     mSql = mSql & vbLf & "UPDATE " & TheTable & " SET "
                     mSql = mSql & vbLf & "      la_etc4 = '1' "
                     mSql = mSql & vbLf & "WHERE la_gdauto = " & LKey.gdAuto & " "
-                    mSql = mSql & vbLf & "  AND la_barno = '" & SqlText(ChartSex) & "' "
+                    mSql = mSql & vbLf & "  AND la_barno = '" & SqlText(SampleNo) & "' "
                     mSql = mSql & vbLf & "  AND la_dc <> '1' "
                     My_EXECUTE(myCon, mSql, WSREC.DBDir)
                 End If

@@ -335,7 +335,7 @@ Partial Public Class frmByEntry
     ''' If the ward user has a signature certificate, the batch signature list runs instead of the
     ''' logout log. frmChamgo is closed and the tooltip disposed either way.
     ''' </summary>
-    Private Sub frmEMRByEntry_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmByEntry_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         If UCase(WSREC.Setup107) = "Y" AndAlso Trim(Claim.Chart) <> "" Then ChartUsingDelete(Claim.Saup, Claim.Weibgu, Claim.Chart, Claim.Yuhyung, Claim.Jinchal, Claim.Ymd) ' exit releases the chart lock JrSet took
         If clsCert.certExistSeek(CurrentUser, "02", CurrentUser.Jinchal) = True Then '병동 사용자 전자서명 체크
             batchCertList(CurrentUser, PGNAME, HANBANG, False)

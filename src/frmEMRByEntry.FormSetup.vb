@@ -117,7 +117,7 @@ Partial Public Class frmEMRByEntry
         End With
     End Sub
 
-    Private Sub frmByEntry_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+    Private Sub frmEMRByEntry_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
         If UCase(WSREC.Setup64) <> "Y" Then
             HIRADURClose(durClient, durPres, durRltSet)
         End If
