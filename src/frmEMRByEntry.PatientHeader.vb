@@ -276,13 +276,7 @@ Partial Public Class frmEMRByEntry
             com_ExamIndex.Enabled = False
         End If
 
-        txt_tdbTime.Text = If(
-            Trim(Patient.Time) = "", Format(Date.Now, "HHmm"), Patient.Time
-        )
-
         txt_Yewe.Text = Patient.Yewe
-
-        If com_Jinchal.SelectedValue Is Nothing Then com_Jinchal.SelectedValue = Patient.Jinchal
 
         com_Yuhyung.SelectedValue = Patient.Yuhyung
 
