@@ -83,12 +83,12 @@ Partial Module modDataSeek
                     ) VALUES (
                     NULL, {ojrR.Auto}, '{ojrR.Saup}', '{ojrR.Weibgu}', '{ojrR.Chart}',
                     '{ojrR.Yuhyung}', '{ojrR.Jinchal}', '{Mid(ojrR.Ymd, 7, 2)}', '{ojrR.Ymd}', {ojyR.Dup},
-                     {ojyR.mcAuto}, '{ojyR.ysCode}', '{SqlEsc(ojyR.Myung)}', '{ojyR.Gu}', '{ojyR.Wecode}', 
+                     {ojyR.mcAuto}, '{ojyR.ysCode}', @Myung, '{ojyR.Gu}', '{ojyR.Wecode}', 
                     '{ojyR.hCode}', '{ojyR.mCode}', {ojyR.Danga}, {ojyR.Jumsu}, {ojyR.Ilto}, 
-                     {ojyR.Haesu}, {ojyR.Chongto}, {ojyR.Htoyak}, '{SqlEsc(ojyR.Yongbup)}', '{ojyR.Simya}', 
+                     {ojyR.Haesu}, {ojyR.Chongto}, {ojyR.Htoyak}, @Yongbup, '{ojyR.Simya}', 
                     '{ojyR.Extendcode}', {ojyR.Gyobu}, {ojyR.Kumak}, '{ojyR.Gumsaymd}', '{ojyR.Changeymd}', 
                     '{ojyR.gsChk}', '{ojyR.Username}', '{ojyR.Giwang}', '{ojyR.dpGubun}', '{ojyR.dpCode}', 
-                    '{ojyR.SutakKiho}', '{ojyR.Send}', '{ojyR.bCode}', '{ojyR.jCode}', '{ojyR.buBCode}', '{SqlEsc(ojyR.Chamgo)}', 
+                    '{ojyR.SutakKiho}', '{ojyR.Send}', '{ojyR.bCode}', '{ojyR.jCode}', '{ojyR.buBCode}', @Chamgo, 
                     '{ojyR.Bs}', {ojyR.rIlto}, {ojyR.mIlto}, {ojyR.lIlto}, {ojyR.dIlto},
                      {ojyR.bIlto}, '{ojyR.ybChasu}', '', DATE_FORMAT(now(),'%Y%m%d%H%i%s'), '',
                     '{ojyR.Jy6 & ojyR.Jy7 & ojyR.Jy8}', '{ojyR.puUser & vbTab & ojyR.puDate}', '0', '{ojyR.OrderDay}', {ojyR.OrderChongto},  {ojyR.OrderCount}, 
@@ -102,7 +102,7 @@ Partial Module modDataSeek
                     '', '', '', '{ojyR.Etc6}', '{ojyR.Etc7}', 
                     '{ojyR.Etc8}', '{ojyR.Etc9}', '{ojyR.Etc10}', '', '', 
                     '{ojyR.Etc13}', '', '{ojyR.jyEtc15}', '{ojyR.orderNumber}', '{ojyR.durNumber}',
-                     {DayCnt}, '{ojyR.ChangeOrder}', '{ojyR.NotPulv}', '{SqlEsc(ojyR.OrderListStr)}', '{ojyR.ActingTime}',
+                     {DayCnt}, '{ojyR.ChangeOrder}', '{ojyR.NotPulv}', @OrderListStr, '{ojyR.ActingTime}',
                      '{ojyR.gubun}', '{ojyR.pojang}', '{ojyR.JGubun}', '{ojyR.pgName}', '{ojyR.ReIn}',
                      '{ojyR.Kind}'
                      ) "
@@ -128,11 +128,11 @@ Partial Module modDataSeek
                     jy_kind
                     ) VALUES ( 
                     NULL, {ojrR.Auto}, '{ojrR.Saup}', '{ojrR.Weibgu}', '{ojrR.Chart}', '{ojrR.Yuhyung}', '{ojrR.Jinchal}', '{Mid(ojrR.Ymd, 7, 2)}',
-                    '{ojrR.Ymd}', {ojyR.Dup}, {ojyR.mcAuto}, '{ojyR.ysCode}', '{ojyR.Basis}', '{ojyR.seCode}', '{SqlEsc(ojyR.Myung)}', '{ojyR.Gu}',
+                    '{ojrR.Ymd}', {ojyR.Dup}, {ojyR.mcAuto}, '{ojyR.ysCode}', '{ojyR.Basis}', '{ojyR.seCode}', @Myung, '{ojyR.Gu}',
                     '{ojyR.Wecode}', '{ojyR.hCode}', '{ojyR.mCode}', {ojyR.Danga}, {ojyR.Jumsu}, {ojyR.Ilto}, {ojyR.Haesu}, {ojyR.Chongto}, 
-                    {ojyR.Htoyak}, '{SqlEsc(ojyR.Yongbup)}', '{ojyR.Chim}', '{ojyR.Hyul1}', '{ojyR.Hyul2}', '{ojyR.Hyul3}', '{ojyR.Simya}', '{ojyR.Extendcode}',
+                    {ojyR.Htoyak}, @Yongbup, '{ojyR.Chim}', '{ojyR.Hyul1}', '{ojyR.Hyul2}', '{ojyR.Hyul3}', '{ojyR.Simya}', '{ojyR.Extendcode}',
                     {ojyR.Gyobu}, {ojyR.Kumak}, '{ojyR.Gumsaymd}', '{ojyR.Changeymd}', '{ojyR.gsChk}', '{ojyR.Username}', '{ojyR.Giwang}', '{ojyR.dpGubun}', 
-                    '{ojyR.dpCode}', '{ojyR.SutakKiho}', '{ojyR.Send}', '{ojyR.bCode}', '{ojyR.jCode}', '{ojyR.buBCode}', '{SqlEsc(ojyR.Chamgo)}', '{ojyR.Bs}', {ojyR.rIlto}, 
+                    '{ojyR.dpCode}', '{ojyR.SutakKiho}', '{ojyR.Send}', '{ojyR.bCode}', '{ojyR.jCode}', '{ojyR.buBCode}', @Chamgo, '{ojyR.Bs}', {ojyR.rIlto}, 
                     {ojyR.mIlto}, {ojyR.lIlto}, {ojyR.dIlto}, {ojyR.bIlto}, '{ojyR.ybChasu}', '', DATE_FORMAT(now(),'%Y%m%d%H%i%s'), '', 
                     '{ojyR.Jy7}', '{ojyR.puUser & vbTab & ojyR.puDate}', '0', '{ojyR.OrderDay}', {ojyR.OrderChongto}, {ojyR.OrderCount}, '{ojyR.TewonYak}', '', '', 
                     '', '', 0, 0, 0, '', '', '', 
@@ -141,13 +141,13 @@ Partial Module modDataSeek
                     '{upUser}', '', '', '', '', {EMRSignAuto}, {EMRDocSignAuto}, NULL,
                     NULL, NULL, NULL, '{ojyR.inCert}', '{oldUser}', '', '', '', 
                     '', '', '', '{ojyR.Etc8}', '{ojyR.Etc9}', '{ojyR.Etc10}', '', '', 
-                    '', '', '{ojyR.jyEtc15}', '{ojyR.orderNumber}', {DayCnt}, '{ojyR.ChangeOrder}', '{ojyR.NotPulv}', '{SqlEsc(ojyR.OrderListStr)}', '{ojyR.JunyongMyung}',
+                    '', '', '{ojyR.jyEtc15}', '{ojyR.orderNumber}', {DayCnt}, '{ojyR.ChangeOrder}', '{ojyR.NotPulv}', @OrderListStr, '{ojyR.JunyongMyung}',
                     '{ojyR.gubun}', '{ojyR.JGubun}', '{ojyR.pgName}', '{ojyR.ReIn}',
                     '{ojyR.Kind}'
                     ) "
         End If
 
-        Call My_EXECUTE(MyCon, sSql, DBNAME & ojrR.Saup, rtnCnt)
+        rtnCnt = DpExecute(MyCon, sSql, New With {.Myung = ojyR.Myung & "", .Yongbup = ojyR.Yongbup & "", .Chamgo = ojyR.Chamgo & "", .OrderListStr = ojyR.OrderListStr & ""}, DBNAME & ojrR.Saup)
 
         Return rtnCnt
     End Function
